@@ -1,0 +1,350 @@
+Partial Public Class Album
+    Inherits System.Windows.Forms.Form
+
+    ''' <summary>
+    ''' Draws a single page in three layers: the background, then up to ten framed photos, then up
+    ''' to ten captions. Screen pixel positions become page units by multiplying by milim / panscan.
+    ''' HasMorePages is never set, so printing stops after this page.
+    ''' </summary>
+    Private Sub PrintDocument1_PrintPage(ByVal sender As System.Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs) Handles PrintDocument1.PrintPage
+        Dim MyBrush As SolidBrush, MyFont As Font, g As Graphics
+        Dim sf As New System.Drawing.StringFormat()
+        Dim b As Bitmap, ampl As Integer
+
+
+        ' ampl is an Integer, so the quotient is rounded to a whole number: panscan 3 gives 28 / 3
+        ' = 9.33, stored as 9. Each frame is rebuilt at ampl times its on-screen pixel size before
+        ' it is scaled onto the page. If panscan is above 56, ampl becomes 0, the first frame's
+        ' Bitmap cannot be created, and the error jump ends the page.
+        ampl = 28 / panscan
+
+        ' HighQuality antialiases shapes and fill edges. It does not change how images or text are
+        ' rendered.
+        e.Graphics.SmoothingMode = Drawing2D.SmoothingMode.HighQuality
+        ' Any run-time error from here on, such as a missing mask file or an empty LabelBackIma
+        ' image, jumps to fine and ends the page with whatever was already drawn; no message is
+        ' shown.
+        On Error GoTo fine
+        If printPage.BackgroundImage IsNot Nothing Then
+            If printPage.BackgroundImageLayout = ImageLayout.None Then
+                ' The check is on printPage.BackgroundImage, but the picture drawn is
+                ' LabelBackIma.Image, so both must be set together. Unlike the other layouts, this
+                ' one uses the image's own pixel width and height without multiplying by milim /
+                ' panscan.
+                e.Graphics.DrawImage(LabelBackIma.Image, 0, 0, LabelBackIma.Image.Width, LabelBackIma.Image.Height)
+            End If
+            ' Stretch fills the whole page area, milim / panscan times printPage's size, and
+            ' ignores the image's aspect ratio.
+            If printPage.BackgroundImageLayout = ImageLayout.Stretch Then e.Graphics.DrawImage(LabelBackIma.Image, 0, 0, milim / panscan * printPage.Width, milim / panscan * printPage.Height)
+            If printPage.BackgroundImageLayout = ImageLayout.Tile Then
+                ' The texture brush repeats the image from the page origin across that same area.
+                Dim textureBrush As Brush = New TextureBrush(LabelBackIma.Image)
+                e.Graphics.FillRectangle(textureBrush, 0, 0, milim / panscan * printPage.Width, milim / panscan * printPage.Height)
+            End If
+
+            If printPage.BackgroundImageLayout = ImageLayout.Zoom Then
+                Dim mwidth As Decimal
+                Dim mheight As Decimal
+                Dim desl_vert As Integer, desl_ori As Integer
+                Dim ratio As Decimal
+                mwidth = (printPage.Width / panscan) * milim
+                mheight = (printPage.Height / panscan) * milim
+                ' Zoom fits the whole image inside the page area, keeps its aspect ratio, and
+                ' centres it along the axis that has room to spare.
+                ratio = LabelBackIma.Image.Width / LabelBackIma.Image.Height
+                ' desl_vert is used as the x offset and desl_ori as the y offset. Both are
+                ' Integers, so the halves are rounded. For example, a 1000 x 500 area and a 400 x
+                ' 400 image give ratio 1, which is not above 2, so the image is drawn 500 x 500 at
+                ' x = (1000 - 500) / 2 = 250.
+                desl_vert = (mwidth - (mheight * ratio)) / 2
+                desl_ori = (mheight - (mwidth / ratio)) / 2
+                ' An image wider than the area fills the width: an 800 x 200 image (ratio 4) in
+                ' the same area is drawn 1000 x 250 at y = (500 - 250) / 2 = 125.
+                If ratio > (mwidth / mheight) Then
+                    e.Graphics.DrawImage(LabelBackIma.Image, 0, desl_ori, mwidth, Int(mwidth / ratio))
+                Else
+                    e.Graphics.DrawImage(LabelBackIma.Image, desl_vert, 0, Int(mheight * ratio), mheight)
+                End If
+            End If
+        End If
+
+        ' Frames are drawn in order 1 to 10 after the background, so a later frame covers an
+        ' earlier one where they overlap. A frame with no BackgroundImage is skipped even if it
+        ' has a mask.
+        If PictureBox1.BackgroundImage IsNot Nothing Then
+
+
+            ' The frame bitmap is ampl times the panel's size: a 200 x 150 panel with ampl 9 gives
+            ' 1800 x 1350 pixels.
+            b = New Bitmap(Panel1.Width * ampl, Panel1.Height * ampl)
+            g = Graphics.FromImage(b)
+
+            ' The photo is placed at its Left and Top offset, scaled by ampl. Any part beyond the
+            ' bitmap's edges is cut off, so the print keeps the crop seen on screen.
+            g.DrawImage(PictureBox1.BackgroundImage, PictureBox1.Left * ampl, PictureBox1.Top * ampl, PictureBox1.Width * ampl, PictureBox1.Height * ampl)
+            If PictureBox1.Image IsNot Nothing Then
+                ' The mask file is named by the frame's Tag and is read from the 109masks folder
+                ' under the user's temp directory. It is stretched over the whole frame bitmap and
+                ' drawn on top of the photo.
+                g.DrawImage(Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & "\109masks\" & PictureBox1.Tag), 0, 0, b.Width, b.Height)
+                ' This has to follow the mask: every pure white pixel, whether from the mask or
+                ' from the photo itself, becomes transparent, so the page background shows through
+                ' there.
+                b.MakeTransparent(Color.White)
+            End If
+            ' The finished frame is drawn into the panel's place on the page, with each coordinate
+            ' multiplied by milim / panscan and truncated by Int.
+            e.Graphics.DrawImage(b, Int(milim / panscan * Panel1.Left), Int(milim / panscan * Panel1.Top), Int(milim / panscan * Panel1.Width), Int(milim / panscan * Panel1.Height))
+
+        End If
+        '---------------------------------------------
+        If PictureBox2.BackgroundImage IsNot Nothing Then
+
+
+            ' Frames 2 to 10 repeat the steps of frame 1 and reuse b and g.
+            b = New Bitmap(Panel2.Width * ampl, Panel2.Height * ampl)
+            g = Graphics.FromImage(b)
+
+            g.DrawImage(PictureBox2.BackgroundImage, PictureBox2.Left * ampl, PictureBox2.Top * ampl, PictureBox2.Width * ampl, PictureBox2.Height * ampl)
+            If PictureBox2.Image IsNot Nothing Then
+                g.DrawImage(Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & "\109masks\" & PictureBox2.Tag), 0, 0, b.Width, b.Height)
+                b.MakeTransparent(Color.White)
+            End If
+            e.Graphics.DrawImage(b, Int(milim / panscan * Panel2.Left), Int(milim / panscan * Panel2.Top), Int(milim / panscan * Panel2.Width), Int(milim / panscan * Panel2.Height))
+
+        End If
+        '-----------------------------------------------------------------
+        If PictureBox3.BackgroundImage IsNot Nothing Then
+
+
+            b = New Bitmap(Panel3.Width * ampl, Panel3.Height * ampl)
+            g = Graphics.FromImage(b)
+
+            g.DrawImage(PictureBox3.BackgroundImage, PictureBox3.Left * ampl, PictureBox3.Top * ampl, PictureBox3.Width * ampl, PictureBox3.Height * ampl)
+            If PictureBox3.Image IsNot Nothing Then
+                g.DrawImage(Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & "\109masks\" & PictureBox3.Tag), 0, 0, b.Width, b.Height)
+                b.MakeTransparent(Color.White)
+            End If
+            e.Graphics.DrawImage(b, Int(milim / panscan * Panel3.Left), Int(milim / panscan * Panel3.Top), Int(milim / panscan * Panel3.Width), Int(milim / panscan * Panel3.Height))
+
+        End If
+        '--------------------------------------------------
+        If PictureBox4.BackgroundImage IsNot Nothing Then
+
+
+            b = New Bitmap(Panel4.Width * ampl, Panel4.Height * ampl)
+            g = Graphics.FromImage(b)
+
+            g.DrawImage(PictureBox4.BackgroundImage, PictureBox4.Left * ampl, PictureBox4.Top * ampl, PictureBox4.Width * ampl, PictureBox4.Height * ampl)
+            If PictureBox4.Image IsNot Nothing Then
+                g.DrawImage(Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & "\109masks\" & PictureBox4.Tag), 0, 0, b.Width, b.Height)
+                b.MakeTransparent(Color.White)
+            End If
+            e.Graphics.DrawImage(b, Int(milim / panscan * Panel4.Left), Int(milim / panscan * Panel4.Top), Int(milim / panscan * Panel4.Width), Int(milim / panscan * Panel4.Height))
+
+        End If
+        '---------------------------------------------------------------------------
+        If PictureBox5.BackgroundImage IsNot Nothing Then
+
+
+            b = New Bitmap(Panel5.Width * ampl, Panel5.Height * ampl)
+            g = Graphics.FromImage(b)
+
+            g.DrawImage(PictureBox5.BackgroundImage, PictureBox5.Left * ampl, PictureBox5.Top * ampl, PictureBox5.Width * ampl, PictureBox5.Height * ampl)
+            If PictureBox5.Image IsNot Nothing Then
+                g.DrawImage(Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & "\109masks\" & PictureBox5.Tag), 0, 0, b.Width, b.Height)
+                b.MakeTransparent(Color.White)
+            End If
+            e.Graphics.DrawImage(b, Int(milim / panscan * Panel5.Left), Int(milim / panscan * Panel5.Top), Int(milim / panscan * Panel5.Width), Int(milim / panscan * Panel5.Height))
+
+        End If
+        '---------------------------------------------------------------------------
+        If PictureBox6.BackgroundImage IsNot Nothing Then
+
+
+            b = New Bitmap(Panel6.Width * ampl, Panel6.Height * ampl)
+            g = Graphics.FromImage(b)
+
+            g.DrawImage(PictureBox6.BackgroundImage, PictureBox6.Left * ampl, PictureBox6.Top * ampl, PictureBox6.Width * ampl, PictureBox6.Height * ampl)
+            If PictureBox6.Image IsNot Nothing Then
+                g.DrawImage(Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & "\109masks\" & PictureBox6.Tag), 0, 0, b.Width, b.Height)
+                b.MakeTransparent(Color.White)
+            End If
+            e.Graphics.DrawImage(b, Int(milim / panscan * Panel6.Left), Int(milim / panscan * Panel6.Top), Int(milim / panscan * Panel6.Width), Int(milim / panscan * Panel6.Height))
+
+        End If
+        '---------------------------------------------------------------------------
+        If PictureBox7.BackgroundImage IsNot Nothing Then
+
+
+            b = New Bitmap(Panel7.Width * ampl, Panel7.Height * ampl)
+            g = Graphics.FromImage(b)
+
+            g.DrawImage(PictureBox7.BackgroundImage, PictureBox7.Left * ampl, PictureBox7.Top * ampl, PictureBox7.Width * ampl, PictureBox7.Height * ampl)
+            If PictureBox7.Image IsNot Nothing Then
+                g.DrawImage(Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & "\109masks\" & PictureBox7.Tag), 0, 0, b.Width, b.Height)
+                b.MakeTransparent(Color.White)
+            End If
+            e.Graphics.DrawImage(b, Int(milim / panscan * Panel7.Left), Int(milim / panscan * Panel7.Top), Int(milim / panscan * Panel7.Width), Int(milim / panscan * Panel7.Height))
+
+        End If
+        '---------------------------------------------------------------------------
+        If PictureBox8.BackgroundImage IsNot Nothing Then
+
+
+            b = New Bitmap(Panel8.Width * ampl, Panel8.Height * ampl)
+            g = Graphics.FromImage(b)
+
+            g.DrawImage(PictureBox8.BackgroundImage, PictureBox8.Left * ampl, PictureBox8.Top * ampl, PictureBox8.Width * ampl, PictureBox8.Height * ampl)
+            If PictureBox8.Image IsNot Nothing Then
+                g.DrawImage(Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & "\109masks\" & PictureBox8.Tag), 0, 0, b.Width, b.Height)
+                b.MakeTransparent(Color.White)
+            End If
+            e.Graphics.DrawImage(b, Int(milim / panscan * Panel8.Left), Int(milim / panscan * Panel8.Top), Int(milim / panscan * Panel8.Width), Int(milim / panscan * Panel8.Height))
+
+        End If
+
+
+        If PictureBox9.BackgroundImage IsNot Nothing Then
+
+
+            b = New Bitmap(Panel9.Width * ampl, Panel9.Height * ampl)
+            g = Graphics.FromImage(b)
+
+            g.DrawImage(PictureBox9.BackgroundImage, PictureBox9.Left * ampl, PictureBox9.Top * ampl, PictureBox9.Width * ampl, PictureBox9.Height * ampl)
+            If PictureBox9.Image IsNot Nothing Then
+                g.DrawImage(Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & "\109masks\" & PictureBox9.Tag), 0, 0, b.Width, b.Height)
+                b.MakeTransparent(Color.White)
+            End If
+            e.Graphics.DrawImage(b, Int(milim / panscan * Panel9.Left), Int(milim / panscan * Panel9.Top), Int(milim / panscan * Panel9.Width), Int(milim / panscan * Panel9.Height))
+
+        End If
+
+        If PictureBox10.BackgroundImage IsNot Nothing Then
+
+
+            b = New Bitmap(Panel10.Width * ampl, Panel10.Height * ampl)
+            g = Graphics.FromImage(b)
+
+            g.DrawImage(PictureBox10.BackgroundImage, PictureBox10.Left * ampl, PictureBox10.Top * ampl, PictureBox10.Width * ampl, PictureBox10.Height * ampl)
+            If PictureBox10.Image IsNot Nothing Then
+                g.DrawImage(Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & "\109masks\" & PictureBox10.Tag), 0, 0, b.Width, b.Height)
+                b.MakeTransparent(Color.White)
+            End If
+            e.Graphics.DrawImage(b, Int(milim / panscan * Panel10.Left), Int(milim / panscan * Panel10.Top), Int(milim / panscan * Panel10.Width), Int(milim / panscan * Panel10.Height))
+
+        End If
+
+
+        ' Captions are drawn last, so they lie above every photo. An empty box is skipped.
+        If TextBox1.Text <> "" Then
+            MyBrush = New SolidBrush(TextBox1.ForeColor)
+            ' sf is shared by all captions, so each caption sets Alignment again. TextAlign has
+            ' only these three values, so one of them always applies.
+            If TextBox1.TextAlign = HorizontalAlignment.Left Then sf.Alignment = System.Drawing.StringAlignment.Near
+            If TextBox1.TextAlign = HorizontalAlignment.Center Then sf.Alignment = System.Drawing.StringAlignment.Center
+            If TextBox1.TextAlign = HorizontalAlignment.Right Then sf.Alignment = System.Drawing.StringAlignment.Far
+            ' The size is in points, scaled by milim / panscan and truncated. With milim / panscan
+            ' = 2.5, a 12 pt font prints at 30 pt, and 10.5 pt gives Int(26.25) = 26 pt. A result
+            ' below 1 truncates to 0, which Font rejects, and the error jump ends the page.
+            MyFont = New Font(TextBox1.Font.FontFamily, Int(TextBox1.Font.SizeInPoints / panscan * milim), TextBox1.Font.Style, GraphicsUnit.Point)
+            ' The box's rectangle uses the same scale as the frames. DrawString wraps the text
+            ' inside it and clips what does not fit.
+            e.Graphics.DrawString(TextBox1.Text, MyFont, MyBrush, New RectangleF(Int(milim * (TextBox1.Left / panscan)), Int(milim * (TextBox1.Top / panscan)), Int(milim * (TextBox1.Width / panscan)), Int(milim * (TextBox1.Height / panscan))), sf)
+
+        End If
+        '-----------------------------------------------------------------------
+        If TextBox2.Text <> "" Then
+            ' Captions 2 to 10 repeat the steps of caption 1.
+            MyBrush = New SolidBrush(TextBox2.ForeColor)
+            If TextBox2.TextAlign = HorizontalAlignment.Left Then sf.Alignment = System.Drawing.StringAlignment.Near
+            If TextBox2.TextAlign = HorizontalAlignment.Center Then sf.Alignment = System.Drawing.StringAlignment.Center
+            If TextBox2.TextAlign = HorizontalAlignment.Right Then sf.Alignment = System.Drawing.StringAlignment.Far
+            MyFont = New Font(TextBox2.Font.FontFamily, Int(TextBox2.Font.SizeInPoints / panscan * milim), TextBox2.Font.Style, GraphicsUnit.Point)
+            e.Graphics.DrawString(TextBox2.Text, MyFont, MyBrush, New RectangleF(Int(milim * (TextBox2.Left / panscan)), Int(milim * (TextBox2.Top / panscan)), Int(milim * (TextBox2.Width / panscan)), Int(milim * (TextBox2.Height / panscan))), sf)
+
+        End If
+        '-----------------------------------------------------------------------
+        If TextBox3.Text <> "" Then
+            MyBrush = New SolidBrush(TextBox3.ForeColor)
+            If TextBox3.TextAlign = HorizontalAlignment.Left Then sf.Alignment = System.Drawing.StringAlignment.Near
+            If TextBox3.TextAlign = HorizontalAlignment.Center Then sf.Alignment = System.Drawing.StringAlignment.Center
+            If TextBox3.TextAlign = HorizontalAlignment.Right Then sf.Alignment = System.Drawing.StringAlignment.Far
+            MyFont = New Font(TextBox3.Font.FontFamily, Int(TextBox3.Font.SizeInPoints / panscan * milim), TextBox3.Font.Style, GraphicsUnit.Point)
+            e.Graphics.DrawString(TextBox3.Text, MyFont, MyBrush, New RectangleF(Int(milim * (TextBox3.Left / panscan)), Int(milim * (TextBox3.Top / panscan)), Int(milim * (TextBox3.Width / panscan)), Int(milim * (TextBox3.Height / panscan))), sf)
+
+        End If
+        '---------------------------------------------------------------------------
+        If TextBox4.Text <> "" Then
+            MyBrush = New SolidBrush(TextBox4.ForeColor)
+            If TextBox4.TextAlign = HorizontalAlignment.Left Then sf.Alignment = System.Drawing.StringAlignment.Near
+            If TextBox4.TextAlign = HorizontalAlignment.Center Then sf.Alignment = System.Drawing.StringAlignment.Center
+            If TextBox4.TextAlign = HorizontalAlignment.Right Then sf.Alignment = System.Drawing.StringAlignment.Far
+            MyFont = New Font(TextBox4.Font.FontFamily, Int(TextBox4.Font.SizeInPoints / panscan * milim), TextBox4.Font.Style, GraphicsUnit.Point)
+            e.Graphics.DrawString(TextBox4.Text, MyFont, MyBrush, New RectangleF(Int(milim * (TextBox4.Left / panscan)), Int(milim * (TextBox4.Top / panscan)), Int(milim * (TextBox4.Width / panscan)), Int(milim * (TextBox4.Height / panscan))), sf)
+
+        End If
+        '---------------------------------------------------------------------------
+        If TextBox5.Text <> "" Then
+            MyBrush = New SolidBrush(TextBox5.ForeColor)
+            If TextBox5.TextAlign = HorizontalAlignment.Left Then sf.Alignment = System.Drawing.StringAlignment.Near
+            If TextBox5.TextAlign = HorizontalAlignment.Center Then sf.Alignment = System.Drawing.StringAlignment.Center
+            If TextBox5.TextAlign = HorizontalAlignment.Right Then sf.Alignment = System.Drawing.StringAlignment.Far
+            MyFont = New Font(TextBox5.Font.FontFamily, Int(TextBox5.Font.SizeInPoints / panscan * milim), TextBox5.Font.Style, GraphicsUnit.Point)
+            e.Graphics.DrawString(TextBox5.Text, MyFont, MyBrush, New RectangleF(Int(milim * (TextBox5.Left / panscan)), Int(milim * (TextBox5.Top / panscan)), Int(milim * (TextBox5.Width / panscan)), Int(milim * (TextBox5.Height / panscan))), sf)
+
+        End If
+        '---------------------------------------------------------------------------
+        If TextBox6.Text <> "" Then
+            MyBrush = New SolidBrush(TextBox6.ForeColor)
+            If TextBox6.TextAlign = HorizontalAlignment.Left Then sf.Alignment = System.Drawing.StringAlignment.Near
+            If TextBox6.TextAlign = HorizontalAlignment.Center Then sf.Alignment = System.Drawing.StringAlignment.Center
+            If TextBox6.TextAlign = HorizontalAlignment.Right Then sf.Alignment = System.Drawing.StringAlignment.Far
+            MyFont = New Font(TextBox6.Font.FontFamily, Int(TextBox6.Font.SizeInPoints / panscan * milim), TextBox6.Font.Style, GraphicsUnit.Point)
+            e.Graphics.DrawString(TextBox6.Text, MyFont, MyBrush, New RectangleF(Int(milim * (TextBox6.Left / panscan)), Int(milim * (TextBox6.Top / panscan)), Int(milim * (TextBox6.Width / panscan)), Int(milim * (TextBox6.Height / panscan))), sf)
+
+        End If
+        '-----------------------------------------------------------------------
+        If TextBox7.Text <> "" Then
+            MyBrush = New SolidBrush(TextBox7.ForeColor)
+            If TextBox7.TextAlign = HorizontalAlignment.Left Then sf.Alignment = System.Drawing.StringAlignment.Near
+            If TextBox7.TextAlign = HorizontalAlignment.Center Then sf.Alignment = System.Drawing.StringAlignment.Center
+            If TextBox7.TextAlign = HorizontalAlignment.Right Then sf.Alignment = System.Drawing.StringAlignment.Far
+            MyFont = New Font(TextBox7.Font.FontFamily, Int(TextBox7.Font.SizeInPoints / panscan * milim), TextBox7.Font.Style, GraphicsUnit.Point)
+            e.Graphics.DrawString(TextBox7.Text, MyFont, MyBrush, New RectangleF(Int(milim * (TextBox7.Left / panscan)), Int(milim * (TextBox7.Top / panscan)), Int(milim * (TextBox7.Width / panscan)), Int(milim * (TextBox7.Height / panscan))), sf)
+
+        End If
+        '-----------------------------------------------------------------------
+        If TextBox8.Text <> "" Then
+            MyBrush = New SolidBrush(TextBox8.ForeColor)
+            If TextBox8.TextAlign = HorizontalAlignment.Left Then sf.Alignment = System.Drawing.StringAlignment.Near
+            If TextBox8.TextAlign = HorizontalAlignment.Center Then sf.Alignment = System.Drawing.StringAlignment.Center
+            If TextBox8.TextAlign = HorizontalAlignment.Right Then sf.Alignment = System.Drawing.StringAlignment.Far
+            MyFont = New Font(TextBox8.Font.FontFamily, Int(TextBox8.Font.SizeInPoints / panscan * milim), TextBox8.Font.Style, GraphicsUnit.Point)
+            e.Graphics.DrawString(TextBox8.Text, MyFont, MyBrush, New RectangleF(Int(milim * (TextBox8.Left / panscan)), Int(milim * (TextBox8.Top / panscan)), Int(milim * (TextBox8.Width / panscan)), Int(milim * (TextBox8.Height / panscan))), sf)
+
+        End If
+        '---------------------------------------------------------------------------
+        If TextBox9.Text <> "" Then
+            MyBrush = New SolidBrush(TextBox9.ForeColor)
+            If TextBox9.TextAlign = HorizontalAlignment.Left Then sf.Alignment = System.Drawing.StringAlignment.Near
+            If TextBox9.TextAlign = HorizontalAlignment.Center Then sf.Alignment = System.Drawing.StringAlignment.Center
+            If TextBox9.TextAlign = HorizontalAlignment.Right Then sf.Alignment = System.Drawing.StringAlignment.Far
+            MyFont = New Font(TextBox9.Font.FontFamily, Int(TextBox9.Font.SizeInPoints / panscan * milim), TextBox9.Font.Style, GraphicsUnit.Point)
+            e.Graphics.DrawString(TextBox9.Text, MyFont, MyBrush, New RectangleF(Int(milim * (TextBox9.Left / panscan)), Int(milim * (TextBox9.Top / panscan)), Int(milim * (TextBox9.Width / panscan)), Int(milim * (TextBox9.Height / panscan))), sf)
+
+        End If
+        '---------------------------------------------------------------------------
+        If TextBox10.Text <> "" Then
+            MyBrush = New SolidBrush(TextBox10.ForeColor)
+            If TextBox10.TextAlign = HorizontalAlignment.Left Then sf.Alignment = System.Drawing.StringAlignment.Near
+            If TextBox10.TextAlign = HorizontalAlignment.Center Then sf.Alignment = System.Drawing.StringAlignment.Center
+            If TextBox10.TextAlign = HorizontalAlignment.Right Then sf.Alignment = System.Drawing.StringAlignment.Far
+            MyFont = New Font(TextBox10.Font.FontFamily, Int(TextBox10.Font.SizeInPoints / panscan * milim), TextBox10.Font.Style, GraphicsUnit.Point)
+            e.Graphics.DrawString(TextBox10.Text, MyFont, MyBrush, New RectangleF(Int(milim * (TextBox10.Left / panscan)), Int(milim * (TextBox10.Top / panscan)), Int(milim * (TextBox10.Width / panscan)), Int(milim * (TextBox10.Height / panscan))), sf)
+
+        End If
+fine:
+    End Sub
+
+End Class

@@ -1,0 +1,314 @@
+Partial Public Class Album
+    Inherits System.Windows.Forms.Form
+
+    ''' <summary>
+    ''' Builds the full-resolution page: white base, then background, then masked photos, then
+    ''' captions. It writes the page as a PNG into MyPhotoCaptures on the desktop and reports the
+    ''' path or the failure.
+    ''' </summary>
+    Private Sub bSaveAs_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bSaveAs.Click
+
+        Dim newFont As Font
+        Dim newBrush As SolidBrush
+        Dim gr, gspecial As Graphics
+        Dim picname As String
+        Dim bm, bmValid As Bitmap
+        Dim scf As Integer
+
+        ' One StringFormat serves every caption; only its Alignment changes between them.
+        Dim sf As StringFormat = New StringFormat
+
+        ' scf is the oversampling factor for masked photos. Convert.ToInt32 rounds halves to even,
+        ' so 28/4 gives 7 and 28/8 (3.5) gives 4. Above a panscan of 56 it rounds to 0, and
+        ' creating a zero-sized panel bitmap then goes to the error handler. A zero panscan gives
+        ' infinity, which cannot convert to an integer.
+        scf = Convert.ToInt32(28 / panscan)
+
+        ' The output is the on-screen page scaled by panscan. A 600x400 page with panscan 4 gives
+        ' 2400x1600.
+        bm = New Bitmap(CInt(printPage.Width * panscan), CInt(printPage.Height * panscan), Imaging.PixelFormat.Format32bppArgb)
+        gr = Graphics.FromImage(bm)
+        ' A 32bpp ARGB bitmap starts fully transparent. Without this fill, any area no layer
+        ' covers would be transparent in the PNG.
+        gr.FillRectangle(Brushes.White, 0, 0, CSng(panscan * printPage.Width), CSng(panscan * printPage.Height))
+        ' Only failures from here on reach the message at the end. The scale, the bitmap and the
+        ' white fill above run before this handler is set.
+        On Error GoTo errorr
+        ' The test reads printPage but the drawing uses LabelBackIma.Image, so the two must be set
+        ' together.
+        If Not printPage.BackgroundImage Is Nothing Then
+            ' With no layout, the image is drawn at its own pixel size and is not scaled by
+            ' panscan.
+            If printPage.BackgroundImageLayout = ImageLayout.None Then gr.DrawImage(LabelBackIma.Image, 0, 0, LabelBackIma.Image.Width, LabelBackIma.Image.Height)
+            If printPage.BackgroundImageLayout = ImageLayout.Stretch Then gr.DrawImage(LabelBackIma.Image, 0, 0, CSng(panscan * printPage.Width), CSng(panscan * printPage.Height))
+            If printPage.BackgroundImageLayout = ImageLayout.Tile Then
+                Dim TileWidth, TileHeight As Integer
+                Dim TileBitmap As Bitmap
+                Dim TileGraphic As Graphics
+                Dim TileBrush As Brush
+                ' This works out to image width times panscan squared over milim. For example,
+                ' width 300, panscan 4 and milim 8 give 300 / 2 * 4 = 600. A result of 0 makes the
+                ' tile bitmap fail and jumps to the error handler.
+                TileWidth = CInt((LabelBackIma.Image.Width / (milim / panscan)) * panscan)
+                TileHeight = CInt((LabelBackIma.Image.Height / (milim / panscan)) * panscan)
+                TileBitmap = New Bitmap(TileWidth, TileHeight)
+                TileGraphic = Graphics.FromImage(TileBitmap)
+                TileGraphic.DrawImage(LabelBackIma.Image, 0, 0, TileWidth, TileHeight)
+                ' The brush repeats the tile from the bitmap origin, so tiles line up with the
+                ' top-left corner.
+                TileBrush = New TextureBrush(TileBitmap)
+                gr.FillRectangle(TileBrush, 0, 0, CSng(panscan * printPage.Width), CSng(panscan * printPage.Height))
+            End If
+            If printPage.BackgroundImageLayout = ImageLayout.Center Then
+                Dim imwid, imhei As Integer
+                imwid = LabelBackIma.Image.Width
+                imhei = LabelBackIma.Image.Height
+                ' When the image is larger than the page the offset goes negative, cropping
+                ' equally on both sides. A 3000-wide image on a 2400-wide page starts at x = -300.
+                gr.DrawImage(LabelBackIma.Image, Int(((panscan * printPage.Width) - imwid) / 2), Int(((panscan * printPage.Height) - imhei) / 2), imwid, imhei)
+            End If
+            If printPage.BackgroundImageLayout = ImageLayout.Zoom Then
+                Dim prvw, prvh, ratio As Decimal
+                Dim displ, top As Integer
+                prvw = printPage.Width * panscan
+                prvh = printPage.Height * panscan
+                ' This is the width-to-height ratio, for example 1600x1200 gives 1.3333.
+                ratio = CDec(LabelBackIma.Image.Width / LabelBackIma.Image.Height)
+                ' displ and top are both computed, but only the one the branch below uses matters;
+                ' the other can be negative.
+                displ = CInt((prvw - (prvh * ratio)) / 2)
+                top = CInt((prvh - (prvw / ratio)) / 2)
+                ' An image wider in ratio than the page fills the width and is centred vertically.
+                ' On a 2400x1600 page, a ratio of 2 gives height 1200 and top 200.
+                If ratio > prvw / prvh Then
+                    gr.DrawImage(LabelBackIma.Image, 0, top, CSng(prvw), CSng(Int(prvw / ratio)))
+                Else
+                    gr.DrawImage(LabelBackIma.Image, displ, 0, CSng(Int(prvh * ratio)), CSng(prvh))
+                End If
+            End If
+        End If
+        ' Each photo is composited off-page first: its panel is rendered at scf times size, the
+        ' photo goes at its offset inside the panel, and the mask is stretched over the whole
+        ' panel. Panels 2 to 10 below repeat this, and later panels cover earlier ones where they
+        ' overlap.
+        If Not PictureBox1.BackgroundImage Is Nothing Then
+            bmValid = New Bitmap(Panel1.Width * scf, Panel1.Height * scf)
+            gspecial = Graphics.FromImage(bmValid)
+            gspecial.DrawImage(PictureBox1.BackgroundImage, PictureBox1.Left * scf, PictureBox1.Top * scf, PictureBox1.Width * scf, PictureBox1.Height * scf)
+            If Not PictureBox1.Image Is Nothing Then
+                ' The mask file name comes from the picture box Tag and is read from the 109masks
+                ' folder under Temp. The file must exist there, or the error message is shown.
+                gspecial.DrawImage(Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & ("\109masks\") & PictureBox1.Tag), 0, 0, bmValid.Width, bmValid.Height)
+                ' Any pure white pixel turns transparent, whether it came from the mask or from
+                ' the photo itself, so the background shows through there.
+                bmValid.MakeTransparent(Color.White)
+            End If
+            ' The panel-sized bitmap built at scf is resampled to panscan size here. For example,
+            ' a panel 100 wide with scf 7 and panscan 4 goes from 700 to 400 pixels.
+            gr.DrawImage(bmValid, Int(panscan * Panel1.Left), Int(panscan * Panel1.Top), Int(panscan * Panel1.Width), Int(panscan * Panel1.Height))
+        End If
+        If Not PictureBox2.BackgroundImage Is Nothing Then
+            bmValid = New Bitmap(Panel2.Width * scf, Panel2.Height * scf)
+            gspecial = Graphics.FromImage(bmValid)
+            gspecial.DrawImage(PictureBox2.BackgroundImage, PictureBox2.Left * scf, PictureBox2.Top * scf, PictureBox2.Width * scf, PictureBox2.Height * scf)
+            If Not PictureBox2.Image Is Nothing Then
+                gspecial.DrawImage(Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & ("\109masks\") & PictureBox2.Tag), 0, 0, bmValid.Width, bmValid.Height)
+                bmValid.MakeTransparent(Color.White)
+            End If
+            gr.DrawImage(bmValid, Int(panscan * Panel2.Left), Int(panscan * Panel2.Top), Int(panscan * Panel2.Width), Int(panscan * Panel2.Height))
+        End If
+        If Not PictureBox3.BackgroundImage Is Nothing Then
+            bmValid = New Bitmap(Panel3.Width * scf, Panel3.Height * scf)
+            gspecial = Graphics.FromImage(bmValid)
+            gspecial.DrawImage(PictureBox3.BackgroundImage, PictureBox3.Left * scf, PictureBox3.Top * scf, PictureBox3.Width * scf, PictureBox3.Height * scf)
+            If Not PictureBox3.Image Is Nothing Then
+                gspecial.DrawImage(Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & ("\109masks\") & PictureBox3.Tag), 0, 0, bmValid.Width, bmValid.Height)
+                bmValid.MakeTransparent(Color.White)
+            End If
+            gr.DrawImage(bmValid, Int(panscan * Panel3.Left), Int(panscan * Panel3.Top), Int(panscan * Panel3.Width), Int(panscan * Panel3.Height))
+        End If
+        If Not PictureBox4.BackgroundImage Is Nothing Then
+            bmValid = New Bitmap(Panel4.Width * scf, Panel4.Height * scf)
+            gspecial = Graphics.FromImage(bmValid)
+            gspecial.DrawImage(PictureBox4.BackgroundImage, PictureBox4.Left * scf, PictureBox4.Top * scf, PictureBox4.Width * scf, PictureBox4.Height * scf)
+            If Not PictureBox4.Image Is Nothing Then
+                gspecial.DrawImage(Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & ("\109masks\") & PictureBox4.Tag), 0, 0, bmValid.Width, bmValid.Height)
+                bmValid.MakeTransparent(Color.White)
+            End If
+            gr.DrawImage(bmValid, Int(panscan * Panel4.Left), Int(panscan * Panel4.Top), Int(panscan * Panel4.Width), Int(panscan * Panel4.Height))
+        End If
+        If Not PictureBox5.BackgroundImage Is Nothing Then
+            bmValid = New Bitmap(Panel5.Width * scf, Panel5.Height * scf)
+            gspecial = Graphics.FromImage(bmValid)
+            gspecial.DrawImage(PictureBox5.BackgroundImage, PictureBox5.Left * scf, PictureBox5.Top * scf, PictureBox5.Width * scf, PictureBox5.Height * scf)
+            If Not PictureBox5.Image Is Nothing Then
+                gspecial.DrawImage(Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & ("\109masks\") & PictureBox5.Tag), 0, 0, bmValid.Width, bmValid.Height)
+                bmValid.MakeTransparent(Color.White)
+            End If
+            gr.DrawImage(bmValid, Int(panscan * Panel5.Left), Int(panscan * Panel5.Top), Int(panscan * Panel5.Width), Int(panscan * Panel5.Height))
+        End If
+        If Not PictureBox6.BackgroundImage Is Nothing Then
+            bmValid = New Bitmap(Panel6.Width * scf, Panel6.Height * scf)
+            gspecial = Graphics.FromImage(bmValid)
+            gspecial.DrawImage(PictureBox6.BackgroundImage, PictureBox6.Left * scf, PictureBox6.Top * scf, PictureBox6.Width * scf, PictureBox6.Height * scf)
+            If Not PictureBox6.Image Is Nothing Then
+                gspecial.DrawImage(Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & ("\109masks\") & PictureBox6.Tag), 0, 0, bmValid.Width, bmValid.Height)
+                bmValid.MakeTransparent(Color.White)
+            End If
+            gr.DrawImage(bmValid, Int(panscan * Panel6.Left), Int(panscan * Panel6.Top), Int(panscan * Panel6.Width), Int(panscan * Panel6.Height))
+        End If
+        If Not PictureBox7.BackgroundImage Is Nothing Then
+            bmValid = New Bitmap(Panel7.Width * scf, Panel7.Height * scf)
+            gspecial = Graphics.FromImage(bmValid)
+            gspecial.DrawImage(PictureBox7.BackgroundImage, PictureBox7.Left * scf, PictureBox7.Top * scf, PictureBox7.Width * scf, PictureBox7.Height * scf)
+            If Not PictureBox7.Image Is Nothing Then
+                gspecial.DrawImage(Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & ("\109masks\") & PictureBox7.Tag), 0, 0, bmValid.Width, bmValid.Height)
+                bmValid.MakeTransparent(Color.White)
+            End If
+            gr.DrawImage(bmValid, Int(panscan * Panel7.Left), Int(panscan * Panel7.Top), Int(panscan * Panel7.Width), Int(panscan * Panel7.Height))
+        End If
+
+        If Not PictureBox8.BackgroundImage Is Nothing Then
+            bmValid = New Bitmap(Panel8.Width * scf, Panel8.Height * scf)
+            gspecial = Graphics.FromImage(bmValid)
+            gspecial.DrawImage(PictureBox8.BackgroundImage, PictureBox8.Left * scf, PictureBox8.Top * scf, PictureBox8.Width * scf, PictureBox8.Height * scf)
+            If Not PictureBox8.Image Is Nothing Then
+                gspecial.DrawImage(Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & ("\109masks\") & PictureBox8.Tag), 0, 0, bmValid.Width, bmValid.Height)
+                bmValid.MakeTransparent(Color.White)
+            End If
+            gr.DrawImage(bmValid, Int(panscan * Panel8.Left), Int(panscan * Panel8.Top), Int(panscan * Panel8.Width), Int(panscan * Panel8.Height))
+        End If
+        If Not PictureBox9.BackgroundImage Is Nothing Then
+            bmValid = New Bitmap(Panel9.Width * scf, Panel9.Height * scf)
+            gspecial = Graphics.FromImage(bmValid)
+            gspecial.DrawImage(PictureBox9.BackgroundImage, PictureBox9.Left * scf, PictureBox9.Top * scf, PictureBox9.Width * scf, PictureBox9.Height * scf)
+            If Not PictureBox9.Image Is Nothing Then
+                gspecial.DrawImage(Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & ("\109masks\") & PictureBox9.Tag), 0, 0, bmValid.Width, bmValid.Height)
+                bmValid.MakeTransparent(Color.White)
+            End If
+            gr.DrawImage(bmValid, Int(panscan * Panel9.Left), Int(panscan * Panel9.Top), Int(panscan * Panel9.Width), Int(panscan * Panel9.Height))
+        End If
+        If Not PictureBox10.BackgroundImage Is Nothing Then
+            bmValid = New Bitmap(Panel10.Width * scf, Panel10.Height * scf)
+            gspecial = Graphics.FromImage(bmValid)
+            gspecial.DrawImage(PictureBox10.BackgroundImage, PictureBox10.Left * scf, PictureBox10.Top * scf, PictureBox10.Width * scf, PictureBox10.Height * scf)
+            If Not PictureBox10.Image Is Nothing Then
+                gspecial.DrawImage(Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & ("\109masks\") & PictureBox10.Tag), 0, 0, bmValid.Width, bmValid.Height)
+                bmValid.MakeTransparent(Color.White)
+            End If
+            gr.DrawImage(bmValid, Int(panscan * Panel10.Left), Int(panscan * Panel10.Top), Int(panscan * Panel10.Width), Int(panscan * Panel10.Height))
+        End If
+        ' Captions are drawn after all photos, so text always lies above them. Blank captions are
+        ' skipped, and boxes 2 to 10 repeat this block.
+        If TextBox1.Text <> "" Then
+            newBrush = New SolidBrush(TextBox1.ForeColor)
+            ' sf is shared by all captions. HorizontalAlignment has only these three values, so
+            ' each caption sets its own alignment before drawing.
+            If TextBox1.TextAlign = HorizontalAlignment.Left Then sf.Alignment = StringAlignment.Near
+            If TextBox1.TextAlign = HorizontalAlignment.Center Then sf.Alignment = StringAlignment.Center
+            If TextBox1.TextAlign = HorizontalAlignment.Right Then sf.Alignment = StringAlignment.Far
+            ' Int truncates the scaled size, so 8.25 pt at panscan 3 gives 24, not 24.75. A
+            ' product below 1 gives size 0, and the Font constructor then fails into the error
+            ' handler.
+            newFont = New Font(TextBox1.Font.FontFamily, Int(TextBox1.Font.SizeInPoints * Convert.ToSingle(panscan)), TextBox1.Font.Style, GraphicsUnit.Point)
+            ' The text is laid out inside the caption box scaled by panscan and wraps within that
+            ' width.
+            gr.DrawString(TextBox1.Text, newFont, newBrush, New RectangleF(Int(TextBox1.Left * panscan), Int(TextBox1.Top * panscan), Int(TextBox1.Width * panscan), Int(TextBox1.Height * panscan)), sf)
+        End If
+        If TextBox2.Text <> "" Then
+            newBrush = New SolidBrush(TextBox2.ForeColor)
+            If TextBox2.TextAlign = HorizontalAlignment.Left Then sf.Alignment = StringAlignment.Near
+            If TextBox2.TextAlign = HorizontalAlignment.Center Then sf.Alignment = StringAlignment.Center
+            If TextBox2.TextAlign = HorizontalAlignment.Right Then sf.Alignment = StringAlignment.Far
+            newFont = New Font(TextBox2.Font.FontFamily, Int(TextBox2.Font.SizeInPoints * Convert.ToSingle(panscan)), TextBox2.Font.Style, GraphicsUnit.Point)
+            gr.DrawString(TextBox2.Text, newFont, newBrush, New RectangleF(Int(TextBox2.Left * panscan), Int(TextBox2.Top * panscan), Int(TextBox2.Width * panscan), Int(TextBox2.Height * panscan)), sf)
+        End If
+        If TextBox3.Text <> "" Then
+            newBrush = New SolidBrush(TextBox3.ForeColor)
+            If TextBox3.TextAlign = HorizontalAlignment.Left Then sf.Alignment = StringAlignment.Near
+            If TextBox3.TextAlign = HorizontalAlignment.Center Then sf.Alignment = StringAlignment.Center
+            If TextBox3.TextAlign = HorizontalAlignment.Right Then sf.Alignment = StringAlignment.Far
+            newFont = New Font(TextBox3.Font.FontFamily, Int(TextBox3.Font.SizeInPoints * Convert.ToSingle(panscan)), TextBox3.Font.Style, GraphicsUnit.Point)
+            gr.DrawString(TextBox3.Text, newFont, newBrush, New RectangleF(Int(TextBox3.Left * panscan), Int(TextBox3.Top * panscan), Int(TextBox3.Width * panscan), Int(TextBox3.Height * panscan)), sf)
+        End If
+        If TextBox4.Text <> "" Then
+            newBrush = New SolidBrush(TextBox4.ForeColor)
+            If TextBox4.TextAlign = HorizontalAlignment.Left Then sf.Alignment = StringAlignment.Near
+            If TextBox4.TextAlign = HorizontalAlignment.Center Then sf.Alignment = StringAlignment.Center
+            If TextBox4.TextAlign = HorizontalAlignment.Right Then sf.Alignment = StringAlignment.Far
+            newFont = New Font(TextBox4.Font.FontFamily, Int(TextBox4.Font.SizeInPoints * Convert.ToSingle(panscan)), TextBox4.Font.Style, GraphicsUnit.Point)
+            gr.DrawString(TextBox4.Text, newFont, newBrush, New RectangleF(Int(TextBox4.Left * panscan), Int(TextBox4.Top * panscan), Int(TextBox4.Width * panscan), Int(TextBox4.Height * panscan)), sf)
+        End If
+        If TextBox5.Text <> "" Then
+            newBrush = New SolidBrush(TextBox5.ForeColor)
+            If TextBox5.TextAlign = HorizontalAlignment.Left Then sf.Alignment = StringAlignment.Near
+            If TextBox5.TextAlign = HorizontalAlignment.Center Then sf.Alignment = StringAlignment.Center
+            If TextBox5.TextAlign = HorizontalAlignment.Right Then sf.Alignment = StringAlignment.Far
+            newFont = New Font(TextBox5.Font.FontFamily, Int(TextBox5.Font.SizeInPoints * Convert.ToSingle(panscan)), TextBox5.Font.Style, GraphicsUnit.Point)
+            gr.DrawString(TextBox5.Text, newFont, newBrush, New RectangleF(Int(TextBox5.Left * panscan), Int(TextBox5.Top * panscan), Int(TextBox5.Width * panscan), Int(TextBox5.Height * panscan)), sf)
+        End If
+        If TextBox6.Text <> "" Then
+            newBrush = New SolidBrush(TextBox6.ForeColor)
+            If TextBox6.TextAlign = HorizontalAlignment.Left Then sf.Alignment = StringAlignment.Near
+            If TextBox6.TextAlign = HorizontalAlignment.Center Then sf.Alignment = StringAlignment.Center
+            If TextBox6.TextAlign = HorizontalAlignment.Right Then sf.Alignment = StringAlignment.Far
+            newFont = New Font(TextBox6.Font.FontFamily, Int(TextBox6.Font.SizeInPoints * Convert.ToSingle(panscan)), TextBox6.Font.Style, GraphicsUnit.Point)
+            gr.DrawString(TextBox6.Text, newFont, newBrush, New RectangleF(Int(TextBox6.Left * panscan), Int(TextBox6.Top * panscan), Int(TextBox6.Width * panscan), Int(TextBox6.Height * panscan)), sf)
+        End If
+        If TextBox7.Text <> "" Then
+            newBrush = New SolidBrush(TextBox7.ForeColor)
+            If TextBox7.TextAlign = HorizontalAlignment.Left Then sf.Alignment = StringAlignment.Near
+            If TextBox7.TextAlign = HorizontalAlignment.Center Then sf.Alignment = StringAlignment.Center
+            If TextBox7.TextAlign = HorizontalAlignment.Right Then sf.Alignment = StringAlignment.Far
+            newFont = New Font(TextBox7.Font.FontFamily, Int(TextBox7.Font.SizeInPoints * Convert.ToSingle(panscan)), TextBox7.Font.Style, GraphicsUnit.Point)
+            gr.DrawString(TextBox7.Text, newFont, newBrush, New RectangleF(Int(TextBox7.Left * panscan), Int(TextBox7.Top * panscan), Int(TextBox7.Width * panscan), Int(TextBox7.Height * panscan)), sf)
+        End If
+        If TextBox8.Text <> "" Then
+            newBrush = New SolidBrush(TextBox8.ForeColor)
+            If TextBox8.TextAlign = HorizontalAlignment.Left Then sf.Alignment = StringAlignment.Near
+            If TextBox8.TextAlign = HorizontalAlignment.Center Then sf.Alignment = StringAlignment.Center
+            If TextBox8.TextAlign = HorizontalAlignment.Right Then sf.Alignment = StringAlignment.Far
+            newFont = New Font(TextBox8.Font.FontFamily, Int(TextBox8.Font.SizeInPoints * Convert.ToSingle(panscan)), TextBox8.Font.Style, GraphicsUnit.Point)
+            gr.DrawString(TextBox8.Text, newFont, newBrush, New RectangleF(Int(TextBox8.Left * panscan), Int(TextBox8.Top * panscan), Int(TextBox8.Width * panscan), Int(TextBox8.Height * panscan)), sf)
+        End If
+
+        If TextBox9.Text <> "" Then
+            newBrush = New SolidBrush(TextBox9.ForeColor)
+            If TextBox9.TextAlign = HorizontalAlignment.Left Then sf.Alignment = StringAlignment.Near
+            If TextBox9.TextAlign = HorizontalAlignment.Center Then sf.Alignment = StringAlignment.Center
+            If TextBox9.TextAlign = HorizontalAlignment.Right Then sf.Alignment = StringAlignment.Far
+            newFont = New Font(TextBox9.Font.FontFamily, Int(TextBox9.Font.SizeInPoints * Convert.ToSingle(panscan)), TextBox9.Font.Style, GraphicsUnit.Point)
+            gr.DrawString(TextBox9.Text, newFont, newBrush, New RectangleF(Int(TextBox9.Left * panscan), Int(TextBox9.Top * panscan), Int(TextBox9.Width * panscan), Int(TextBox9.Height * panscan)), sf)
+        End If
+
+        If TextBox10.Text <> "" Then
+            newBrush = New SolidBrush(TextBox10.ForeColor)
+            If TextBox10.TextAlign = HorizontalAlignment.Left Then sf.Alignment = StringAlignment.Near
+            If TextBox10.TextAlign = HorizontalAlignment.Center Then sf.Alignment = StringAlignment.Center
+            If TextBox10.TextAlign = HorizontalAlignment.Right Then sf.Alignment = StringAlignment.Far
+            newFont = New Font(TextBox10.Font.FontFamily, Int(TextBox10.Font.SizeInPoints * Convert.ToSingle(panscan)), TextBox10.Font.Style, GraphicsUnit.Point)
+            gr.DrawString(TextBox10.Text, newFont, newBrush, New RectangleF(Int(TextBox10.Left * panscan), Int(TextBox10.Top * panscan), Int(TextBox10.Width * panscan), Int(TextBox10.Height * panscan)), sf)
+        End If
+
+        gr.SmoothingMode = Drawing2D.SmoothingMode.HighQuality
+        ' The folder is created on first use so that Save below has a target directory.
+        If Not My.Computer.FileSystem.DirectoryExists(My.Computer.FileSystem.SpecialDirectories.Desktop & "\MyPhotoCaptures") Then
+            My.Computer.FileSystem.CreateDirectory(My.Computer.FileSystem.SpecialDirectories.Desktop & "\MyPhotoCaptures")
+        End If
+        ' The name is year, month, day, hour, minute and second run together with no separators.
+        ' Two saves within the same second produce the same name.
+        picname = "\MyPhotoCaptures\" & Date.Today.Year & Date.Today.Month.ToString("00") & Date.Today.Day.ToString("00") & Date.Now.Hour.ToString("00") & Date.Now.Minute.ToString("00") & Date.Now.Second.ToString("00") & ".png"
+        bm.Save(My.Computer.FileSystem.SpecialDirectories.Desktop & picname, System.Drawing.Imaging.ImageFormat.Png)
+        MsgBox("Successfuly saved to: ...\Desktop" & picname)
+
+        ' This keeps the success path from falling through into the error message.
+        Exit Sub
+errorr:
+        ' Every failure after the handler was set ends here with the same message, and the error
+        ' detail is not shown.
+        MsgBox("Sorry! For some unknown error it was not possible to save the image...")
+
+
+    End Sub
+
+End Class

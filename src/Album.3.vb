@@ -1,0 +1,234 @@
+Imports System.Drawing.Drawing2D
+Imports System.Drawing.Text
+
+Partial Public Class Album
+    Inherits System.Windows.Forms.Form
+
+#Region " Private Function "
+
+
+    ''' <summary>
+    ''' Returns False at the first malformed page, textbox or image line. A missing file, or a file
+    ''' with no such lines, leaves the result True.
+    ''' </summary>
+    Private Function chc_Validity(ByVal x As String) As Boolean
+        chc_Validity = True
+        If My.Computer.FileSystem.FileExists(x) Then
+            Dim hd_txt As String = My.Computer.FileSystem.ReadAllText(x)
+            ' Lines are split on vbNewLine, and each key is compared after its first character is
+            ' dropped.
+            Dim xarr As System.Array = hd_txt.Split(vbNewLine)
+            Dim s_arr As System.Array
+            For Each ch As String In xarr
+                ' Lines of six characters or fewer are skipped here and in draw_thumb, so both
+                ' walk the same set of lines.
+                If ch.Length > 6 Then
+                    Dim line As System.Array = ch.Split("=")
+                    If line.GetValue(0).ToString.ToLower.Substring(1) = "page" Then
+                        s_arr = line.GetValue(1).split(",")
+                        If s_arr.Length > 1 Then
+                            ' Field 0 picks one of seven preview shapes, 0 to 6, in draw_thumb.
+                            ' Field 1 must be from 3 to 8.
+                            If no1(s_arr.GetValue(0)) < 0 Or no1(s_arr.GetValue(0)) > 6 Then chc_Validity = False : Exit Function
+                            If no1(s_arr.GetValue(1)) < 3 Or no1(s_arr.GetValue(1)) > 8 Then chc_Validity = False : Exit Function
+                        Else
+                            chc_Validity = False : Exit Function
+                        End If
+                    End If
+                    If line.GetValue(0).ToString.ToLower.Substring(1) = "textbox" Then
+                        s_arr = line.GetValue(1).split(",")
+                        ' A textbox line needs exactly ten fields. Field 4 must have at least two
+                        ' characters, fields 6 and 7 are limited to 0-3 and 0-2, and fields 5 to 9
+                        ' are compared with spaces removed.
+                        If s_arr.Length = 10 Then
+                            If no(s_arr.GetValue(0)) < 0 Then chc_Validity = False : Exit Function
+                            If no(s_arr.GetValue(1)) < 0 Then chc_Validity = False : Exit Function
+                            If no(s_arr.GetValue(2)) < 0 Then chc_Validity = False : Exit Function
+                            If no(s_arr.GetValue(3)) < 0 Then chc_Validity = False : Exit Function
+                            If s_arr.GetValue(4).length < 2 Then chc_Validity = False : Exit Function
+                            If s_arr.GetValue(5).replace(" ", "") < 0 Then chc_Validity = False : Exit Function
+                            If s_arr.GetValue(6).replace(" ", "") < 0 Or s_arr.GetValue(6).replace(" ", "") > 3 Then chc_Validity = False : Exit Function
+                            If s_arr.GetValue(7).replace(" ", "") < 0 Or s_arr.GetValue(7).replace(" ", "") > 2 Then chc_Validity = False : Exit Function
+                            If s_arr.GetValue(8).replace(" ", "") < 0 Then chc_Validity = False : Exit Function
+                            If s_arr.GetValue(9).replace(" ", "") < 0 Then chc_Validity = False : Exit Function
+                        Else
+                            chc_Validity = False : Exit Function
+                        End If
+                    End If
+                    If line.GetValue(0).ToString.ToLower.Substring(1) = "image" Then
+                        s_arr = line.GetValue(1).split(",")
+                        ' An image line needs exactly five fields: four box values, then a mask
+                        ' number.
+                        If s_arr.Length = 5 Then
+                            If no(s_arr.GetValue(0)) < 0 Then chc_Validity = False : Exit Function
+                            If no(s_arr.GetValue(1)) < 0 Then chc_Validity = False : Exit Function
+                            If no(s_arr.GetValue(2)) < 0 Then chc_Validity = False : Exit Function
+                            If no(s_arr.GetValue(3)) < 0 Then chc_Validity = False : Exit Function
+                            If s_arr.GetValue(4).replace(" ", "") < 0 Then chc_Validity = False : Exit Function
+                        Else
+                            chc_Validity = False : Exit Function
+                        End If
+                    End If
+                End If
+            Next
+        End If
+    End Function
+    ''' <summary>
+    ''' Adds one preview of the template at path x to listPanel, below the previous preview.
+    ''' </summary>
+    Private Sub draw_thumb(ByVal x As String)
+        Dim tempDub As Integer
+        tempDub = 0
+        ' Invalid or missing templates add nothing, and x_pic_height stays the same.
+        If My.Computer.FileSystem.FileExists(x) AndAlso chc_Validity(x) Then tempDub = 1
+        If tempDub = 1 Then
+            Dim temp As String = My.Computer.FileSystem.ReadAllText(x)
+            Dim x_arr As System.Array = temp.Split(vbNewLine)
+            Dim s_arr As System.Array
+            Dim G As Graphics
+            Dim G2 As Graphics
+            Dim fnt As New Font("Tahoma", 9, FontStyle.Regular, GraphicsUnit.Point)
+            Dim fmt As New StringFormat()
+            Dim pCode As String = "A4"
+            Dim temp_clr As Integer = 0
+            Dim clrs(15) As Brush
+            clrs(0) = Brushes.Violet
+            clrs(1) = Brushes.DarkViolet
+            clrs(2) = Brushes.Indigo
+            clrs(3) = Brushes.Navy
+            clrs(4) = Brushes.Blue
+            clrs(5) = Brushes.DodgerBlue
+            clrs(6) = Brushes.LightSeaGreen
+            clrs(7) = Brushes.SeaGreen
+            clrs(8) = Brushes.ForestGreen
+            clrs(9) = Brushes.OliveDrab
+            clrs(10) = Brushes.YellowGreen
+            clrs(11) = Brushes.Goldenrod
+            clrs(12) = Brushes.Orange
+            clrs(13) = Brushes.Chocolate
+            clrs(14) = Brushes.Tomato
+            clrs(15) = Brushes.Red
+            ' The index wraps at 12, so boxes take the first twelve colours in turn; the 13th box
+            ' is Violet again.
+            Dim bx_clr As System.Array = clrs
+            fmt.Alignment = StringAlignment.Near
+
+            For Each ch As String In x_arr
+                If ch.Length > 6 Then
+                    Dim line As System.Array = ch.Split("=")
+#Region "Page"
+                    If line.GetValue(0).ToString.ToLower.Substring(1) = "page" Then
+                        s_arr = line.GetValue(1).split(",")
+                        ' Even codes are upright and odd codes are the same size turned sideways:
+                        ' 0/1 are 93x120, 2/3 are 91x128, 4/5 are 46x128 and 6 is 91x91.
+                        If no1(s_arr.GetValue(0)) = 0 Then
+                            pic = New Bitmap(93, 120)
+                            G = Graphics.FromImage(pic)
+                            G.FillRectangle(Brushes.White, New RectangleF(0, 0, 93, 120))
+                            pCode = "Letter"
+                        End If
+                        If no1(s_arr.GetValue(0)) = 1 Then
+                            pic = New Bitmap(120, 93)
+                            G = Graphics.FromImage(pic)
+                            G.FillRectangle(Brushes.White, New RectangleF(0, 0, 120, 93))
+                            pCode = "Letter"
+                        End If
+                        If no1(s_arr.GetValue(0)) = 2 Then
+                            pic = New Bitmap(91, 128)
+                            G = Graphics.FromImage(pic)
+                            G.FillRectangle(Brushes.White, New RectangleF(0, 0, 91, 128))
+                            pCode = "A4"
+                        End If
+                        If no1(s_arr.GetValue(0)) = 3 Then
+                            pic = New Bitmap(128, 91)
+                            G = Graphics.FromImage(pic)
+                            G.FillRectangle(Brushes.White, New RectangleF(0, 0, 128, 91))
+                            pCode = "A4"
+                        End If
+                        If no1(s_arr.GetValue(0)) = 4 Then
+                            pic = New Bitmap(46, 128)
+                            G = Graphics.FromImage(pic)
+                            G.FillRectangle(Brushes.White, New RectangleF(0, 0, 46, 128))
+                            pCode = "A5"
+                        End If
+                        If no1(s_arr.GetValue(0)) = 5 Then
+                            pic = New Bitmap(128, 46)
+                            G = Graphics.FromImage(pic)
+                            G.FillRectangle(Brushes.White, New RectangleF(0, 0, 128, 46))
+                            pCode = "A5"
+                        End If
+                        If no1(s_arr.GetValue(0)) = 6 Then
+                            pic = New Bitmap(91, 91)
+                            G = Graphics.FromImage(pic)
+                            G.FillRectangle(Brushes.White, New RectangleF(0, 0, 91, 91))
+                            pCode = "SQ"
+                        End If
+                        ' A transparent layer the size of the page that holds the optional page
+                        ' mask, named by field 3. A .png is used in preference to a .gif.
+                        thubk = New Drawing.Bitmap(pic.Width, pic.Height, Imaging.PixelFormat.Format32bppArgb)
+                        G2 = Graphics.FromImage(thubk)
+
+                        If s_arr.Length > 3 Then
+                            If My.Computer.FileSystem.FileExists(My.Computer.FileSystem.SpecialDirectories.Temp & "\109masks\" & no1(s_arr.GetValue(3)) & ".png") Then
+                                G2.DrawImage(Drawing.Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & "\109masks\" & no1(s_arr.GetValue(3)) & ".png"), New RectangleF(0, 0, pic.Width, pic.Height))
+                            ElseIf My.Computer.FileSystem.FileExists(My.Computer.FileSystem.SpecialDirectories.Temp & "\109masks\" & no1(s_arr.GetValue(3)) & ".gif") Then
+                                G2.DrawImage(Drawing.Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & "\109masks\" & no1(s_arr.GetValue(3)) & ".gif"), New RectangleF(0, 0, pic.Width, pic.Height))
+                            End If
+                        End If
+
+
+                    End If
+#End Region
+
+                    ' Image lines draw on pic and thubk from the most recent page line, so a page
+                    ' line must come first.
+                    If line.GetValue(0).ToString.ToLower.Substring(1) = "image" Then
+                        s_arr = line.GetValue(1).split(",")
+                        G = Graphics.FromImage(pic)
+                        G.SmoothingMode = SmoothingMode.HighQuality
+                        ' The page mask layer is drawn again for every box, so its opaque parts
+                        ' cover boxes drawn earlier. Its transparent parts leave them visible.
+                        G.DrawImage(thubk, 0, 0, pic.Width, pic.Height)
+                        G.FillRectangle(bx_clr.GetValue(temp_clr), New RectangleF(half_no(s_arr.GetValue(0)), half_no(s_arr.GetValue(1)), half_no(s_arr.GetValue(2)), half_no(s_arr.GetValue(3))))
+                        If no(s_arr.GetValue(4)) > 0 Then
+                            ' The box mask is drawn one pixel wider and taller than the box.
+                            If My.Computer.FileSystem.FileExists(My.Computer.FileSystem.SpecialDirectories.Temp & "\109masks\" & no1(s_arr.GetValue(4)) & ".png") Then
+                                G.DrawImage(Drawing.Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & "\109masks\" & no1(s_arr.GetValue(4)) & ".png"), New RectangleF(half_no(s_arr.GetValue(0)), half_no(s_arr.GetValue(1)), half_no(s_arr.GetValue(2)) + 1, half_no(s_arr.GetValue(3)) + 1))
+                            ElseIf My.Computer.FileSystem.FileExists(My.Computer.FileSystem.SpecialDirectories.Temp & "\109masks\" & no1(s_arr.GetValue(4)) & ".gif") Then
+                                G.DrawImage(Drawing.Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & "\109masks\" & no1(s_arr.GetValue(4)) & ".gif"), New RectangleF(half_no(s_arr.GetValue(0)), half_no(s_arr.GetValue(1)), half_no(s_arr.GetValue(2)) + 1, half_no(s_arr.GetValue(3)) + 1))
+                            End If
+                        End If
+                        ' The border and page label are drawn only inside image handling, after
+                        ' each box, so they stay on top. A page with no image lines gets neither.
+                        G.DrawRectangle(Pens.SlateGray, New Rectangle(0, 0, pic.Width - 1, pic.Height - 1))
+                        G.DrawString(pCode, fnt, Brushes.Maroon, New RectangleF(1, 1, pic.Width - 1, pic.Height - 1), fmt)
+                        temp_clr = temp_clr + 1
+                        If temp_clr >= 12 Then temp_clr = 0
+                    End If
+
+                End If
+            Next
+            Randomize()
+            ' Random value from 1 to 6, so each preview's left edge falls between 5 and 10 pixels.
+            Dim imr As Integer = Int((6 * Rnd()) + 1)
+            Dim thumb As PictureBox
+            thumb = New PictureBox
+            thumb.BackgroundImageLayout = ImageLayout.Stretch
+            thumb.Location = New Point(4 + imr, x_pic_height)
+            thumb.Name = "Thumb" & tempind
+            thumb.Size = New Size(pic.Width, pic.Height)
+            thumb.SizeMode = PictureBoxSizeMode.StretchImage
+            thumb.BackgroundImage = pic
+            ' The template path is kept on the control for the double-click and hover handlers.
+            thumb.Tag = x
+            AddHandler thumb.DoubleClick, AddressOf Thumb_doubleclick
+            AddHandler thumb.MouseEnter, AddressOf Thumb_mouseEnter
+            AddHandler thumb.MouseLeave, AddressOf Thumb_mouseLeave
+            listPanel.Controls.Add(thumb)
+            ' The next preview starts 3 pixels below this one. For example, a 128-high preview at
+            ' y 0 puts the next one at y 131.
+            x_pic_height = x_pic_height + 3 + pic.Height
+        End If
+    End Sub
+#End Region
+End Class

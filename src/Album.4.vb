@@ -1,0 +1,184 @@
+Imports System
+Imports System.Security.Permissions
+Imports System.Drawing.Drawing2D
+
+
+Partial Public Class Album
+    Inherits System.Windows.Forms.Form
+
+    Private Sub draw_thumb2(ByVal x As String)
+
+        Dim Proceed2 As Integer
+        ' If the file is missing or fails chc_Validity, no thumbnail is added and x_pic_height is
+        ' left unchanged.
+        If My.Computer.FileSystem.FileExists(x) = True AndAlso chc_Validity(x) = True Then
+            Proceed2 = 1
+        Else : Proceed2 = 0
+        End If
+
+        If Proceed2 = 1 Then
+
+            Dim lines As Array = My.Computer.FileSystem.ReadAllText(x).Split(Global.Microsoft.VisualBasic.ChrW(13)) 'One line, faster way
+
+            Dim segs As Array
+            Dim segs_size As Array 'Levantanje vrednosti za velicinu iz TheBASE foldera. 109-master/109.txt
+
+            'One bitmap for proper ratio
+            Dim fnt As Font = New Font("Tahoma", 9, FontStyle.Regular, GraphicsUnit.Point)
+            Dim Layout As StringFormat = New StringFormat
+            Layout.Alignment = StringAlignment.Near
+            Dim x_paper As String = "A4"
+            Dim XY As Integer = 0
+            Dim ColorList As System.Drawing.Brush() = {Brushes.Violet, Brushes.DarkViolet, Brushes.Indigo, Brushes.Navy, Brushes.Blue, Brushes.DodgerBlue, Brushes.LightSeaGreen, Brushes.SeaGreen, Brushes.ForestGreen, Brushes.OliveDrab, Brushes.YellowGreen, Brushes.Goldenrod, Brushes.Orange, Brushes.Chocolate, Brushes.Tomato, Brushes.Red}
+
+            Dim odabra As Array = ColorList
+
+
+            For Each Line As String In lines
+                ' Splitting on carriage return alone leaves the line feed at the start of every
+                ' later line, so keys are compared after dropping their first character. Lines of
+                ' six characters or fewer are skipped.
+                If Line.Length > 6 Then
+                    segs = Line.Split("=")
+
+                    ' Link
+                    '--------------------
+                    If segs.GetValue(0).ToString.ToLower.Substring(1) = "page" Then 'page #,separated($colums lines except images), Image $filename with extension
+                        segs_size = segs.GetValue(1).split(",")
+                        ' Paper codes 0 to 6 choose the bitmap size and label. For example, code 3
+                        ' gives 128 by 91 and the label "A4".
+                        If get_no1(segs_size.GetValue(0)) = 0 Then 'Letter landscape
+                            pic = New Bitmap(93, 120)
+                            Dim gpic As Graphics = Graphics.FromImage(pic)
+                            gpic.FillRectangle(Brushes.White, New RectangleF(0, 0, 93, 120))
+                            x_paper = "Letter"
+                        End If
+                        If get_no1(segs_size.GetValue(0)) = 1 Then 'Letter Portrait
+                            pic = New Bitmap(120, 93)
+                            Dim gpic As Graphics = Graphics.FromImage(pic)
+                            gpic.FillRectangle(Brushes.White, New RectangleF(0, 0, 120, 93))
+                            x_paper = "Letter"
+                        End If
+                        If get_no1(segs_size.GetValue(0)) = 2 Then 'A4 landscape
+                            pic = New Bitmap(91, 128)
+                            Dim gpic As Graphics = Graphics.FromImage(pic)
+                            gpic.FillRectangle(Brushes.White, New RectangleF(0, 0, 91, 128))
+                            x_paper = "A4"
+                        End If
+                        If get_no1(segs_size.GetValue(0)) = 3 Then 'a4 Portrait
+                            pic = New Bitmap(128, 91)
+                            Dim gpic As Graphics = Graphics.FromImage(pic)
+                            gpic.FillRectangle(Brushes.White, New RectangleF(0, 0, 128, 91))
+                            x_paper = "A4"
+                        End If
+                        If get_no1(segs_size.GetValue(0)) = 4 Then 'a5 landscape
+                            pic = New Bitmap(46, 128)
+                            Dim gpic As Graphics = Graphics.FromImage(pic)
+                            gpic.FillRectangle(Brushes.White, New RectangleF(0, 0, 46, 128))
+                            x_paper = "A5"
+                        End If
+                        If get_no1(segs_size.GetValue(0)) = 5 Then 'a5 portrait
+                            pic = New Bitmap(128, 46)
+                            Dim gpic As Graphics = Graphics.FromImage(pic)
+                            gpic.FillRectangle(Brushes.White, New RectangleF(0, 0, 128, 46))
+                            x_paper = "A5"
+                        End If
+                        If get_no1(segs_size.GetValue(0)) = 6 Then 'square
+                            pic = New Bitmap(91, 91)
+                            Dim gpic As Graphics = Graphics.FromImage(pic)
+                            gpic.FillRectangle(Brushes.White, New RectangleF(0, 0, 91, 91))
+
+                            x_paper = "SQ"
+                        End If
+
+                        ' thubk is a transparent layer the size of pic. It holds only the page
+                        ' mask and is painted under each slot later.
+                        thubk = New Bitmap(pic.Width, pic.Height, Imaging.PixelFormat.Format32bppArgb)
+                        Dim gpx As Graphics = Graphics.FromImage(thubk)
+                        ' The fourth page field is the page mask number. A .png is used before a
+                        ' .gif of the same number.
+                        If segs_size.Length > 3 Then
+                            If My.Computer.FileSystem.FileExists(My.Computer.FileSystem.SpecialDirectories.Temp & "\109masks\" & get_no1(segs_size.GetValue(3)) & ".png") Then
+                                gpx.DrawImage(System.Drawing.Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & "\109masks\" & get_no1(segs_size.GetValue(3)) & ".png"), New RectangleF(0, 0, pic.Width, pic.Height))
+
+                            ElseIf My.Computer.FileSystem.FileExists(My.Computer.FileSystem.SpecialDirectories.Temp & "\109masks\" & get_no1(segs_size.GetValue(3)) & ".gif") Then
+                                gpx.DrawImage(System.Drawing.Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & "\109masks\" & get_no1(segs_size.GetValue(3)) & ".gif"), New RectangleF(0, 0, pic.Width, pic.Height))
+
+                            End If
+
+                        End If
+                    End If
+                    ' Image
+                    '---------------------------
+                    If segs.GetValue(0).ToString.ToLower.Substring(1) = "image" Then
+                        ' Image lines draw onto pic and thubk, so they only work after a page line
+                        ' has created them.
+                        segs_size = segs.GetValue(1).split(",")
+
+                        Dim g As Graphics = Graphics.FromImage(pic)
+
+                        g.SmoothingMode = SmoothingMode.HighQuality
+                        ' Repainting the page mask before each slot covers earlier slots with the
+                        ' mask. Each new slot is then drawn on top.
+                        g.DrawImage(thubk, 0, 0, pic.Width, pic.Height)
+
+                        g.FillRectangle(odabra.GetValue(XY), New RectangleF(get_half_no(segs_size.GetValue(0)), get_half_no(segs_size.GetValue(1)), get_half_no(segs_size.GetValue(2)), get_half_no(segs_size.GetValue(3))))
+                        ' The fifth field is the slot mask number. The mask is drawn one pixel
+                        ' wider and taller than its slot.
+                        If get_no(segs_size.GetValue(4)) > 0 Then
+                            If My.Computer.FileSystem.FileExists(My.Computer.FileSystem.SpecialDirectories.Temp & "\109masks\" & get_no1(segs_size.GetValue(4)) & ".png") Then
+                                g.DrawImage(System.Drawing.Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & "\109masks\" & get_no1(segs_size.GetValue(4)) & ".png"), New RectangleF(get_half_no(segs_size.GetValue(0)), get_half_no(segs_size.GetValue(1)), get_half_no(segs_size.GetValue(2)) + 1, get_half_no(segs_size.GetValue(3)) + 1))
+
+                            ElseIf My.Computer.FileSystem.FileExists(My.Computer.FileSystem.SpecialDirectories.Temp & "\109masks\" & get_no1(segs_size.GetValue(4)) & ".gif") Then
+                                g.DrawImage(System.Drawing.Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & "\109masks\" & get_no1(segs_size.GetValue(4)) & ".gif"), New RectangleF(get_half_no(segs_size.GetValue(0)), get_half_no(segs_size.GetValue(1)), get_half_no(segs_size.GetValue(2)) + 1, get_half_no(segs_size.GetValue(3)) + 1))
+
+                            End If
+                        End If
+                        ' A rectangle of width w covers w+1 pixels, so the border uses Width-1 and
+                        ' Height-1 to keep its right and bottom edges inside the bitmap.
+                        g.DrawRectangle(System.Drawing.Pens.SlateGray, New Rectangle(0, 0, pic.Width - 1, pic.Height - 1))
+
+                        g.DrawString(x_paper, fnt, Brushes.Maroon, New RectangleF(1, 1, pic.Width - 1, pic.Height - 1), Layout)
+
+                        ' The label and icon are redrawn for every image line. Parts of the 64 by
+                        ' 64 icon beyond the bitmap are clipped, for example below row 46 on A5
+                        ' portrait.
+                        g.DrawImage(My.Resources._stop, 1, 1, 64, 64)
+
+                        XY = XY + 1
+                        ' Colours cycle through the first twelve brushes only, so the thirteenth
+                        ' slot reuses Violet.
+                        If XY >= 12 Then XY = 0
+                    End If
+                End If
+
+            Next Line
+            Randomize()
+            ' Gives 1 to 6, so thumbnails start 5 to 10 pixels from the left edge.
+            Dim Random32 As Integer = Int((6 * Rnd()) + 1)
+
+
+            'Add control to listpanel
+            'Just Thumbnail
+            Dim tikn As New PictureBox
+            tikn.BackgroundImageLayout = ImageLayout.Stretch
+            tikn.Location = New Point(CInt(4 + Random32), x_pic_height)
+            tikn.Name = "Thumb" & CStr(tempind)
+            tikn.Size = New Size(pic.Width, pic.Height)
+            tikn.SizeMode = System.Windows.Forms.PictureBoxSizeMode.StretchImage
+
+            tikn.BackgroundImage = pic
+            ' The handlers read the layout path from Tag.
+            tikn.Tag = x
+            AddHandler tikn.DoubleClick, AddressOf Thumb2_doubleclick
+            AddHandler tikn.MouseEnter, AddressOf Thumb2_mouseEnter
+            AddHandler tikn.MouseLeave, AddressOf Thumb2_mouseLeave
+            Me.listPanel.Controls.Add(tikn)
+
+            ' Thumbnails stack downward with a 3 pixel gap. For example, after a 91-pixel-tall A4
+            ' portrait, the next one starts 94 pixels lower.
+            x_pic_height = x_pic_height + 3 + pic.Height
+        End If
+    End Sub
+
+End Class

@@ -1,0 +1,425 @@
+Partial Public Class Album
+    Inherits System.Windows.Forms.Form
+
+    ''' <summary>
+    ''' Bounds are saved as "Left,Top,Width,Height,". The trailing comma makes Split return five
+    ''' parts, which is the count Album_Load checks for.
+    ''' </summary>
+    Private Sub Album_FormClosing(sender As Object, e As System.Windows.Forms.FormClosingEventArgs)
+        If Me.WindowState = FormWindowState.Normal Then
+            My.Computer.Registry.SetValue("HKEY_CURRENT_USER\GGALLERY", "Show", CType(Left, String) & "," & CType(Top, String) & "," & CType(Width, String) & "," & CType(Height, String) & ",")
+        Else
+            My.Computer.Registry.SetValue("HKEY_CURRENT_USER\GGALLERY", "Show", CType(Left, String) & "," & CType(Top, String) & "," & CType(Width, String) & "," & CType(Height, String) & ",")
+        End If
+    End Sub
+
+    Private Sub Album_Load(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        Dim aSplit As Array
+        regok = 1
+
+        ' A missing, empty or malformed value is replaced with the default before parsing.
+        ' "20,20,740,720," splits into four numbers plus an empty fifth part.
+        If String.IsNullOrEmpty(My.Computer.Registry.GetValue("HKEY_CURRENT_USER\GGALLERY", "Show", "20,20,740,720,")) Then My.Computer.Registry.SetValue("HKEY_CURRENT_USER\GGALLERY", "Show", "20,20,740,720,")
+        If Not My.Computer.Registry.GetValue("HKEY_CURRENT_USER\GGALLERY", "Show", "20,20,740,720,").Split(",").Length = 5 Then My.Computer.Registry.SetValue("HKEY_CURRENT_USER\GGALLERY", "Show", "20,20,740,720,")
+        aSplit = My.Computer.Registry.GetValue("HKEY_CURRENT_USER\GGALLERY", "Show", "20,20,740,720,").Split(",")
+        ' Each saved bound is used only if it is within range for the current working area. The
+        ' position must leave at least 20 pixels on screen, and the size must be from 640 up to
+        ' the working area. Otherwise a fixed fallback is used, so the window reappears on a
+        ' smaller screen.
+        If aSplit.GetValue(0) >= 0 AndAlso aSplit.GetValue(0) <= My.Computer.Screen.WorkingArea.Width - 20 Then Left = aSplit.GetValue(0) Else Left = 0
+        If aSplit.GetValue(1) >= 0 AndAlso aSplit.GetValue(1) <= My.Computer.Screen.WorkingArea.Height - 20 Then Top = aSplit.GetValue(1) Else Top = 0
+        If aSplit.GetValue(2) >= 640 AndAlso aSplit.GetValue(2) <= My.Computer.Screen.WorkingArea.Width Then Width = aSplit.GetValue(2) Else Width = 720
+        If aSplit.GetValue(3) >= 640 AndAlso aSplit.GetValue(3) <= My.Computer.Screen.WorkingArea.Height Then Height = aSplit.GetValue(3) Else Height = 720
+
+
+        ' The page preview is sized in A4 proportions, 210 by 297, scaled by panscan.
+        printPage.Width = 210 * panscan
+        printPage.Height = 297 * panscan
+        ComboBox1.SelectedIndex = 3
+        Label11.Text = "A4"
+
+
+        get_templates()
+        get_bkgs()
+        status1.Text = "Successfuly loaded " & CStr(tempind - 1) & " templates! TIP: Double-click a template, from left panel, to start work!"
+
+        ' All ten frames share one DragEnter handler and the same hover handlers. Each frame's
+        ' DragDrop is wired separately through Handles.
+        AddHandler Panel1.DragEnter, AddressOf Panel_DragEnter
+        ' The inf controls reuse the plus-button hover colours.
+        AddHandler inf1.MouseEnter, AddressOf bPlus_MouseEnter
+        AddHandler inf1.MouseLeave, AddressOf bPlus_MouseLeave
+        AddHandler bPlus1.MouseEnter, AddressOf bPlus_MouseEnter
+        AddHandler bPlus1.MouseLeave, AddressOf bPlus_MouseLeave
+        AddHandler bMinus1.MouseEnter, AddressOf bMinus_MouseEnter
+        AddHandler bMinus1.MouseLeave, AddressOf bMinus_MouseLeave
+
+        AddHandler Panel2.DragEnter, AddressOf Panel_DragEnter
+        AddHandler inf2.MouseEnter, AddressOf bPlus_MouseEnter
+        AddHandler inf2.MouseLeave, AddressOf bPlus_MouseLeave
+        AddHandler bPlus2.MouseEnter, AddressOf bPlus_MouseEnter
+        AddHandler bPlus2.MouseLeave, AddressOf bPlus_MouseLeave
+        AddHandler bMinus2.MouseEnter, AddressOf bMinus_MouseEnter
+        AddHandler bMinus2.MouseLeave, AddressOf bMinus_MouseLeave
+
+        AddHandler Panel3.DragEnter, AddressOf Panel_DragEnter
+        AddHandler inf3.MouseEnter, AddressOf bPlus_MouseEnter
+        AddHandler inf3.MouseLeave, AddressOf bPlus_MouseLeave
+        AddHandler bPlus3.MouseEnter, AddressOf bPlus_MouseEnter
+        AddHandler bPlus3.MouseLeave, AddressOf bPlus_MouseLeave
+        AddHandler bMinus3.MouseEnter, AddressOf bMinus_MouseEnter
+        AddHandler bMinus3.MouseLeave, AddressOf bMinus_MouseLeave
+
+        AddHandler Panel4.DragEnter, AddressOf Panel_DragEnter
+        AddHandler inf4.MouseEnter, AddressOf bPlus_MouseEnter
+        AddHandler inf4.MouseLeave, AddressOf bPlus_MouseLeave
+        AddHandler bPlus4.MouseEnter, AddressOf bPlus_MouseEnter
+        AddHandler bPlus4.MouseLeave, AddressOf bPlus_MouseLeave
+        AddHandler bMinus4.MouseEnter, AddressOf bMinus_MouseEnter
+        AddHandler bMinus4.MouseLeave, AddressOf bMinus_MouseLeave
+
+        AddHandler Panel5.DragEnter, AddressOf Panel_DragEnter
+        AddHandler inf5.MouseEnter, AddressOf bPlus_MouseEnter
+        AddHandler inf5.MouseLeave, AddressOf bPlus_MouseLeave
+        AddHandler bPlus5.MouseEnter, AddressOf bPlus_MouseEnter
+        AddHandler bPlus5.MouseLeave, AddressOf bPlus_MouseLeave
+        AddHandler bMinus5.MouseEnter, AddressOf bMinus_MouseEnter
+        AddHandler bMinus5.MouseLeave, AddressOf bMinus_MouseLeave
+
+        AddHandler Panel6.DragEnter, AddressOf Panel_DragEnter
+        AddHandler inf6.MouseEnter, AddressOf bPlus_MouseEnter
+        AddHandler inf6.MouseLeave, AddressOf bPlus_MouseLeave
+        AddHandler bPlus6.MouseEnter, AddressOf bPlus_MouseEnter
+        AddHandler bPlus6.MouseLeave, AddressOf bPlus_MouseLeave
+        AddHandler bMinus6.MouseEnter, AddressOf bMinus_MouseEnter
+        AddHandler bMinus6.MouseLeave, AddressOf bMinus_MouseLeave
+
+        AddHandler Panel7.DragEnter, AddressOf Panel_DragEnter
+        AddHandler inf7.MouseEnter, AddressOf bPlus_MouseEnter
+        AddHandler inf7.MouseLeave, AddressOf bPlus_MouseLeave
+        AddHandler bPlus7.MouseEnter, AddressOf bPlus_MouseEnter
+        AddHandler bPlus7.MouseLeave, AddressOf bPlus_MouseLeave
+        AddHandler bMinus7.MouseEnter, AddressOf bMinus_MouseEnter
+        AddHandler bMinus7.MouseLeave, AddressOf bMinus_MouseLeave
+
+        AddHandler Panel8.DragEnter, AddressOf Panel_DragEnter
+        AddHandler inf8.MouseEnter, AddressOf bPlus_MouseEnter
+        AddHandler inf8.MouseLeave, AddressOf bPlus_MouseLeave
+        AddHandler bPlus8.MouseEnter, AddressOf bPlus_MouseEnter
+        AddHandler bPlus8.MouseLeave, AddressOf bPlus_MouseLeave
+        AddHandler bMinus8.MouseEnter, AddressOf bMinus_MouseEnter
+        AddHandler bMinus8.MouseLeave, AddressOf bMinus_MouseLeave
+
+        AddHandler Panel9.DragEnter, AddressOf Panel_DragEnter
+        AddHandler inf9.MouseEnter, AddressOf bPlus_MouseEnter
+        AddHandler inf9.MouseLeave, AddressOf bPlus_MouseLeave
+        AddHandler bPlus9.MouseEnter, AddressOf bPlus_MouseEnter
+        AddHandler bPlus9.MouseLeave, AddressOf bPlus_MouseLeave
+        AddHandler bMinus9.MouseEnter, AddressOf bMinus_MouseEnter
+        AddHandler bMinus9.MouseLeave, AddressOf bMinus_MouseLeave
+
+        AddHandler Panel10.DragEnter, AddressOf Panel_DragEnter
+        AddHandler inf10.MouseEnter, AddressOf bPlus_MouseEnter
+        AddHandler inf10.MouseLeave, AddressOf bPlus_MouseLeave
+        AddHandler bPlus10.MouseEnter, AddressOf bPlus_MouseEnter
+        AddHandler bPlus10.MouseLeave, AddressOf bPlus_MouseLeave
+        AddHandler bMinus10.MouseEnter, AddressOf bMinus_MouseEnter
+        AddHandler bMinus10.MouseLeave, AddressOf bMinus_MouseLeave
+
+    End Sub
+
+    ''' <summary>
+    ''' The template to draw is taken from the double-clicked thumbnail's Tag. The frames are hidden
+    ''' and the back panel cleared first.
+    ''' </summary>
+    Private Sub Thumb_doubleclick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        hide_all()
+        clbackpanel()
+        draw_template(sender.tag)
+    End Sub
+
+    Private Sub Thumb_mouseEnter(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        ' The hover overlay is set as the thumbnail's Image, and Thumb_mouseLeave clears it with
+        ' Nothing.
+        sender.image = My.Resources.hover
+    End Sub
+    Private Sub Thumb_mouseLeave(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        sender.image = Nothing
+    End Sub
+
+
+    Private Sub Thumb2_doubleclick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        AboutBox1.ShowDialog()
+    End Sub
+
+    Private Sub Thumb2_mouseEnter(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        sender.image = My.Resources.lock
+    End Sub
+    Private Sub Thumb2_mouseLeave(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        sender.image = Nothing
+    End Sub
+
+
+    ''' <summary>
+    ''' DragDrop fires only if Effect is set here, so anything other than a file list is refused.
+    ''' </summary>
+    Private Sub Panel_DragEnter(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DragEventArgs)
+        If e.Data.GetDataPresent(DataFormats.FileDrop) Then e.Effect = DragDropEffects.All
+    End Sub
+
+
+    Private Sub bPlus_MouseEnter(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        sender.BackColor = Color.LightBlue
+    End Sub
+    Private Sub bPlus_MouseLeave(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        sender.BackColor = Color.White
+    End Sub
+    Private Sub bMinus_MouseEnter(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        sender.BackColor = Color.LightGreen
+    End Sub
+    Private Sub bMinus_MouseLeave(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        sender.BackColor = Color.White
+    End Sub
+
+
+    ''' <summary>
+    ''' Only the first dropped file is used, since n is never assigned and stays 0. The extension
+    ''' check ignores case. Other file types are ignored without any message.
+    ''' </summary>
+    Private Sub Panel1_DragDrop(sender As Object, e As System.Windows.Forms.DragEventArgs) Handles Panel1.DragDrop
+        Dim n As Integer
+        If e.Data.GetDataPresent(DataFormats.FileDrop) Then
+            Dim myfiles() As String
+            Dim mygraph As Graphics
+            Dim myimage, myimage2 As Drawing.Image
+            Dim myim As Bitmap
+            Dim imw, imh As Integer
+            Dim imrap, pmrap As Decimal
+
+            myfiles = e.Data.GetData(DataFormats.FileDrop)
+            If myfiles(n).ToString.ToLower.EndsWith(".png") Or myfiles(n).ToString.ToLower.EndsWith(".bmp") Or myfiles(n).ToString.ToLower.EndsWith(".jpg") Then
+
+                myimage2 = Drawing.Image.FromFile(myfiles(n))
+                imw = myimage2.Width
+                imh = myimage2.Height
+                ' The photo is scaled to cover the whole frame and centred, so one axis overflows
+                ' and is cropped. For example, a 3000x1000 photo (ratio 3) in a 300x200 frame
+                ' (ratio 1.5) becomes 600x200 with Left = -150.
+                imrap = CType(imw / imh, Decimal)
+                pmrap = CType(Panel1.Width / Panel1.Height, Decimal)
+
+                If imrap > pmrap Then
+                    PictureBox1.Width = CType(Int(Panel1.Height * imrap), Integer)
+                    PictureBox1.Height = Panel1.Height
+                    PictureBox1.Left = -CType(Int((PictureBox1.Width - Panel1.Width) / 2), Double)
+                    PictureBox1.Top = 0
+                Else
+                    PictureBox1.Width = Panel1.Width
+                    PictureBox1.Height = CType(Int(Panel1.Width / imrap), Integer)
+                    PictureBox1.Left = 0
+                    PictureBox1.Top = -CType(Int((PictureBox1.Height - Panel1.Height) / 2), Double)
+                End If
+
+                ' Image.FromFile keeps the file locked until the image is disposed. Copying the
+                ' pixels into a new Bitmap and disposing the source lets the user move or delete
+                ' the photo while it stays in the frame.
+                myim = New Bitmap(imw, imh)
+                mygraph = Graphics.FromImage(myim)
+                mygraph.DrawImage(myimage2, 0, 0, imw, imh)
+                myimage2.Dispose()
+
+                PictureBox1.BackgroundImage = myim
+                ' Index 0 records the picture size at zoom 1.
+                norimw.SetValue(PictureBox1.Width, 0)
+                norimh.SetValue(PictureBox1.Height, 0)
+                ' A new photo always starts at zoom 1 and enables the zoom buttons.
+                zu1.Text = 1
+                zu1.Visible = True
+                Label1.Visible = True
+
+                bPlus1.Enabled = True : bMinus1.Enabled = True
+                ' Padding is recomputed whenever the picture's size or position changes, here,
+                ' during the drag and on MouseUp.
+                PictureBox1.Padding = New Padding(set_padding_left(PictureBox1), set_padding_top(PictureBox1), 0, 0)
+            End If
+        End If
+    End Sub
+    ''' <summary>
+    ''' This follows the same fit-and-copy steps as a drop on Panel1, with the file chosen from a
+    ''' dialog that starts on the desktop.
+    ''' </summary>
+    Private Sub inf1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles inf1.MouseClick
+        Dim myimage, myimage2 As Drawing.Image
+        Dim myim As Bitmap
+        Dim mygraph As Graphics
+        Dim imw, imh As Integer
+        Dim imrap, pmrap As Decimal
+
+        OpenFileDialog1.InitialDirectory = My.Computer.FileSystem.SpecialDirectories.Desktop
+        If OpenFileDialog1.ShowDialog = Windows.Forms.DialogResult.OK Then
+
+            myimage2 = Drawing.Image.FromFile(OpenFileDialog1.FileName)
+            imw = myimage2.Width
+            imh = myimage2.Height
+            imrap = CType(imw / imh, Decimal)
+            pmrap = CType(Panel1.Width / Panel1.Height, Decimal)
+
+            If imrap > pmrap Then
+                PictureBox1.Width = CType(Int(Panel1.Height * imrap), Integer)
+                PictureBox1.Height = Panel1.Height
+                PictureBox1.Left = -CType(Int((PictureBox1.Width - Panel1.Width) / 2), Double)
+                PictureBox1.Top = 0
+            Else
+                PictureBox1.Width = Panel1.Width
+                PictureBox1.Height = CType(Int(Panel1.Width / imrap), Integer)
+                PictureBox1.Left = 0
+                PictureBox1.Top = -CType(Int((PictureBox1.Height - Panel1.Height) / 2), Double)
+            End If
+
+            myim = New Bitmap(imw, imh)
+            mygraph = Graphics.FromImage(myim)
+            mygraph.DrawImage(myimage2, 0, 0, imw, imh)
+            myimage2.Dispose()
+
+            PictureBox1.BackgroundImage = myim
+            norimw.SetValue(PictureBox1.Width, 0)
+            norimh.SetValue(PictureBox1.Height, 0)
+            zu1.Text = 1
+            zu1.Visible = True
+            Label1.Visible = True
+
+            bPlus1.Enabled = True : bMinus1.Enabled = True
+            PictureBox1.Padding = New Padding(set_padding_left(PictureBox1), set_padding_top(PictureBox1), 0, 0)
+        End If
+    End Sub
+
+
+    ''' <summary>
+    ''' The timer moves the picture by the cursor's travel since MouseDown. MousePosition is in
+    ''' screen coordinates, so the offset is not disturbed by the picture moving under the cursor.
+    ''' </summary>
+    Private Sub Timer1_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer1.Tick
+        PictureBox1.Left = coefimx + (MousePosition.X - sox)
+        PictureBox1.Top = coefimy + (MousePosition.Y - soy)
+        PictureBox1.Padding = New Padding(set_padding_left(PictureBox1), set_padding_top(PictureBox1), 0, 0)
+
+    End Sub
+
+    ''' <summary>
+    ''' The screen cursor position and the picture's position are recorded at press time. The timer
+    ''' computes offsets from these until MouseUp stops it.
+    ''' </summary>
+    Private Sub PictureBox1_MouseDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles PictureBox1.MouseDown
+        sox = MousePosition.X
+        soy = MousePosition.Y
+        coefimx = PictureBox1.Left
+        coefimy = PictureBox1.Top
+
+        Timer1.Start()
+    End Sub
+
+    ''' <summary>
+    ''' This clamp stops the drag from exposing the frame behind the photo: Left and Top stay at or
+    ''' below 0, and the right and bottom edges reach the frame's edges. For example, with width 600
+    ''' in a 300 frame, Left -350 leaves the right edge at 250, so Left becomes -300.
+    ''' </summary>
+    Private Sub PictureBox1_MouseUp(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles PictureBox1.MouseUp
+        If PictureBox1.Left > 0 Then PictureBox1.Left = 0
+        If PictureBox1.Top > 0 Then PictureBox1.Top = 0
+
+        If PictureBox1.Left + PictureBox1.Width < Panel1.Width Then PictureBox1.Left = 0 - (PictureBox1.Width - Panel1.Width)
+        If PictureBox1.Top + PictureBox1.Height < Panel1.Height Then PictureBox1.Top = 0 - (PictureBox1.Height - Panel1.Height)
+
+        Timer1.Stop()
+        PictureBox1.Padding = New Padding(set_padding_left(PictureBox1), set_padding_top(PictureBox1), 0, 0)
+    End Sub
+
+    ''' <summary>
+    ''' Each step adds 10% of the current size while the counter moves by 0.1, so sizes compound.
+    ''' Ten steps from 1 give about 2.59 times the fitted size, and plus then minus takes 100 to 110
+    ''' and then to 99.
+    ''' </summary>
+    Private Sub bPlus1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bPlus1.Click
+        Dim co As Decimal = CType(zu1.Text, Decimal)
+        Dim imw, imh As Decimal
+        imw = PictureBox1.Width / 10
+        imh = PictureBox1.Height / 10
+
+        If co < 2 Then
+            zu1.Text = co + 0.1
+            PictureBox1.Width = CType(PictureBox1.Width + imw, Integer)
+            PictureBox1.Height = CType(PictureBox1.Height + imh, Integer)
+        End If
+    End Sub
+    ''' <summary>
+    ''' The counter cannot go below 1, so the picture never shrinks below the size that was fitted
+    ''' to the frame.
+    ''' </summary>
+    Private Sub bMinus1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bMinus1.Click
+        Dim co As Decimal = CType(zu1.Text, Decimal)
+        Dim imw, imh As Decimal
+        imw = PictureBox1.Width / 10
+        imh = PictureBox1.Height / 10
+
+        If co > 1 Then
+            zu1.Text = co - 0.1
+            PictureBox1.Width = CType(PictureBox1.Width - imw, Integer)
+            PictureBox1.Height = CType(PictureBox1.Height - imh, Integer)
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' This is the same fit-and-copy sequence as Panel1_DragDrop, applied to the second frame and
+    ''' its controls.
+    ''' </summary>
+    Private Sub Panel2_DragDrop(sender As Object, e As System.Windows.Forms.DragEventArgs) Handles Panel2.DragDrop
+        Dim n As Integer
+        If e.Data.GetDataPresent(DataFormats.FileDrop) Then
+            Dim myfiles() As String
+            Dim mygraph As Graphics
+            Dim myimage, myimage2 As Drawing.Image
+            Dim myim As Bitmap
+            Dim imw, imh As Integer
+            Dim imrap, pmrap As Decimal
+
+            myfiles = e.Data.GetData(DataFormats.FileDrop)
+
+            If myfiles(n).ToString.ToLower.EndsWith(".png") Or myfiles(n).ToString.ToLower.EndsWith(".bmp") Or myfiles(n).ToString.ToLower.EndsWith(".jpg") Then
+
+                myimage2 = Drawing.Image.FromFile(myfiles(n))
+                imw = myimage2.Width
+                imh = myimage2.Height
+                imrap = CType(imw / imh, Decimal)
+                pmrap = CType(Panel2.Width / Panel2.Height, Decimal)
+
+                If imrap > pmrap Then
+                    PictureBox2.Width = CType(Int(Panel2.Height * imrap), Integer)
+                    PictureBox2.Height = Panel2.Height
+                    PictureBox2.Left = -CType(Int((PictureBox2.Width - Panel2.Width) / 2), Double)
+                    PictureBox2.Top = 0
+                Else
+                    PictureBox2.Width = Panel2.Width
+                    PictureBox2.Height = CType(Int(Panel2.Width / imrap), Integer)
+                    PictureBox2.Left = 0
+                    PictureBox2.Top = -CType(Int((PictureBox2.Height - Panel2.Height) / 2), Double)
+                End If
+
+                myim = New Bitmap(imw, imh)
+                mygraph = Graphics.FromImage(myim)
+                mygraph.DrawImage(myimage2, 0, 0, imw, imh)
+                myimage2.Dispose()
+
+                PictureBox2.BackgroundImage = myim
+                norimw.SetValue(PictureBox2.Width, 0)
+                norimh.SetValue(PictureBox2.Height, 0)
+                zu2.Text = 1
+                zu2.Visible = True
+                Label2.Visible = True
+
+                bPlus2.Enabled = True : bMinus2.Enabled = True
+                PictureBox2.Padding = New Padding(set_padding_left(PictureBox2), set_padding_top(PictureBox2), 0, 0)
+            End If
+        End If
+    End Sub
+
+End Class

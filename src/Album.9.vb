@@ -1,0 +1,344 @@
+Partial Public Class Album
+    Inherits System.Windows.Forms.Form
+
+    ''' <summary>
+    ''' Loads a dropped image into frame 9. Only the first dropped path is used, and only if it ends
+    ''' in .png, .bmp or .jpg in any letter case. Anything else is ignored.
+    ''' </summary>
+    Private Sub Panel9_DragDrop(sender As Object, e As System.Windows.Forms.DragEventArgs) Handles Panel9.DragDrop
+        Dim fisier As Integer
+        Dim droopey As Boolean = e.Data.GetDataPresent(DataFormats.FileDrop)
+
+        If droopey = True Then
+            Dim tara As String() = CType(e.Data.GetData(DataFormats.FileDrop), String())
+            ' fisier is never assigned, so it stays 0 and picks the first dropped file.
+            droopey = tara(fisier).ToString.ToLower.EndsWith(".png") Or tara(fisier).ToString.ToLower.EndsWith(".bmp") Or tara(fisier).ToString.ToLower.EndsWith(".jpg")
+
+            If droopey = True Then
+
+                Dim fara As Drawing.Image
+                fara = Drawing.Bitmap.FromFile(tara(fisier))
+                Dim latimea As Integer = fara.Width
+                Dim lungimea As Integer = fara.Height
+                ' Integer / Integer gives a Double in VB, so the ratio keeps its fraction.
+                Dim ratia As Decimal = latimea / lungimea
+                Dim ratiapanel As Decimal = Panel9.Width / Panel9.Height
+
+                ' Scales the picture to cover the panel, matching the panel on one side and
+                ' overflowing on the other. For a 200x100 panel (ratio 2) and a 400x100 image
+                ' (ratio 4), the box becomes 400x100.
+                If ratia > ratiapanel Then
+                    PictureBox9.Width = Int(Panel9.Height * ratia)
+                    PictureBox9.Height = Panel9.Height
+                    ' The overflow is split evenly to centre the picture. In the example, Left =
+                    ' -Int(200 / 2) = -100. An odd overflow of 201 gives -100.
+                    PictureBox9.Left = -Int((PictureBox9.Width - Panel9.Width) / 2)
+                    PictureBox9.Top = 0
+                Else
+                    PictureBox9.Width = Panel9.Width
+                    PictureBox9.Height = Int(Panel9.Width / ratia)
+                    PictureBox9.Left = 0
+                    PictureBox9.Top = -Int((PictureBox9.Height - Panel9.Height) / 2)
+                End If
+
+                ' The image is drawn into a fresh bitmap, and the one read from disk is disposed.
+                ' A bitmap loaded with FromFile keeps its file locked until it is disposed.
+                Dim targ As New Bitmap(latimea, lungimea)
+                Dim niufara As Graphics = Graphics.FromImage(targ)
+                niufara.DrawImage(fara, 0, 0, latimea, lungimea)
+                fara.Dispose()
+
+                PictureBox9.BackgroundImage = targ
+                norimw.SetValue(PictureBox9.Width, 0)
+                norimh.SetValue(PictureBox9.Height, 0)
+
+                ' zu9 holds the zoom factor as text, and the zoom handlers parse it back into a
+                ' number. It must stay numeric, and it restarts at 1 for each new image.
+                zu9.Text = 1
+                zu9.Visible = True
+                Label9.Visible = True
+
+                bPlus9.Enabled = True
+                bMinus9.Enabled = True
+                PictureBox9.Padding = New Padding(PictureBox9.padding.left, PictureBox9.padding.top, 0, 0)
+
+            Else
+                ' nu
+            End If
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Same load as the drop handler, using a file chosen in the dialog. The dialog opens on the
+    ''' desktop.
+    ''' </summary>
+    Private Sub inf9_Click(sender As Object, e As System.EventArgs) Handles inf9.MouseClick
+        OpenFileDialog1.InitialDirectory = My.Computer.FileSystem.SpecialDirectories.Desktop
+        If OpenFileDialog1.ShowDialog = Windows.Forms.DialogResult.OK Then
+
+            Dim fara As Drawing.Image
+            fara = Drawing.Bitmap.FromFile(OpenFileDialog1.FileName)
+            Dim latimea As Integer = fara.Width
+            Dim lungimea As Integer = fara.Height
+            Dim ratia As Decimal = latimea / lungimea
+            Dim ratiapanel As Decimal = Panel9.Width / Panel9.Height
+
+            If ratia > ratiapanel Then
+                PictureBox9.Width = Int(Panel9.Height * ratia)
+                PictureBox9.Height = Panel9.Height
+                PictureBox9.Left = -Int((PictureBox9.Width - Panel9.Width) / 2)
+                PictureBox9.Top = 0
+            Else
+                PictureBox9.Width = Panel9.Width
+                PictureBox9.Height = Int(Panel9.Width / ratia)
+                PictureBox9.Left = 0
+                PictureBox9.Top = -Int((PictureBox9.Height - Panel9.Height) / 2)
+            End If
+
+            Dim targ As New Bitmap(latimea, lungimea)
+            Dim niufara As Graphics = Graphics.FromImage(targ)
+            niufara.DrawImage(fara, 0, 0, latimea, lungimea)
+            fara.Dispose()
+
+            PictureBox9.BackgroundImage = targ
+            norimw.SetValue(PictureBox9.Width, 0)
+            norimh.SetValue(PictureBox9.Height, 0)
+
+            zu9.Text = 1
+            zu9.Visible = True
+            Label9.Visible = True
+
+            bPlus9.Enabled = True
+            bMinus9.Enabled = True
+            PictureBox9.Padding = New Padding(PictureBox9.Padding.Left, PictureBox9.Padding.Top, 0, 0)
+        End If
+    End Sub
+
+    Private Sub Timer9_Tick(sender As Object, e As System.EventArgs) Handles Timer9.Tick
+        ' MousePosition is in screen coordinates, so moving the box under the cursor does not
+        ' change the delta. A move of 30 px right from a Left of -100 gives -70.
+        PictureBox9.Left = coefimx + (MousePosition.X - sox)
+        PictureBox9.Top = coefimy + (MousePosition.Y - soy)
+    End Sub
+
+    ''' <summary>
+    ''' The drag starts here. The timer keeps following the mouse until MouseUp stops it.
+    ''' </summary>
+    Private Sub PictureBox9_MouseDown(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles PictureBox9.MouseDown
+        sox = MousePosition.X
+        soy = MousePosition.Y
+        coefimx = PictureBox9.Left
+        coefimy = PictureBox9.Top
+        Timer9.Start()
+    End Sub
+
+    Private Sub PictureBox9_MouseUp(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles PictureBox9.MouseUp
+        ' On release, the picture is pulled back so no gap shows at the panel's left or top.
+        If PictureBox9.Left > 0 Then PictureBox9.Left = 0
+        If PictureBox9.Top > 0 Then PictureBox9.Top = 0
+
+        ' These checks run after the left/top checks. They put the right or bottom edge flush with
+        ' the panel. For a 400-wide box in a 200-wide panel at Left -250, Left becomes -200.
+        If PictureBox9.Left + PictureBox9.Width < Panel9.Width Then PictureBox9.Left = -(PictureBox9.Width - Panel9.Width)
+        If PictureBox9.Top + PictureBox9.Height < Panel9.Height Then PictureBox9.Top = -(PictureBox9.Height - Panel9.Height)
+
+        Timer9.Stop()
+        PictureBox9.Padding = New Padding(PictureBox9.padding.left, PictureBox9.padding.top, 0, 0)
+    End Sub
+
+    ''' <summary>
+    ''' Zooms in by a tenth of the current size, not the original, so steps compound: 200 becomes
+    ''' 220, then 242. It only acts while the factor reads below 2.
+    ''' </summary>
+    Private Sub bPlus9_Click(sender As Object, e As System.EventArgs) Handles bPlus9.Click
+        Dim chestie As Decimal = zu9.Text
+        Dim chestie_w As Decimal = PictureBox9.Width / 10
+        Dim chestie_h As Decimal = PictureBox9.Height / 10
+
+        If chestie < 2 Then
+            zu9.Text = chestie + 0.1
+
+            ' The Decimal result is rounded when it is assigned to the Integer Width and Height.
+            PictureBox9.Width = PictureBox9.Width + chestie_w
+            PictureBox9.Height = PictureBox9.Height + chestie_h
+
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Zooms out by a tenth of the current size. It only acts while the factor reads above 1. The
+    ''' position is not re-clamped here. That only happens on the next MouseUp.
+    ''' </summary>
+    Private Sub bMinus9_Click(sender As Object, e As System.EventArgs) Handles bMinus9.Click
+        Dim chestie As Decimal = zu9.Text
+        Dim chestie_w As Decimal = PictureBox9.Width / 10
+        Dim chestie_h As Decimal = PictureBox9.Height / 10
+
+        If chestie > 1 Then
+            zu9.Text = chestie - 0.1
+
+            PictureBox9.Width = PictureBox9.Width - chestie_w
+            PictureBox9.Height = PictureBox9.Height - chestie_h
+
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Frame 10 handlers repeat frame 9's logic with their own controls. They still share the drag
+    ''' fields and norimw/norimh index 0.
+    ''' </summary>
+    Private Sub Panel10_DragDrop(sender As Object, e As System.Windows.Forms.DragEventArgs) Handles Panel10.DragDrop
+        Dim juan As Integer
+        Dim dropey As Boolean = e.Data.GetDataPresent(DataFormats.FileDrop)
+
+        If dropey = True Then
+            Dim tari As String() = CType(e.Data.GetData(DataFormats.FileDrop), String())
+            ' juan is never assigned, so only the first dropped file is checked.
+            dropey = tari(juan).ToString.ToLower.EndsWith(".png") Or tari(juan).ToString.ToLower.EndsWith(".bmp") Or tari(juan).ToString.ToLower.EndsWith(".jpg")
+
+            If dropey = True Then
+
+                Dim fari As Drawing.Image
+                fari = Drawing.Bitmap.FromFile(tari(juan))
+                Dim latimea As Integer = fari.Width
+                Dim lungimea As Integer = fari.Height
+                Dim ratia As Decimal = latimea / lungimea
+                Dim ratiapanel As Decimal = Panel10.Width / Panel10.Height
+
+                If ratia > ratiapanel Then
+                    PictureBox10.Width = Int(Panel10.Height * ratia)
+                    PictureBox10.Height = Panel10.Height
+                    PictureBox10.Left = -Int((PictureBox10.Width - Panel10.Width) / 2)
+                    PictureBox10.Top = 0
+                Else
+                    PictureBox10.Width = Panel10.Width
+                    PictureBox10.Height = Int(Panel10.Width / ratia)
+                    PictureBox10.Left = 0
+                    PictureBox10.Top = -Int((PictureBox10.Height - Panel10.Height) / 2)
+                End If
+
+                ' The bitmap is copied here for the same reason as in frame 9: disposing the
+                ' loaded image releases the file.
+                Dim targi As New Bitmap(latimea, lungimea)
+                Dim niufari As Graphics = Graphics.FromImage(targi)
+                niufari.DrawImage(fari, 0, 0, latimea, lungimea)
+                fari.Dispose()
+
+                PictureBox10.BackgroundImage = targi
+                norimw.SetValue(PictureBox10.Width, 0)
+                norimh.SetValue(PictureBox10.Height, 0)
+
+                zu10.Text = 1
+                zu10.Visible = True
+                Label10.Visible = True
+
+                bPlus10.Enabled = True
+                bMinus10.Enabled = True
+                PictureBox10.Padding = New Padding(PictureBox10.padding.left, PictureBox10.padding.top, 0, 0)
+
+            Else
+                ' nu
+            End If
+        End If
+    End Sub
+
+    Private Sub inf10_Click(sender As Object, e As System.EventArgs) Handles inf10.MouseClick
+        OpenFileDialog1.InitialDirectory = My.Computer.FileSystem.SpecialDirectories.Desktop
+        If OpenFileDialog1.ShowDialog = Windows.Forms.DialogResult.OK Then
+
+            Dim Fari As Drawing.Image
+            Fari = Drawing.Bitmap.FromFile(OpenFileDialog1.FileName)
+            Dim latimea As Integer = Fari.Width
+            Dim lungimea As Integer = Fari.Height
+            Dim ratia As Decimal = latimea / lungimea
+            Dim ratiapanel As Decimal = Panel10.Width / Panel10.Height
+
+            If ratia > ratiapanel Then
+                PictureBox10.Width = Int(Panel10.Height * ratia)
+                PictureBox10.Height = Panel10.Height
+                PictureBox10.Left = -Int((PictureBox10.Width - Panel10.Width) / 2)
+                PictureBox10.Top = 0
+            Else
+                PictureBox10.Width = Panel10.Width
+                PictureBox10.Height = Int(Panel10.Width / ratia)
+                PictureBox10.Left = 0
+                PictureBox10.Top = -Int((PictureBox10.Height - Panel10.Height) / 2)
+            End If
+
+            Dim targi As New Bitmap(latimea, lungimea)
+            Dim niufari As Graphics = Graphics.FromImage(targi)
+            niufari.DrawImage(Fari, 0, 0, latimea, lungimea)
+            Fari.Dispose()
+
+            PictureBox10.BackgroundImage = targi
+            norimw.SetValue(PictureBox10.Width, 0)
+            norimh.SetValue(PictureBox10.Height, 0)
+
+            zu10.Text = 1
+            zu10.Visible = True
+            Label10.Visible = True
+
+            bPlus10.Enabled = True
+            bMinus10.Enabled = True
+            PictureBox10.Padding = New Padding(PictureBox10.Padding.Left, PictureBox10.Padding.Top, 0, 0)
+        End If
+    End Sub
+
+    Private Sub Timer10_Tick(sender As Object, e As System.EventArgs) Handles Timer10.Tick
+        ' Same screen-space drag as Timer9, using the shared start values set by
+        ' PictureBox10_MouseDown.
+        PictureBox10.Left = coefimx + (MousePosition.X - sox)
+        PictureBox10.Top = coefimy + (MousePosition.Y - soy)
+        PictureBox10.Padding = New Padding(PictureBox10.padding.left, PictureBox10.padding.top, 0, 0)
+    End Sub
+
+    Private Sub PictureBox10_MouseDown(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles PictureBox10.MouseDown
+        sox = MousePosition.X
+        soy = MousePosition.Y
+        coefimx = PictureBox10.Left
+        coefimy = PictureBox10.Top
+        Timer10.Start()
+    End Sub
+
+    Private Sub PictureBox10_MouseUp(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles PictureBox10.MouseUp
+        If PictureBox10.Left > 0 Then PictureBox10.Left = 0
+        If PictureBox10.Top > 0 Then PictureBox10.Top = 0
+
+        If PictureBox10.Left + PictureBox10.Width < Panel10.Width Then PictureBox10.Left = -(PictureBox10.Width - Panel10.Width)
+        If PictureBox10.Top + PictureBox10.Height < Panel10.Height Then PictureBox10.Top = -(PictureBox10.Height - Panel10.Height)
+
+        Timer10.Stop()
+        PictureBox10.Padding = New Padding(PictureBox10.padding.left, PictureBox10.padding.top, 0, 0)
+    End Sub
+
+    Private Sub bPlus10_Click(sender As Object, e As System.EventArgs) Handles bPlus10.Click
+        Dim chestie As Decimal = zu10.Text
+        Dim chestie_w As Decimal = PictureBox10.Width / 10
+        Dim chestie_h As Decimal = PictureBox10.Height / 10
+
+        ' The factor in zu10 only rises while it reads below 2. Each step adds a tenth of the
+        ' current size.
+        If chestie < 2 Then
+            zu10.Text = chestie + 0.1
+
+            PictureBox10.Width = PictureBox10.Width + chestie_w
+            PictureBox10.Height = PictureBox10.Height + chestie_h
+
+        End If
+    End Sub
+
+    Private Sub bMinus10_Click(sender As Object, e As System.EventArgs) Handles bMinus10.Click
+        Dim chestie As Decimal = zu10.Text
+        Dim chestie_w As Decimal = PictureBox10.Width / 10
+        Dim chestie_h As Decimal = PictureBox10.Height / 10
+
+        If chestie > 1 Then
+            zu10.Text = chestie - 0.1
+
+            PictureBox10.Width = PictureBox10.Width - chestie_w
+            PictureBox10.Height = PictureBox10.Height - chestie_h
+
+        End If
+    End Sub
+
+End Class

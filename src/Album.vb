@@ -1,0 +1,108 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Public Class Album
+    Inherits System.Windows.Forms.Form
+
+    'Required by the Windows Form Designer
+    Private components As System.ComponentModel.IContainer
+
+    Friend WithEvents bPlus4 As System.Windows.Forms.Label
+    Friend WithEvents inf4 As System.Windows.Forms.Label
+    Friend WithEvents PictureBox4 As System.Windows.Forms.PictureBox
+    Friend WithEvents Panel3 As System.Windows.Forms.Panel
+    Friend WithEvents bMinus3 As System.Windows.Forms.Label
+    Friend WithEvents zu3 As System.Windows.Forms.Label
+    Friend WithEvents bPlus3 As System.Windows.Forms.Label
+    Friend WithEvents inf3 As System.Windows.Forms.Label
+    Friend WithEvents PictureBox3 As System.Windows.Forms.PictureBox
+    Friend WithEvents Panel2 As System.Windows.Forms.Panel
+    Friend WithEvents bMinus2 As System.Windows.Forms.Label
+    Friend WithEvents zu2 As System.Windows.Forms.Label
+    Friend WithEvents bPlus2 As System.Windows.Forms.Label
+    Friend WithEvents inf2 As System.Windows.Forms.Label
+    Friend WithEvents PictureBox2 As System.Windows.Forms.PictureBox
+    Friend WithEvents Timer2 As System.Windows.Forms.Timer
+    Friend WithEvents Timer3 As System.Windows.Forms.Timer
+    Friend WithEvents Timer4 As System.Windows.Forms.Timer
+    ''' <summary>
+    ''' WithEvents is needed here so a Handles clause can receive the PrintPage event while a print
+    ''' or preview runs.
+    ''' </summary>
+    Friend WithEvents PrintDocument1 As System.Drawing.Printing.PrintDocument
+    Friend WithEvents Label10 As System.Windows.Forms.Label
+    Friend WithEvents Label9 As System.Windows.Forms.Label
+    Friend WithEvents Label8 As System.Windows.Forms.Label
+    Friend WithEvents Label7 As System.Windows.Forms.Label
+    Friend WithEvents Label6 As System.Windows.Forms.Label
+    Friend WithEvents Label5 As System.Windows.Forms.Label
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents TextBox10 As System.Windows.Forms.TextBox
+    Friend WithEvents TextBox9 As System.Windows.Forms.TextBox
+    Friend WithEvents TextBox8 As System.Windows.Forms.TextBox
+    Friend WithEvents TextBox7 As System.Windows.Forms.TextBox
+    Friend WithEvents TextBox6 As System.Windows.Forms.TextBox
+    Friend WithEvents TextBox5 As System.Windows.Forms.TextBox
+    Friend WithEvents TextBox4 As System.Windows.Forms.TextBox
+    Friend WithEvents TextBox3 As System.Windows.Forms.TextBox
+    Friend WithEvents TextBox2 As System.Windows.Forms.TextBox
+    Friend WithEvents TextBox1 As System.Windows.Forms.TextBox
+    Friend WithEvents Timer5 As System.Windows.Forms.Timer
+    Friend WithEvents Timer6 As System.Windows.Forms.Timer
+    Friend WithEvents Timer7 As System.Windows.Forms.Timer
+    Friend WithEvents Timer8 As System.Windows.Forms.Timer
+    Friend WithEvents Timer9 As System.Windows.Forms.Timer
+    Friend WithEvents Timer10 As System.Windows.Forms.Timer
+    Friend WithEvents TimerListPanel As System.Windows.Forms.Timer
+    Friend WithEvents OpenFileDialog1 As System.Windows.Forms.OpenFileDialog
+    Friend WithEvents PrintDialog1 As System.Windows.Forms.PrintDialog
+    Friend WithEvents Panel11 As System.Windows.Forms.Panel
+    Friend WithEvents Label11 As System.Windows.Forms.Label
+    Friend WithEvents StatusStrip1 As System.Windows.Forms.StatusStrip
+    Friend WithEvents status1 As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents bkgPanel As System.Windows.Forms.Panel
+    Friend WithEvents ComboBox1 As System.Windows.Forms.ComboBox
+    Friend WithEvents Panel13 As System.Windows.Forms.Panel
+    Friend WithEvents bPrintP As System.Windows.Forms.Button
+    Friend WithEvents bPrint As System.Windows.Forms.Button
+    Friend WithEvents Button1 As System.Windows.Forms.Button
+    Friend WithEvents Label14 As System.Windows.Forms.Label
+    Friend WithEvents bUpdate As System.Windows.Forms.Button
+    Friend WithEvents bSaveAs As System.Windows.Forms.Button
+    Friend WithEvents LabelBackIma As System.Windows.Forms.Label
+
+    ''' <summary>
+    ''' These three are Public, so other forms can read or replace them at any time. Codes starts as
+    ''' Nothing until assigned.
+    ''' </summary>
+    Public codes As Array
+    Public rancd As String
+    Public regok As Integer
+
+    ''' <summary>
+    ''' In a VB Dim list the trailing As applies to every name, so both fields are Decimal and both
+    ''' start at zero.
+    ''' </summary>
+    Dim milim, panscan As Decimal
+    Dim tempind As Integer
+    ''' <summary>
+    ''' Bitmap wraps an unmanaged GDI+ image, so whoever assigns a new one here also decides when
+    ''' the previous one is disposed.
+    ''' </summary>
+    Dim pic As Bitmap
+    Dim thubk As Bitmap
+    Dim x_pic_height As Integer
+    ''' <summary>
+    ''' Both names are Integer under the same Dim-list rule, and both start at zero.
+    ''' </summary>
+    Dim sox, soy As Integer
+    Dim coefimx, coefimy As Integer
+
+    ''' <summary>
+    ''' These are untyped Array fields, so their elements come back as Object. Indexing any of them
+    ''' before it is assigned throws NullReferenceException.
+    ''' </summary>
+    Dim norimw, norimh, mycolors As Array
+
+End Class

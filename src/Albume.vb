@@ -1,0 +1,57 @@
+Partial Public Class Album
+    Inherits System.Windows.Forms.Form
+
+    Private Sub ComboBox1_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ComboBox1.SelectedIndexChanged
+        If ComboBox1.SelectedIndex = 5 Then
+            printPage.BackgroundImage = Nothing
+            LabelBackIma.Image = Nothing
+            Call clbackpanel()
+        Else
+            ' The list order must match the ImageLayout values: 0 None, 1 Tile, 2 Center, 3
+            ' Stretch, 4 Zoom. Index 5 is the extra "clear" entry.
+            printPage.BackgroundImageLayout = ComboBox1.SelectedIndex
+        End If
+    End Sub
+
+    Private Sub bPrint_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bPrint.Click
+        If PrintDialog1.ShowDialog = DialogResult.OK Then
+            PrintDocument1.Print()
+        End If
+    End Sub
+
+    Private Sub Button1_Click(ByVal sender As Object, ByVal e As EventArgs) Handles Button1.Click
+        If OpenFileDialog1.ShowDialog = DialogResult.OK Then
+            ' While "clear" (index 5) is selected, a chosen file is ignored.
+            If ComboBox1.SelectedIndex <> 5 Then
+                Call clbackpanel()
+                ' Pixels are divided by milim/panscan; with a ratio of 2, 1000 pixels become 500,
+                ' floored by Int. A zero milim throws, and a zero result makes the Bitmap
+                ' constructor fail.
+                Dim wq As Integer = CInt(Int(Decimal.Divide(Image.FromFile(OpenFileDialog1.FileName).Width, Decimal.Divide(milim, panscan))))
+                Dim hq As Integer = CInt(Int(Decimal.Divide(Image.FromFile(OpenFileDialog1.FileName).Height, Decimal.Divide(milim, panscan))))
+                Dim manbp As New Bitmap(wq, hq)
+                Dim manhl As Graphics = Graphics.FromImage(manbp)
+                manhl.DrawImage(Image.FromFile(OpenFileDialog1.FileName), 0, 0, manbp.Width, manbp.Height)
+                ' Setting the index raises SelectedIndexChanged, which applies Tile or Stretch
+                ' before the image is assigned.
+                If manbp.Width < 256 Then
+                    ComboBox1.SelectedIndex = 1
+                Else
+                    ComboBox1.SelectedIndex = 3
+                End If
+                printPage.BackgroundImage = manbp
+                LabelBackIma.Image = Image.FromFile(OpenFileDialog1.FileName)
+            End If
+        End If
+    End Sub
+
+    Private Sub bPrintP_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bPrintP.Click
+
+        With My.Forms.SplashScreen1
+            .PrintPreviewControl1.Document = PrintDocument1
+            .ShowDialog()
+        End With
+
+    End Sub
+
+End Class
