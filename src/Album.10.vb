@@ -86,7 +86,7 @@ Partial Public Class Album
                 ' The mask file is named by the frame's Tag and is read from the 109masks folder
                 ' under the user's temp directory. It is stretched over the whole frame bitmap and
                 ' drawn on top of the photo.
-                g.DrawImage(Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & "\109masks\" & PictureBox1.Tag), 0, 0, b.Width, b.Height)
+                g.DrawImage(Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & PictureBox1.Tag), 0, 0, b.Width, b.Height)
                 ' This has to follow the mask: every pure white pixel, whether from the mask or
                 ' from the photo itself, becomes transparent, so the page background shows through
                 ' there.
@@ -107,7 +107,7 @@ Partial Public Class Album
 
             g.DrawImage(PictureBox2.BackgroundImage, PictureBox2.Left * ampl, PictureBox2.Top * ampl, PictureBox2.Width * ampl, PictureBox2.Height * ampl)
             If PictureBox2.Image IsNot Nothing Then
-                g.DrawImage(Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & "\109masks\" & PictureBox2.Tag), 0, 0, b.Width, b.Height)
+                g.DrawImage(Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & PictureBox2.Tag), 0, 0, b.Width, b.Height)
                 b.MakeTransparent(Color.White)
             End If
             e.Graphics.DrawImage(b, Int(milim / panscan * Panel2.Left), Int(milim / panscan * Panel2.Top), Int(milim / panscan * Panel2.Width), Int(milim / panscan * Panel2.Height))
@@ -122,7 +122,7 @@ Partial Public Class Album
 
             g.DrawImage(PictureBox3.BackgroundImage, PictureBox3.Left * ampl, PictureBox3.Top * ampl, PictureBox3.Width * ampl, PictureBox3.Height * ampl)
             If PictureBox3.Image IsNot Nothing Then
-                g.DrawImage(Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & "\109masks\" & PictureBox3.Tag), 0, 0, b.Width, b.Height)
+                g.DrawImage(Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & PictureBox3.Tag), 0, 0, b.Width, b.Height)
                 b.MakeTransparent(Color.White)
             End If
             e.Graphics.DrawImage(b, Int(milim / panscan * Panel3.Left), Int(milim / panscan * Panel3.Top), Int(milim / panscan * Panel3.Width), Int(milim / panscan * Panel3.Height))
@@ -137,7 +137,7 @@ Partial Public Class Album
 
             g.DrawImage(PictureBox4.BackgroundImage, PictureBox4.Left * ampl, PictureBox4.Top * ampl, PictureBox4.Width * ampl, PictureBox4.Height * ampl)
             If PictureBox4.Image IsNot Nothing Then
-                g.DrawImage(Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & "\109masks\" & PictureBox4.Tag), 0, 0, b.Width, b.Height)
+                g.DrawImage(Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & PictureBox4.Tag), 0, 0, b.Width, b.Height)
                 b.MakeTransparent(Color.White)
             End If
             e.Graphics.DrawImage(b, Int(milim / panscan * Panel4.Left), Int(milim / panscan * Panel4.Top), Int(milim / panscan * Panel4.Width), Int(milim / panscan * Panel4.Height))
@@ -152,7 +152,7 @@ Partial Public Class Album
 
             g.DrawImage(PictureBox5.BackgroundImage, PictureBox5.Left * ampl, PictureBox5.Top * ampl, PictureBox5.Width * ampl, PictureBox5.Height * ampl)
             If PictureBox5.Image IsNot Nothing Then
-                g.DrawImage(Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & "\109masks\" & PictureBox5.Tag), 0, 0, b.Width, b.Height)
+                g.DrawImage(Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & PictureBox5.Tag), 0, 0, b.Width, b.Height)
                 b.MakeTransparent(Color.White)
             End If
             e.Graphics.DrawImage(b, Int(milim / panscan * Panel5.Left), Int(milim / panscan * Panel5.Top), Int(milim / panscan * Panel5.Width), Int(milim / panscan * Panel5.Height))
@@ -167,7 +167,7 @@ Partial Public Class Album
 
             g.DrawImage(PictureBox6.BackgroundImage, PictureBox6.Left * ampl, PictureBox6.Top * ampl, PictureBox6.Width * ampl, PictureBox6.Height * ampl)
             If PictureBox6.Image IsNot Nothing Then
-                g.DrawImage(Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & "\109masks\" & PictureBox6.Tag), 0, 0, b.Width, b.Height)
+                g.DrawImage(Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & PictureBox6.Tag), 0, 0, b.Width, b.Height)
                 b.MakeTransparent(Color.White)
             End If
             e.Graphics.DrawImage(b, Int(milim / panscan * Panel6.Left), Int(milim / panscan * Panel6.Top), Int(milim / panscan * Panel6.Width), Int(milim / panscan * Panel6.Height))
@@ -182,7 +182,7 @@ Partial Public Class Album
 
             g.DrawImage(PictureBox7.BackgroundImage, PictureBox7.Left * ampl, PictureBox7.Top * ampl, PictureBox7.Width * ampl, PictureBox7.Height * ampl)
             If PictureBox7.Image IsNot Nothing Then
-                g.DrawImage(Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & "\109masks\" & PictureBox7.Tag), 0, 0, b.Width, b.Height)
+                g.DrawImage(Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & PictureBox7.Tag), 0, 0, b.Width, b.Height)
                 b.MakeTransparent(Color.White)
             End If
             e.Graphics.DrawImage(b, Int(milim / panscan * Panel7.Left), Int(milim / panscan * Panel7.Top), Int(milim / panscan * Panel7.Width), Int(milim / panscan * Panel7.Height))
@@ -197,7 +197,7 @@ Partial Public Class Album
 
             g.DrawImage(PictureBox8.BackgroundImage, PictureBox8.Left * ampl, PictureBox8.Top * ampl, PictureBox8.Width * ampl, PictureBox8.Height * ampl)
             If PictureBox8.Image IsNot Nothing Then
-                g.DrawImage(Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & "\109masks\" & PictureBox8.Tag), 0, 0, b.Width, b.Height)
+                g.DrawImage(Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & PictureBox8.Tag), 0, 0, b.Width, b.Height)
                 b.MakeTransparent(Color.White)
             End If
             e.Graphics.DrawImage(b, Int(milim / panscan * Panel8.Left), Int(milim / panscan * Panel8.Top), Int(milim / panscan * Panel8.Width), Int(milim / panscan * Panel8.Height))
@@ -213,7 +213,7 @@ Partial Public Class Album
 
             g.DrawImage(PictureBox9.BackgroundImage, PictureBox9.Left * ampl, PictureBox9.Top * ampl, PictureBox9.Width * ampl, PictureBox9.Height * ampl)
             If PictureBox9.Image IsNot Nothing Then
-                g.DrawImage(Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & "\109masks\" & PictureBox9.Tag), 0, 0, b.Width, b.Height)
+                g.DrawImage(Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & PictureBox9.Tag), 0, 0, b.Width, b.Height)
                 b.MakeTransparent(Color.White)
             End If
             e.Graphics.DrawImage(b, Int(milim / panscan * Panel9.Left), Int(milim / panscan * Panel9.Top), Int(milim / panscan * Panel9.Width), Int(milim / panscan * Panel9.Height))
@@ -228,7 +228,7 @@ Partial Public Class Album
 
             g.DrawImage(PictureBox10.BackgroundImage, PictureBox10.Left * ampl, PictureBox10.Top * ampl, PictureBox10.Width * ampl, PictureBox10.Height * ampl)
             If PictureBox10.Image IsNot Nothing Then
-                g.DrawImage(Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & "\109masks\" & PictureBox10.Tag), 0, 0, b.Width, b.Height)
+                g.DrawImage(Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & PictureBox10.Tag), 0, 0, b.Width, b.Height)
                 b.MakeTransparent(Color.White)
             End If
             e.Graphics.DrawImage(b, Int(milim / panscan * Panel10.Left), Int(milim / panscan * Panel10.Top), Int(milim / panscan * Panel10.Width), Int(milim / panscan * Panel10.Height))

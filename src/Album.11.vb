@@ -98,7 +98,7 @@ Partial Public Class Album
             If Not PictureBox1.Image Is Nothing Then
                 ' The mask file name comes from the picture box Tag and is read from the 109masks
                 ' folder under Temp. The file must exist there, or the error message is shown.
-                gspecial.DrawImage(Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & ("\109masks\") & PictureBox1.Tag), 0, 0, bmValid.Width, bmValid.Height)
+                gspecial.DrawImage(Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & ("/109masks/") & PictureBox1.Tag), 0, 0, bmValid.Width, bmValid.Height)
                 ' Any pure white pixel turns transparent, whether it came from the mask or from
                 ' the photo itself, so the background shows through there.
                 bmValid.MakeTransparent(Color.White)
@@ -112,7 +112,7 @@ Partial Public Class Album
             gspecial = Graphics.FromImage(bmValid)
             gspecial.DrawImage(PictureBox2.BackgroundImage, PictureBox2.Left * scf, PictureBox2.Top * scf, PictureBox2.Width * scf, PictureBox2.Height * scf)
             If Not PictureBox2.Image Is Nothing Then
-                gspecial.DrawImage(Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & ("\109masks\") & PictureBox2.Tag), 0, 0, bmValid.Width, bmValid.Height)
+                gspecial.DrawImage(Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & ("/109masks/") & PictureBox2.Tag), 0, 0, bmValid.Width, bmValid.Height)
                 bmValid.MakeTransparent(Color.White)
             End If
             gr.DrawImage(bmValid, Int(panscan * Panel2.Left), Int(panscan * Panel2.Top), Int(panscan * Panel2.Width), Int(panscan * Panel2.Height))
@@ -122,7 +122,7 @@ Partial Public Class Album
             gspecial = Graphics.FromImage(bmValid)
             gspecial.DrawImage(PictureBox3.BackgroundImage, PictureBox3.Left * scf, PictureBox3.Top * scf, PictureBox3.Width * scf, PictureBox3.Height * scf)
             If Not PictureBox3.Image Is Nothing Then
-                gspecial.DrawImage(Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & ("\109masks\") & PictureBox3.Tag), 0, 0, bmValid.Width, bmValid.Height)
+                gspecial.DrawImage(Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & ("/109masks/") & PictureBox3.Tag), 0, 0, bmValid.Width, bmValid.Height)
                 bmValid.MakeTransparent(Color.White)
             End If
             gr.DrawImage(bmValid, Int(panscan * Panel3.Left), Int(panscan * Panel3.Top), Int(panscan * Panel3.Width), Int(panscan * Panel3.Height))
@@ -132,7 +132,7 @@ Partial Public Class Album
             gspecial = Graphics.FromImage(bmValid)
             gspecial.DrawImage(PictureBox4.BackgroundImage, PictureBox4.Left * scf, PictureBox4.Top * scf, PictureBox4.Width * scf, PictureBox4.Height * scf)
             If Not PictureBox4.Image Is Nothing Then
-                gspecial.DrawImage(Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & ("\109masks\") & PictureBox4.Tag), 0, 0, bmValid.Width, bmValid.Height)
+                gspecial.DrawImage(Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & ("/109masks/") & PictureBox4.Tag), 0, 0, bmValid.Width, bmValid.Height)
                 bmValid.MakeTransparent(Color.White)
             End If
             gr.DrawImage(bmValid, Int(panscan * Panel4.Left), Int(panscan * Panel4.Top), Int(panscan * Panel4.Width), Int(panscan * Panel4.Height))
@@ -142,7 +142,7 @@ Partial Public Class Album
             gspecial = Graphics.FromImage(bmValid)
             gspecial.DrawImage(PictureBox5.BackgroundImage, PictureBox5.Left * scf, PictureBox5.Top * scf, PictureBox5.Width * scf, PictureBox5.Height * scf)
             If Not PictureBox5.Image Is Nothing Then
-                gspecial.DrawImage(Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & ("\109masks\") & PictureBox5.Tag), 0, 0, bmValid.Width, bmValid.Height)
+                gspecial.DrawImage(Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & ("/109masks/") & PictureBox5.Tag), 0, 0, bmValid.Width, bmValid.Height)
                 bmValid.MakeTransparent(Color.White)
             End If
             gr.DrawImage(bmValid, Int(panscan * Panel5.Left), Int(panscan * Panel5.Top), Int(panscan * Panel5.Width), Int(panscan * Panel5.Height))
@@ -152,7 +152,7 @@ Partial Public Class Album
             gspecial = Graphics.FromImage(bmValid)
             gspecial.DrawImage(PictureBox6.BackgroundImage, PictureBox6.Left * scf, PictureBox6.Top * scf, PictureBox6.Width * scf, PictureBox6.Height * scf)
             If Not PictureBox6.Image Is Nothing Then
-                gspecial.DrawImage(Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & ("\109masks\") & PictureBox6.Tag), 0, 0, bmValid.Width, bmValid.Height)
+                gspecial.DrawImage(Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & ("/109masks/") & PictureBox6.Tag), 0, 0, bmValid.Width, bmValid.Height)
                 bmValid.MakeTransparent(Color.White)
             End If
             gr.DrawImage(bmValid, Int(panscan * Panel6.Left), Int(panscan * Panel6.Top), Int(panscan * Panel6.Width), Int(panscan * Panel6.Height))
@@ -162,7 +162,7 @@ Partial Public Class Album
             gspecial = Graphics.FromImage(bmValid)
             gspecial.DrawImage(PictureBox7.BackgroundImage, PictureBox7.Left * scf, PictureBox7.Top * scf, PictureBox7.Width * scf, PictureBox7.Height * scf)
             If Not PictureBox7.Image Is Nothing Then
-                gspecial.DrawImage(Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & ("\109masks\") & PictureBox7.Tag), 0, 0, bmValid.Width, bmValid.Height)
+                gspecial.DrawImage(Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & ("/109masks/") & PictureBox7.Tag), 0, 0, bmValid.Width, bmValid.Height)
                 bmValid.MakeTransparent(Color.White)
             End If
             gr.DrawImage(bmValid, Int(panscan * Panel7.Left), Int(panscan * Panel7.Top), Int(panscan * Panel7.Width), Int(panscan * Panel7.Height))
@@ -173,7 +173,7 @@ Partial Public Class Album
             gspecial = Graphics.FromImage(bmValid)
             gspecial.DrawImage(PictureBox8.BackgroundImage, PictureBox8.Left * scf, PictureBox8.Top * scf, PictureBox8.Width * scf, PictureBox8.Height * scf)
             If Not PictureBox8.Image Is Nothing Then
-                gspecial.DrawImage(Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & ("\109masks\") & PictureBox8.Tag), 0, 0, bmValid.Width, bmValid.Height)
+                gspecial.DrawImage(Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & ("/109masks/") & PictureBox8.Tag), 0, 0, bmValid.Width, bmValid.Height)
                 bmValid.MakeTransparent(Color.White)
             End If
             gr.DrawImage(bmValid, Int(panscan * Panel8.Left), Int(panscan * Panel8.Top), Int(panscan * Panel8.Width), Int(panscan * Panel8.Height))
@@ -183,7 +183,7 @@ Partial Public Class Album
             gspecial = Graphics.FromImage(bmValid)
             gspecial.DrawImage(PictureBox9.BackgroundImage, PictureBox9.Left * scf, PictureBox9.Top * scf, PictureBox9.Width * scf, PictureBox9.Height * scf)
             If Not PictureBox9.Image Is Nothing Then
-                gspecial.DrawImage(Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & ("\109masks\") & PictureBox9.Tag), 0, 0, bmValid.Width, bmValid.Height)
+                gspecial.DrawImage(Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & ("/109masks/") & PictureBox9.Tag), 0, 0, bmValid.Width, bmValid.Height)
                 bmValid.MakeTransparent(Color.White)
             End If
             gr.DrawImage(bmValid, Int(panscan * Panel9.Left), Int(panscan * Panel9.Top), Int(panscan * Panel9.Width), Int(panscan * Panel9.Height))
@@ -193,7 +193,7 @@ Partial Public Class Album
             gspecial = Graphics.FromImage(bmValid)
             gspecial.DrawImage(PictureBox10.BackgroundImage, PictureBox10.Left * scf, PictureBox10.Top * scf, PictureBox10.Width * scf, PictureBox10.Height * scf)
             If Not PictureBox10.Image Is Nothing Then
-                gspecial.DrawImage(Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & ("\109masks\") & PictureBox10.Tag), 0, 0, bmValid.Width, bmValid.Height)
+                gspecial.DrawImage(Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & ("/109masks/") & PictureBox10.Tag), 0, 0, bmValid.Width, bmValid.Height)
                 bmValid.MakeTransparent(Color.White)
             End If
             gr.DrawImage(bmValid, Int(panscan * Panel10.Left), Int(panscan * Panel10.Top), Int(panscan * Panel10.Width), Int(panscan * Panel10.Height))
@@ -292,12 +292,12 @@ Partial Public Class Album
 
         gr.SmoothingMode = Drawing2D.SmoothingMode.HighQuality
         ' The folder is created on first use so that Save below has a target directory.
-        If Not My.Computer.FileSystem.DirectoryExists(My.Computer.FileSystem.SpecialDirectories.Desktop & "\MyPhotoCaptures") Then
-            My.Computer.FileSystem.CreateDirectory(My.Computer.FileSystem.SpecialDirectories.Desktop & "\MyPhotoCaptures")
+        If Not My.Computer.FileSystem.DirectoryExists(My.Computer.FileSystem.SpecialDirectories.Desktop & "/MyPhotoCaptures") Then
+            My.Computer.FileSystem.CreateDirectory(My.Computer.FileSystem.SpecialDirectories.Desktop & "/MyPhotoCaptures")
         End If
         ' The name is year, month, day, hour, minute and second run together with no separators.
         ' Two saves within the same second produce the same name.
-        picname = "\MyPhotoCaptures\" & Date.Today.Year & Date.Today.Month.ToString("00") & Date.Today.Day.ToString("00") & Date.Now.Hour.ToString("00") & Date.Now.Minute.ToString("00") & Date.Now.Second.ToString("00") & ".png"
+        picname = "/MyPhotoCaptures/" & Date.Today.Year & Date.Today.Month.ToString("00") & Date.Today.Day.ToString("00") & Date.Now.Hour.ToString("00") & Date.Now.Minute.ToString("00") & Date.Now.Second.ToString("00") & ".png"
         bm.Save(My.Computer.FileSystem.SpecialDirectories.Desktop & picname, System.Drawing.Imaging.ImageFormat.Png)
         MsgBox("Successfuly saved to: ...\Desktop" & picname)
 

@@ -80,16 +80,16 @@ Partial Public Class Album
                 ' Names already in the local folder are never fetched again. A file changed on the
                 ' server under the same name keeps its old local copy, and a run that failed
                 ' partway picks up only the missing names next time.
-                If Not System.IO.File.Exists(My.Computer.FileSystem.SpecialDirectories.Temp & "\109templates" & "\" & i.Substring(i.LastIndexOf(" ") + 1)) Then
+                If Not System.IO.File.Exists(My.Computer.FileSystem.SpecialDirectories.Temp & "/109templates" & "/" & i.Substring(i.LastIndexOf(" ") + 1)) Then
                     intervine += 1
                     My.Computer.Network.DownloadFile( _
                         "http://www.albumvendor.example/myphotoalbum/405template/" _
                          & i.Substring(i.LastIndexOf(" ") + 1), _
-                        My.Computer.FileSystem.SpecialDirectories.Temp & "\109templates" & "\" & _
+                        My.Computer.FileSystem.SpecialDirectories.Temp & "/109templates" & "/" & _
                          i.Substring(i.LastIndexOf(" ") + 1))
                     ' A thumbnail is drawn for each new template as soon as it lands. Templates
                     ' already on disk are not drawn here.
-                    draw_thumb(My.Computer.FileSystem.SpecialDirectories.Temp & "\109templates" & "\" & i.Substring(i.LastIndexOf(" ") + 1))
+                    draw_thumb(My.Computer.FileSystem.SpecialDirectories.Temp & "/109templates" & "/" & i.Substring(i.LastIndexOf(" ") + 1))
                     status1.Text = "Downloading templates... please wait... ["
                     status1.Text += intervine & "]"
                     ' The downloads run synchronously on the UI thread. DoEvents lets the status
@@ -147,11 +147,11 @@ oops:
             ' Masks accept only lowercase ".png" and ".gif" names. The same plain-file-name rule
             ' as for templates keeps each path inside the masks folder.
             If (i.EndsWith(".png") Or i.EndsWith(".gif")) AndAlso IsPlainFileName(i.Substring(i.LastIndexOf(" ") + 1)) Then
-                If Not System.IO.File.Exists(My.Computer.FileSystem.SpecialDirectories.Temp & "\109masks" & "\" & i.Substring(i.LastIndexOf(" ") + 1)) Then
+                If Not System.IO.File.Exists(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks" & "/" & i.Substring(i.LastIndexOf(" ") + 1)) Then
                     My.Computer.Network.DownloadFile( _
                         "http://www.albumvendor.example/myphotoalbum/405mask/" _
                          & i.Substring(i.LastIndexOf(" ") + 1), _
-                        My.Computer.FileSystem.SpecialDirectories.Temp & "\109masks" & "\" & _
+                        My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks" & "/" & _
                          i.Substring(i.LastIndexOf(" ") + 1))
                 End If
             End If
@@ -200,11 +200,11 @@ oops:
             ' Backgrounds use the same extension and file-name rules as masks, but they go into
             ' their own folder.
             If (i.EndsWith(".png") Or i.EndsWith(".gif")) AndAlso IsPlainFileName(i.Substring(i.LastIndexOf(" ") + 1)) Then
-                If Not System.IO.File.Exists(My.Computer.FileSystem.SpecialDirectories.Temp & "\109backgrounds" & "\" & i.Substring(i.LastIndexOf(" ") + 1)) Then
+                If Not System.IO.File.Exists(My.Computer.FileSystem.SpecialDirectories.Temp & "/109backgrounds" & "/" & i.Substring(i.LastIndexOf(" ") + 1)) Then
                     My.Computer.Network.DownloadFile( _
                         "http://www.albumvendor.example/myphotoalbum/405backg/" _
                          & i.Substring(i.LastIndexOf(" ") + 1), _
-                        My.Computer.FileSystem.SpecialDirectories.Temp & "\109backgrounds" & "\" & _
+                        My.Computer.FileSystem.SpecialDirectories.Temp & "/109backgrounds" & "/" & _
                          i.Substring(i.LastIndexOf(" ") + 1))
                 End If
             End If

@@ -29,8 +29,8 @@ Partial Public Class Album
                         If s_arr.Length > 1 Then
                             ' Field 0 picks one of seven preview shapes, 0 to 6, in draw_thumb.
                             ' Field 1 must be from 3 to 8.
-                            If no1(s_arr.GetValue(0)) < 0 Or no1(s_arr.GetValue(0)) > 6 Then chc_Validity = False : Exit Function
-                            If no1(s_arr.GetValue(1)) < 3 Or no1(s_arr.GetValue(1)) > 8 Then chc_Validity = False : Exit Function
+                            If get_no1(s_arr.GetValue(0)) < 0 Or get_no1(s_arr.GetValue(0)) > 6 Then chc_Validity = False : Exit Function
+                            If get_no1(s_arr.GetValue(1)) < 3 Or get_no1(s_arr.GetValue(1)) > 8 Then chc_Validity = False : Exit Function
                         Else
                             chc_Validity = False : Exit Function
                         End If
@@ -41,10 +41,10 @@ Partial Public Class Album
                         ' characters, fields 6 and 7 are limited to 0-3 and 0-2, and fields 5 to 9
                         ' are compared with spaces removed.
                         If s_arr.Length = 10 Then
-                            If no(s_arr.GetValue(0)) < 0 Then chc_Validity = False : Exit Function
-                            If no(s_arr.GetValue(1)) < 0 Then chc_Validity = False : Exit Function
-                            If no(s_arr.GetValue(2)) < 0 Then chc_Validity = False : Exit Function
-                            If no(s_arr.GetValue(3)) < 0 Then chc_Validity = False : Exit Function
+                            If get_no(s_arr.GetValue(0)) < 0 Then chc_Validity = False : Exit Function
+                            If get_no(s_arr.GetValue(1)) < 0 Then chc_Validity = False : Exit Function
+                            If get_no(s_arr.GetValue(2)) < 0 Then chc_Validity = False : Exit Function
+                            If get_no(s_arr.GetValue(3)) < 0 Then chc_Validity = False : Exit Function
                             If s_arr.GetValue(4).length < 2 Then chc_Validity = False : Exit Function
                             If s_arr.GetValue(5).replace(" ", "") < 0 Then chc_Validity = False : Exit Function
                             If s_arr.GetValue(6).replace(" ", "") < 0 Or s_arr.GetValue(6).replace(" ", "") > 3 Then chc_Validity = False : Exit Function
@@ -60,10 +60,10 @@ Partial Public Class Album
                         ' An image line needs exactly five fields: four box values, then a mask
                         ' number.
                         If s_arr.Length = 5 Then
-                            If no(s_arr.GetValue(0)) < 0 Then chc_Validity = False : Exit Function
-                            If no(s_arr.GetValue(1)) < 0 Then chc_Validity = False : Exit Function
-                            If no(s_arr.GetValue(2)) < 0 Then chc_Validity = False : Exit Function
-                            If no(s_arr.GetValue(3)) < 0 Then chc_Validity = False : Exit Function
+                            If get_no(s_arr.GetValue(0)) < 0 Then chc_Validity = False : Exit Function
+                            If get_no(s_arr.GetValue(1)) < 0 Then chc_Validity = False : Exit Function
+                            If get_no(s_arr.GetValue(2)) < 0 Then chc_Validity = False : Exit Function
+                            If get_no(s_arr.GetValue(3)) < 0 Then chc_Validity = False : Exit Function
                             If s_arr.GetValue(4).replace(" ", "") < 0 Then chc_Validity = False : Exit Function
                         Else
                             chc_Validity = False : Exit Function
@@ -121,43 +121,43 @@ Partial Public Class Album
                         s_arr = line.GetValue(1).split(",")
                         ' Even codes are upright and odd codes are the same size turned sideways:
                         ' 0/1 are 93x120, 2/3 are 91x128, 4/5 are 46x128 and 6 is 91x91.
-                        If no1(s_arr.GetValue(0)) = 0 Then
+                        If get_no1(s_arr.GetValue(0)) = 0 Then
                             pic = New Bitmap(93, 120)
                             G = Graphics.FromImage(pic)
                             G.FillRectangle(Brushes.White, New RectangleF(0, 0, 93, 120))
                             pCode = "Letter"
                         End If
-                        If no1(s_arr.GetValue(0)) = 1 Then
+                        If get_no1(s_arr.GetValue(0)) = 1 Then
                             pic = New Bitmap(120, 93)
                             G = Graphics.FromImage(pic)
                             G.FillRectangle(Brushes.White, New RectangleF(0, 0, 120, 93))
                             pCode = "Letter"
                         End If
-                        If no1(s_arr.GetValue(0)) = 2 Then
+                        If get_no1(s_arr.GetValue(0)) = 2 Then
                             pic = New Bitmap(91, 128)
                             G = Graphics.FromImage(pic)
                             G.FillRectangle(Brushes.White, New RectangleF(0, 0, 91, 128))
                             pCode = "A4"
                         End If
-                        If no1(s_arr.GetValue(0)) = 3 Then
+                        If get_no1(s_arr.GetValue(0)) = 3 Then
                             pic = New Bitmap(128, 91)
                             G = Graphics.FromImage(pic)
                             G.FillRectangle(Brushes.White, New RectangleF(0, 0, 128, 91))
                             pCode = "A4"
                         End If
-                        If no1(s_arr.GetValue(0)) = 4 Then
+                        If get_no1(s_arr.GetValue(0)) = 4 Then
                             pic = New Bitmap(46, 128)
                             G = Graphics.FromImage(pic)
                             G.FillRectangle(Brushes.White, New RectangleF(0, 0, 46, 128))
                             pCode = "A5"
                         End If
-                        If no1(s_arr.GetValue(0)) = 5 Then
+                        If get_no1(s_arr.GetValue(0)) = 5 Then
                             pic = New Bitmap(128, 46)
                             G = Graphics.FromImage(pic)
                             G.FillRectangle(Brushes.White, New RectangleF(0, 0, 128, 46))
                             pCode = "A5"
                         End If
-                        If no1(s_arr.GetValue(0)) = 6 Then
+                        If get_no1(s_arr.GetValue(0)) = 6 Then
                             pic = New Bitmap(91, 91)
                             G = Graphics.FromImage(pic)
                             G.FillRectangle(Brushes.White, New RectangleF(0, 0, 91, 91))
@@ -169,10 +169,10 @@ Partial Public Class Album
                         G2 = Graphics.FromImage(thubk)
 
                         If s_arr.Length > 3 Then
-                            If My.Computer.FileSystem.FileExists(My.Computer.FileSystem.SpecialDirectories.Temp & "\109masks\" & no1(s_arr.GetValue(3)) & ".png") Then
-                                G2.DrawImage(Drawing.Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & "\109masks\" & no1(s_arr.GetValue(3)) & ".png"), New RectangleF(0, 0, pic.Width, pic.Height))
-                            ElseIf My.Computer.FileSystem.FileExists(My.Computer.FileSystem.SpecialDirectories.Temp & "\109masks\" & no1(s_arr.GetValue(3)) & ".gif") Then
-                                G2.DrawImage(Drawing.Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & "\109masks\" & no1(s_arr.GetValue(3)) & ".gif"), New RectangleF(0, 0, pic.Width, pic.Height))
+                            If My.Computer.FileSystem.FileExists(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & get_no1(s_arr.GetValue(3)) & ".png") Then
+                                G2.DrawImage(Drawing.Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & get_no1(s_arr.GetValue(3)) & ".png"), New RectangleF(0, 0, pic.Width, pic.Height))
+                            ElseIf My.Computer.FileSystem.FileExists(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & get_no1(s_arr.GetValue(3)) & ".gif") Then
+                                G2.DrawImage(Drawing.Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & get_no1(s_arr.GetValue(3)) & ".gif"), New RectangleF(0, 0, pic.Width, pic.Height))
                             End If
                         End If
 
@@ -189,13 +189,13 @@ Partial Public Class Album
                         ' The page mask layer is drawn again for every box, so its opaque parts
                         ' cover boxes drawn earlier. Its transparent parts leave them visible.
                         G.DrawImage(thubk, 0, 0, pic.Width, pic.Height)
-                        G.FillRectangle(bx_clr.GetValue(temp_clr), New RectangleF(half_no(s_arr.GetValue(0)), half_no(s_arr.GetValue(1)), half_no(s_arr.GetValue(2)), half_no(s_arr.GetValue(3))))
-                        If no(s_arr.GetValue(4)) > 0 Then
+                        G.FillRectangle(bx_clr.GetValue(temp_clr), New RectangleF(get_half_no(s_arr.GetValue(0)), get_half_no(s_arr.GetValue(1)), get_half_no(s_arr.GetValue(2)), get_half_no(s_arr.GetValue(3))))
+                        If get_no(s_arr.GetValue(4)) > 0 Then
                             ' The box mask is drawn one pixel wider and taller than the box.
-                            If My.Computer.FileSystem.FileExists(My.Computer.FileSystem.SpecialDirectories.Temp & "\109masks\" & no1(s_arr.GetValue(4)) & ".png") Then
-                                G.DrawImage(Drawing.Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & "\109masks\" & no1(s_arr.GetValue(4)) & ".png"), New RectangleF(half_no(s_arr.GetValue(0)), half_no(s_arr.GetValue(1)), half_no(s_arr.GetValue(2)) + 1, half_no(s_arr.GetValue(3)) + 1))
-                            ElseIf My.Computer.FileSystem.FileExists(My.Computer.FileSystem.SpecialDirectories.Temp & "\109masks\" & no1(s_arr.GetValue(4)) & ".gif") Then
-                                G.DrawImage(Drawing.Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & "\109masks\" & no1(s_arr.GetValue(4)) & ".gif"), New RectangleF(half_no(s_arr.GetValue(0)), half_no(s_arr.GetValue(1)), half_no(s_arr.GetValue(2)) + 1, half_no(s_arr.GetValue(3)) + 1))
+                            If My.Computer.FileSystem.FileExists(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & get_no1(s_arr.GetValue(4)) & ".png") Then
+                                G.DrawImage(Drawing.Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & get_no1(s_arr.GetValue(4)) & ".png"), New RectangleF(get_half_no(s_arr.GetValue(0)), get_half_no(s_arr.GetValue(1)), get_half_no(s_arr.GetValue(2)) + 1, get_half_no(s_arr.GetValue(3)) + 1))
+                            ElseIf My.Computer.FileSystem.FileExists(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & get_no1(s_arr.GetValue(4)) & ".gif") Then
+                                G.DrawImage(Drawing.Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & get_no1(s_arr.GetValue(4)) & ".gif"), New RectangleF(get_half_no(s_arr.GetValue(0)), get_half_no(s_arr.GetValue(1)), get_half_no(s_arr.GetValue(2)) + 1, get_half_no(s_arr.GetValue(3)) + 1))
                             End If
                         End If
                         ' The border and page label are drawn only inside image handling, after

@@ -98,11 +98,11 @@ Partial Public Class Album
                         ' The fourth page field is the page mask number. A .png is used before a
                         ' .gif of the same number.
                         If segs_size.Length > 3 Then
-                            If My.Computer.FileSystem.FileExists(My.Computer.FileSystem.SpecialDirectories.Temp & "\109masks\" & get_no1(segs_size.GetValue(3)) & ".png") Then
-                                gpx.DrawImage(System.Drawing.Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & "\109masks\" & get_no1(segs_size.GetValue(3)) & ".png"), New RectangleF(0, 0, pic.Width, pic.Height))
+                            If My.Computer.FileSystem.FileExists(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & get_no1(segs_size.GetValue(3)) & ".png") Then
+                                gpx.DrawImage(System.Drawing.Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & get_no1(segs_size.GetValue(3)) & ".png"), New RectangleF(0, 0, pic.Width, pic.Height))
 
-                            ElseIf My.Computer.FileSystem.FileExists(My.Computer.FileSystem.SpecialDirectories.Temp & "\109masks\" & get_no1(segs_size.GetValue(3)) & ".gif") Then
-                                gpx.DrawImage(System.Drawing.Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & "\109masks\" & get_no1(segs_size.GetValue(3)) & ".gif"), New RectangleF(0, 0, pic.Width, pic.Height))
+                            ElseIf My.Computer.FileSystem.FileExists(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & get_no1(segs_size.GetValue(3)) & ".gif") Then
+                                gpx.DrawImage(System.Drawing.Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & get_no1(segs_size.GetValue(3)) & ".gif"), New RectangleF(0, 0, pic.Width, pic.Height))
 
                             End If
 
@@ -126,11 +126,11 @@ Partial Public Class Album
                         ' The fifth field is the slot mask number. The mask is drawn one pixel
                         ' wider and taller than its slot.
                         If get_no(segs_size.GetValue(4)) > 0 Then
-                            If My.Computer.FileSystem.FileExists(My.Computer.FileSystem.SpecialDirectories.Temp & "\109masks\" & get_no1(segs_size.GetValue(4)) & ".png") Then
-                                g.DrawImage(System.Drawing.Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & "\109masks\" & get_no1(segs_size.GetValue(4)) & ".png"), New RectangleF(get_half_no(segs_size.GetValue(0)), get_half_no(segs_size.GetValue(1)), get_half_no(segs_size.GetValue(2)) + 1, get_half_no(segs_size.GetValue(3)) + 1))
+                            If My.Computer.FileSystem.FileExists(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & get_no1(segs_size.GetValue(4)) & ".png") Then
+                                g.DrawImage(System.Drawing.Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & get_no1(segs_size.GetValue(4)) & ".png"), New RectangleF(get_half_no(segs_size.GetValue(0)), get_half_no(segs_size.GetValue(1)), get_half_no(segs_size.GetValue(2)) + 1, get_half_no(segs_size.GetValue(3)) + 1))
 
-                            ElseIf My.Computer.FileSystem.FileExists(My.Computer.FileSystem.SpecialDirectories.Temp & "\109masks\" & get_no1(segs_size.GetValue(4)) & ".gif") Then
-                                g.DrawImage(System.Drawing.Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & "\109masks\" & get_no1(segs_size.GetValue(4)) & ".gif"), New RectangleF(get_half_no(segs_size.GetValue(0)), get_half_no(segs_size.GetValue(1)), get_half_no(segs_size.GetValue(2)) + 1, get_half_no(segs_size.GetValue(3)) + 1))
+                            ElseIf My.Computer.FileSystem.FileExists(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & get_no1(segs_size.GetValue(4)) & ".gif") Then
+                                g.DrawImage(System.Drawing.Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & get_no1(segs_size.GetValue(4)) & ".gif"), New RectangleF(get_half_no(segs_size.GetValue(0)), get_half_no(segs_size.GetValue(1)), get_half_no(segs_size.GetValue(2)) + 1, get_half_no(segs_size.GetValue(3)) + 1))
 
                             End If
                         End If

@@ -133,25 +133,25 @@ Partial Public Class Album
                             ' Masks are looked up by number as <n>.png, then <n>.gif, in the
                             ' 109masks folder under the temp directory. PNG wins when both exist,
                             ' and when neither exists nothing here changes.
-                            If My.Computer.FileSystem.FileExists(My.Computer.FileSystem.SpecialDirectories.Temp & "\109masks\" & get_no1(prop.GetValue(3)) & ".png") = True Then
+                            If My.Computer.FileSystem.FileExists(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & get_no1(prop.GetValue(3)) & ".png") = True Then
                                 ' The mask is scaled by milim / panscan and truncated by Int. With
                                 ' that ratio at 2, a 1000 x 1400 image becomes 500 x 700. A ratio
                                 ' larger than a side gives 0, and the Bitmap constructor then
                                 ' throws.
-                                Dim w As Integer = Int(Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & "\109masks\" & get_no1(prop.GetValue(3)) & ".png").Width / (milim / panscan))
-                                Dim h As Integer = Int(Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & "\109masks\" & get_no1(prop.GetValue(3)) & ".png").Height / (milim / panscan))
+                                Dim w As Integer = Int(Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & get_no1(prop.GetValue(3)) & ".png").Width / (milim / panscan))
+                                Dim h As Integer = Int(Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & get_no1(prop.GetValue(3)) & ".png").Height / (milim / panscan))
                                 Dim bm As New Bitmap(w, h) : Dim g As Graphics = Graphics.FromImage(bm)
-                                g.DrawImage(Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & "\109masks\" & get_no1(prop.GetValue(3)) & ".png"), 0, 0, bm.Width, bm.Height)
+                                g.DrawImage(Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & get_no1(prop.GetValue(3)) & ".png"), 0, 0, bm.Width, bm.Height)
                                 ' ComboBox1 is only set when a mask file is found, and an index
                                 ' outside its item list throws. printPage gets the scaled copy,
                                 ' while LabelBackIma gets the file at its own size.
-                                ComboBox1.SelectedIndex = CInt(get_no1(prop.GetValue(2))) : printPage.BackgroundImage = bm : LabelBackIma.Image = Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & "\109masks\" & get_no1(prop.GetValue(3)) & ".png")
-                            ElseIf My.Computer.FileSystem.FileExists(My.Computer.FileSystem.SpecialDirectories.Temp & "\109masks\" & get_no1(prop.GetValue(3)) & ".gif") = True Then
-                                Dim w As Integer = Int(Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & "\109masks\" & get_no1(prop.GetValue(3)) & ".gif").Width / (milim / panscan))
-                                Dim h As Integer = Int(Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & "\109masks\" & get_no1(prop.GetValue(3)) & ".gif").Height / (milim / panscan))
+                                ComboBox1.SelectedIndex = CInt(get_no1(prop.GetValue(2))) : printPage.BackgroundImage = bm : LabelBackIma.Image = Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & get_no1(prop.GetValue(3)) & ".png")
+                            ElseIf My.Computer.FileSystem.FileExists(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & get_no1(prop.GetValue(3)) & ".gif") = True Then
+                                Dim w As Integer = Int(Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & get_no1(prop.GetValue(3)) & ".gif").Width / (milim / panscan))
+                                Dim h As Integer = Int(Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & get_no1(prop.GetValue(3)) & ".gif").Height / (milim / panscan))
                                 Dim bm As New Bitmap(w, h) : Dim g As Graphics = Graphics.FromImage(bm)
-                                g.DrawImage(Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & "\109masks\" & get_no1(prop.GetValue(3)) & ".gif"), 0, 0, bm.Width, bm.Height)
-                                ComboBox1.SelectedIndex = CInt(get_no1(prop.GetValue(2))) : printPage.BackgroundImage = bm : LabelBackIma.Image = Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & "\109masks\" & get_no1(prop.GetValue(3)) & ".gif")
+                                g.DrawImage(Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & get_no1(prop.GetValue(3)) & ".gif"), 0, 0, bm.Width, bm.Height)
+                                ComboBox1.SelectedIndex = CInt(get_no1(prop.GetValue(2))) : printPage.BackgroundImage = bm : LabelBackIma.Image = Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & get_no1(prop.GetValue(3)) & ".gif")
                             End If
                         End If
                     End If
@@ -184,16 +184,16 @@ Partial Public Class Album
                                 ' The mask is stretched to the panel's size and does not keep its
                                 ' own aspect ratio.
                                 Dim ni1 As New Bitmap(Panel1.Width, Panel1.Height)
-                                If My.Computer.FileSystem.FileExists(My.Computer.FileSystem.SpecialDirectories.Temp & "\109masks\" & get_no1(prop.GetValue(4)) & ".png") = True Then
+                                If My.Computer.FileSystem.FileExists(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & get_no1(prop.GetValue(4)) & ".png") = True Then
                                     Dim g As Graphics = Graphics.FromImage(ni1)
-                                    g.DrawImage(Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & "\109masks\" & get_no1(prop.GetValue(4)) & ".png"), 0, 0, Panel1.Width, Panel1.Height)
+                                    g.DrawImage(Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & get_no1(prop.GetValue(4)) & ".png"), 0, 0, Panel1.Width, Panel1.Height)
                                     PictureBox1.Image = ni1
                                     ' Tag holds the mask file name with its extension. It is only
                                     ' set when the mask was drawn.
                                     PictureBox1.Tag = get_no1(prop.GetValue(4)) & ".png"
-                                ElseIf My.Computer.FileSystem.FileExists(My.Computer.FileSystem.SpecialDirectories.Temp & "\109masks\" & get_no1(prop.GetValue(4)) & ".gif") = True Then
+                                ElseIf My.Computer.FileSystem.FileExists(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & get_no1(prop.GetValue(4)) & ".gif") = True Then
                                     Dim g As Graphics = Graphics.FromImage(ni1)
-                                    g.DrawImage(Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & "\109masks\" & get_no1(prop.GetValue(4)) & ".gif"), 0, 0, Panel1.Width, Panel1.Height)
+                                    g.DrawImage(Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & get_no1(prop.GetValue(4)) & ".gif"), 0, 0, Panel1.Width, Panel1.Height)
                                     PictureBox1.Image = ni1
                                     PictureBox1.Tag = get_no1(prop.GetValue(4)) & ".gif"
                                 End If
@@ -209,14 +209,14 @@ Partial Public Class Album
                             ToolTip1.SetToolTip(PictureBox2, get_no1(prop.GetValue(2)) / 10 & "x" & get_no1(prop.GetValue(3)) / 10)
                             If get_no1(prop.GetValue(4)) > 0 Then
                                 Dim ni1 As New Bitmap(Panel2.Width, Panel2.Height)
-                                If My.Computer.FileSystem.FileExists(My.Computer.FileSystem.SpecialDirectories.Temp & "\109masks\" & get_no1(prop.GetValue(4)) & ".png") = True Then
+                                If My.Computer.FileSystem.FileExists(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & get_no1(prop.GetValue(4)) & ".png") = True Then
                                     Dim g As Graphics = Graphics.FromImage(ni1)
-                                    g.DrawImage(Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & "\109masks\" & get_no1(prop.GetValue(4)) & ".png"), 0, 0, Panel2.Width, Panel2.Height)
+                                    g.DrawImage(Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & get_no1(prop.GetValue(4)) & ".png"), 0, 0, Panel2.Width, Panel2.Height)
                                     PictureBox2.Image = ni1
                                     PictureBox2.Tag = get_no1(prop.GetValue(4)) & ".png"
-                                ElseIf My.Computer.FileSystem.FileExists(My.Computer.FileSystem.SpecialDirectories.Temp & "\109masks\" & get_no1(prop.GetValue(4)) & ".gif") = True Then
+                                ElseIf My.Computer.FileSystem.FileExists(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & get_no1(prop.GetValue(4)) & ".gif") = True Then
                                     Dim g As Graphics = Graphics.FromImage(ni1)
-                                    g.DrawImage(Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & "\109masks\" & get_no1(prop.GetValue(4)) & ".gif"), 0, 0, Panel2.Width, Panel2.Height)
+                                    g.DrawImage(Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & get_no1(prop.GetValue(4)) & ".gif"), 0, 0, Panel2.Width, Panel2.Height)
                                     PictureBox2.Image = ni1
                                     PictureBox2.Tag = get_no1(prop.GetValue(4)) & ".gif"
                                 End If
@@ -231,14 +231,14 @@ Partial Public Class Album
                             ToolTip1.SetToolTip(PictureBox3, get_no1(prop.GetValue(2)) / 10 & "x" & get_no1(prop.GetValue(3)) / 10)
                             If get_no1(prop.GetValue(4)) > 0 Then
                                 Dim ni1 As New Bitmap(Panel3.Width, Panel3.Height)
-                                If My.Computer.FileSystem.FileExists(My.Computer.FileSystem.SpecialDirectories.Temp & "\109masks\" & get_no1(prop.GetValue(4)) & ".png") = True Then
+                                If My.Computer.FileSystem.FileExists(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & get_no1(prop.GetValue(4)) & ".png") = True Then
                                     Dim g As Graphics = Graphics.FromImage(ni1)
-                                    g.DrawImage(Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & "\109masks\" & get_no1(prop.GetValue(4)) & ".png"), 0, 0, Panel3.Width, Panel3.Height)
+                                    g.DrawImage(Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & get_no1(prop.GetValue(4)) & ".png"), 0, 0, Panel3.Width, Panel3.Height)
                                     PictureBox3.Image = ni1
                                     PictureBox3.Tag = get_no1(prop.GetValue(4)) & ".png"
-                                ElseIf My.Computer.FileSystem.FileExists(My.Computer.FileSystem.SpecialDirectories.Temp & "\109masks\" & get_no1(prop.GetValue(4)) & ".gif") = True Then
+                                ElseIf My.Computer.FileSystem.FileExists(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & get_no1(prop.GetValue(4)) & ".gif") = True Then
                                     Dim g As Graphics = Graphics.FromImage(ni1)
-                                    g.DrawImage(Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & "\109masks\" & get_no1(prop.GetValue(4)) & ".gif"), 0, 0, Panel3.Width, Panel3.Height)
+                                    g.DrawImage(Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & get_no1(prop.GetValue(4)) & ".gif"), 0, 0, Panel3.Width, Panel3.Height)
                                     PictureBox3.Image = ni1
                                     PictureBox3.Tag = get_no1(prop.GetValue(4)) & ".gif"
                                 End If
@@ -253,14 +253,14 @@ Partial Public Class Album
                             ToolTip1.SetToolTip(PictureBox4, get_no1(prop.GetValue(2)) / 10 & "x" & get_no1(prop.GetValue(3)) / 10)
                             If get_no1(prop.GetValue(4)) > 0 Then
                                 Dim ni1 As New Bitmap(Panel4.Width, Panel4.Height)
-                                If My.Computer.FileSystem.FileExists(My.Computer.FileSystem.SpecialDirectories.Temp & "\109masks\" & get_no1(prop.GetValue(4)) & ".png") = True Then
+                                If My.Computer.FileSystem.FileExists(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & get_no1(prop.GetValue(4)) & ".png") = True Then
                                     Dim g As Graphics = Graphics.FromImage(ni1)
-                                    g.DrawImage(Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & "\109masks\" & get_no1(prop.GetValue(4)) & ".png"), 0, 0, Panel4.Width, Panel4.Height)
+                                    g.DrawImage(Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & get_no1(prop.GetValue(4)) & ".png"), 0, 0, Panel4.Width, Panel4.Height)
                                     PictureBox4.Image = ni1
                                     PictureBox4.Tag = get_no1(prop.GetValue(4)) & ".png"
-                                ElseIf My.Computer.FileSystem.FileExists(My.Computer.FileSystem.SpecialDirectories.Temp & "\109masks\" & get_no1(prop.GetValue(4)) & ".gif") = True Then
+                                ElseIf My.Computer.FileSystem.FileExists(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & get_no1(prop.GetValue(4)) & ".gif") = True Then
                                     Dim g As Graphics = Graphics.FromImage(ni1)
-                                    g.DrawImage(Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & "\109masks\" & get_no1(prop.GetValue(4)) & ".gif"), 0, 0, Panel4.Width, Panel4.Height)
+                                    g.DrawImage(Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & get_no1(prop.GetValue(4)) & ".gif"), 0, 0, Panel4.Width, Panel4.Height)
                                     PictureBox4.Image = ni1
                                     PictureBox4.Tag = get_no1(prop.GetValue(4)) & ".gif"
                                 End If
@@ -275,14 +275,14 @@ Partial Public Class Album
                             ToolTip1.SetToolTip(PictureBox5, get_no1(prop.GetValue(2)) / 10 & "x" & get_no1(prop.GetValue(3)) / 10)
                             If get_no1(prop.GetValue(4)) > 0 Then
                                 Dim ni1 As New Bitmap(Panel5.Width, Panel5.Height)
-                                If My.Computer.FileSystem.FileExists(My.Computer.FileSystem.SpecialDirectories.Temp & "\109masks\" & get_no1(prop.GetValue(4)) & ".png") = True Then
+                                If My.Computer.FileSystem.FileExists(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & get_no1(prop.GetValue(4)) & ".png") = True Then
                                     Dim g As Graphics = Graphics.FromImage(ni1)
-                                    g.DrawImage(Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & "\109masks\" & get_no1(prop.GetValue(4)) & ".png"), 0, 0, Panel5.Width, Panel5.Height)
+                                    g.DrawImage(Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & get_no1(prop.GetValue(4)) & ".png"), 0, 0, Panel5.Width, Panel5.Height)
                                     PictureBox5.Image = ni1
                                     PictureBox5.Tag = get_no1(prop.GetValue(4)) & ".png"
-                                ElseIf My.Computer.FileSystem.FileExists(My.Computer.FileSystem.SpecialDirectories.Temp & "\109masks\" & get_no1(prop.GetValue(4)) & ".gif") = True Then
+                                ElseIf My.Computer.FileSystem.FileExists(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & get_no1(prop.GetValue(4)) & ".gif") = True Then
                                     Dim g As Graphics = Graphics.FromImage(ni1)
-                                    g.DrawImage(Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & "\109masks\" & get_no1(prop.GetValue(4)) & ".gif"), 0, 0, Panel5.Width, Panel5.Height)
+                                    g.DrawImage(Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & get_no1(prop.GetValue(4)) & ".gif"), 0, 0, Panel5.Width, Panel5.Height)
                                     PictureBox5.Image = ni1
                                     PictureBox5.Tag = get_no1(prop.GetValue(4)) & ".gif"
                                 End If
@@ -297,14 +297,14 @@ Partial Public Class Album
                             ToolTip1.SetToolTip(PictureBox6, get_no1(prop.GetValue(2)) / 10 & "x" & get_no1(prop.GetValue(3)) / 10)
                             If get_no1(prop.GetValue(4)) > 0 Then
                                 Dim ni1 As New Bitmap(Panel6.Width, Panel6.Height)
-                                If My.Computer.FileSystem.FileExists(My.Computer.FileSystem.SpecialDirectories.Temp & "\109masks\" & get_no1(prop.GetValue(4)) & ".png") = True Then
+                                If My.Computer.FileSystem.FileExists(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & get_no1(prop.GetValue(4)) & ".png") = True Then
                                     Dim g As Graphics = Graphics.FromImage(ni1)
-                                    g.DrawImage(Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & "\109masks\" & get_no1(prop.GetValue(4)) & ".png"), 0, 0, Panel6.Width, Panel6.Height)
+                                    g.DrawImage(Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & get_no1(prop.GetValue(4)) & ".png"), 0, 0, Panel6.Width, Panel6.Height)
                                     PictureBox6.Image = ni1
                                     PictureBox6.Tag = get_no1(prop.GetValue(4)) & ".png"
-                                ElseIf My.Computer.FileSystem.FileExists(My.Computer.FileSystem.SpecialDirectories.Temp & "\109masks\" & get_no1(prop.GetValue(4)) & ".gif") = True Then
+                                ElseIf My.Computer.FileSystem.FileExists(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & get_no1(prop.GetValue(4)) & ".gif") = True Then
                                     Dim g As Graphics = Graphics.FromImage(ni1)
-                                    g.DrawImage(Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & "\109masks\" & get_no1(prop.GetValue(4)) & ".gif"), 0, 0, Panel6.Width, Panel6.Height)
+                                    g.DrawImage(Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & get_no1(prop.GetValue(4)) & ".gif"), 0, 0, Panel6.Width, Panel6.Height)
                                     PictureBox6.Image = ni1
                                     PictureBox6.Tag = get_no1(prop.GetValue(4)) & ".gif"
                                 End If
@@ -319,14 +319,14 @@ Partial Public Class Album
                             ToolTip1.SetToolTip(PictureBox7, get_no1(prop.GetValue(2)) / 10 & "x" & get_no1(prop.GetValue(3)) / 10)
                             If get_no1(prop.GetValue(4)) > 0 Then
                                 Dim ni1 As New Bitmap(Panel7.Width, Panel7.Height)
-                                If My.Computer.FileSystem.FileExists(My.Computer.FileSystem.SpecialDirectories.Temp & "\109masks\" & get_no1(prop.GetValue(4)) & ".png") = True Then
+                                If My.Computer.FileSystem.FileExists(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & get_no1(prop.GetValue(4)) & ".png") = True Then
                                     Dim g As Graphics = Graphics.FromImage(ni1)
-                                    g.DrawImage(Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & "\109masks\" & get_no1(prop.GetValue(4)) & ".png"), 0, 0, Panel7.Width, Panel7.Height)
+                                    g.DrawImage(Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & get_no1(prop.GetValue(4)) & ".png"), 0, 0, Panel7.Width, Panel7.Height)
                                     PictureBox7.Image = ni1
                                     PictureBox7.Tag = get_no1(prop.GetValue(4)) & ".png"
-                                ElseIf My.Computer.FileSystem.FileExists(My.Computer.FileSystem.SpecialDirectories.Temp & "\109masks\" & get_no1(prop.GetValue(4)) & ".gif") = True Then
+                                ElseIf My.Computer.FileSystem.FileExists(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & get_no1(prop.GetValue(4)) & ".gif") = True Then
                                     Dim g As Graphics = Graphics.FromImage(ni1)
-                                    g.DrawImage(Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & "\109masks\" & get_no1(prop.GetValue(4)) & ".gif"), 0, 0, Panel7.Width, Panel7.Height)
+                                    g.DrawImage(Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & get_no1(prop.GetValue(4)) & ".gif"), 0, 0, Panel7.Width, Panel7.Height)
                                     PictureBox7.Image = ni1
                                     PictureBox7.Tag = get_no1(prop.GetValue(4)) & ".gif"
                                 End If
@@ -341,14 +341,14 @@ Partial Public Class Album
                             ToolTip1.SetToolTip(PictureBox8, get_no1(prop.GetValue(2)) / 10 & "x" & get_no1(prop.GetValue(3)) / 10)
                             If get_no1(prop.GetValue(4)) > 0 Then
                                 Dim ni1 As New Bitmap(Panel8.Width, Panel8.Height)
-                                If My.Computer.FileSystem.FileExists(My.Computer.FileSystem.SpecialDirectories.Temp & "\109masks\" & get_no1(prop.GetValue(4)) & ".png") = True Then
+                                If My.Computer.FileSystem.FileExists(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & get_no1(prop.GetValue(4)) & ".png") = True Then
                                     Dim g As Graphics = Graphics.FromImage(ni1)
-                                    g.DrawImage(Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & "\109masks\" & get_no1(prop.GetValue(4)) & ".png"), 0, 0, Panel8.Width, Panel8.Height)
+                                    g.DrawImage(Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & get_no1(prop.GetValue(4)) & ".png"), 0, 0, Panel8.Width, Panel8.Height)
                                     PictureBox8.Image = ni1
                                     PictureBox8.Tag = get_no1(prop.GetValue(4)) & ".png"
-                                ElseIf My.Computer.FileSystem.FileExists(My.Computer.FileSystem.SpecialDirectories.Temp & "\109masks\" & get_no1(prop.GetValue(4)) & ".gif") = True Then
+                                ElseIf My.Computer.FileSystem.FileExists(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & get_no1(prop.GetValue(4)) & ".gif") = True Then
                                     Dim g As Graphics = Graphics.FromImage(ni1)
-                                    g.DrawImage(Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & "\109masks\" & get_no1(prop.GetValue(4)) & ".gif"), 0, 0, Panel8.Width, Panel8.Height)
+                                    g.DrawImage(Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & get_no1(prop.GetValue(4)) & ".gif"), 0, 0, Panel8.Width, Panel8.Height)
                                     PictureBox8.Image = ni1
                                     PictureBox8.Tag = get_no1(prop.GetValue(4)) & ".gif"
                                 End If
@@ -363,14 +363,14 @@ Partial Public Class Album
                             ToolTip1.SetToolTip(PictureBox9, get_no1(prop.GetValue(2)) / 10 & "x" & get_no1(prop.GetValue(3)) / 10)
                             If get_no1(prop.GetValue(4)) > 0 Then
                                 Dim ni1 As New Bitmap(Panel9.Width, Panel9.Height)
-                                If My.Computer.FileSystem.FileExists(My.Computer.FileSystem.SpecialDirectories.Temp & "\109masks\" & get_no1(prop.GetValue(4)) & ".png") = True Then
+                                If My.Computer.FileSystem.FileExists(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & get_no1(prop.GetValue(4)) & ".png") = True Then
                                     Dim g As Graphics = Graphics.FromImage(ni1)
-                                    g.DrawImage(Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & "\109masks\" & get_no1(prop.GetValue(4)) & ".png"), 0, 0, Panel9.Width, Panel9.Height)
+                                    g.DrawImage(Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & get_no1(prop.GetValue(4)) & ".png"), 0, 0, Panel9.Width, Panel9.Height)
                                     PictureBox9.Image = ni1
                                     PictureBox9.Tag = get_no1(prop.GetValue(4)) & ".png"
-                                ElseIf My.Computer.FileSystem.FileExists(My.Computer.FileSystem.SpecialDirectories.Temp & "\109masks\" & get_no1(prop.GetValue(4)) & ".gif") = True Then
+                                ElseIf My.Computer.FileSystem.FileExists(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & get_no1(prop.GetValue(4)) & ".gif") = True Then
                                     Dim g As Graphics = Graphics.FromImage(ni1)
-                                    g.DrawImage(Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & "\109masks\" & get_no1(prop.GetValue(4)) & ".gif"), 0, 0, Panel9.Width, Panel9.Height)
+                                    g.DrawImage(Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & get_no1(prop.GetValue(4)) & ".gif"), 0, 0, Panel9.Width, Panel9.Height)
                                     PictureBox9.Image = ni1
                                     PictureBox9.Tag = get_no1(prop.GetValue(4)) & ".gif"
                                 End If
@@ -385,14 +385,14 @@ Partial Public Class Album
                             ToolTip1.SetToolTip(PictureBox10, get_no1(prop.GetValue(2)) / 10 & "x" & get_no1(prop.GetValue(3)) / 10)
                             If get_no1(prop.GetValue(4)) > 0 Then
                                 Dim ni1 As New Bitmap(Panel10.Width, Panel10.Height)
-                                If My.Computer.FileSystem.FileExists(My.Computer.FileSystem.SpecialDirectories.Temp & "\109masks\" & get_no1(prop.GetValue(4)) & ".png") = True Then
+                                If My.Computer.FileSystem.FileExists(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & get_no1(prop.GetValue(4)) & ".png") = True Then
                                     Dim g As Graphics = Graphics.FromImage(ni1)
-                                    g.DrawImage(Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & "\109masks\" & get_no1(prop.GetValue(4)) & ".png"), 0, 0, Panel10.Width, Panel10.Height)
+                                    g.DrawImage(Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & get_no1(prop.GetValue(4)) & ".png"), 0, 0, Panel10.Width, Panel10.Height)
                                     PictureBox10.Image = ni1
                                     PictureBox10.Tag = get_no1(prop.GetValue(4)) & ".png"
-                                ElseIf My.Computer.FileSystem.FileExists(My.Computer.FileSystem.SpecialDirectories.Temp & "\109masks\" & get_no1(prop.GetValue(4)) & ".gif") = True Then
+                                ElseIf My.Computer.FileSystem.FileExists(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & get_no1(prop.GetValue(4)) & ".gif") = True Then
                                     Dim g As Graphics = Graphics.FromImage(ni1)
-                                    g.DrawImage(Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & "\109masks\" & get_no1(prop.GetValue(4)) & ".gif"), 0, 0, Panel10.Width, Panel10.Height)
+                                    g.DrawImage(Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & get_no1(prop.GetValue(4)) & ".gif"), 0, 0, Panel10.Width, Panel10.Height)
                                     PictureBox10.Image = ni1
                                     PictureBox10.Tag = get_no1(prop.GetValue(4)) & ".gif"
                                 End If

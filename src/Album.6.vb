@@ -5,7 +5,7 @@ Partial Public Class Album
     ''' Bounds are saved as "Left,Top,Width,Height,". The trailing comma makes Split return five
     ''' parts, which is the count Album_Load checks for.
     ''' </summary>
-    Private Sub Album_FormClosing(sender As Object, e As System.Windows.Forms.FormClosingEventArgs)
+    Private Sub Album_FormClosing(sender As Object, e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         If Me.WindowState = FormWindowState.Normal Then
             My.Computer.Registry.SetValue("HKEY_CURRENT_USER\GGALLERY", "Show", CType(Left, String) & "," & CType(Top, String) & "," & CType(Width, String) & "," & CType(Height, String) & ",")
         Else
@@ -13,7 +13,7 @@ Partial Public Class Album
         End If
     End Sub
 
-    Private Sub Album_Load(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Album_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim aSplit As Array
         regok = 1
 
@@ -38,10 +38,21 @@ Partial Public Class Album
         ComboBox1.SelectedIndex = 3
         Label11.Text = "A4"
 
+        ' Frames and captions take the thumbnails' box colours, in the same order.
+        mycolors = New Color() {Color.Violet, Color.DarkViolet, Color.Indigo, Color.Navy, Color.Blue, Color.DodgerBlue, Color.LightSeaGreen, Color.SeaGreen, Color.ForestGreen, Color.OliveDrab, Color.YellowGreen, Color.Goldenrod, Color.Orange, Color.Chocolate, Color.Tomato, Color.Red}
+        norimw = New Integer(0) {} : norimh = New Integer(0) {}
+        Randomize()
+        rancd = ""
+        For i As Integer = 1 To 4 : rancd &= Mid("ABCDEFGHIJKLMNOPQRSTUVWXYZ0123456789", Int(36 * Rnd()) + 1, 1) : Next
+        For Each folder As String In New String() {"/109templates", "/109backgrounds", "/109masks"}
+            My.Computer.FileSystem.CreateDirectory(My.Computer.FileSystem.SpecialDirectories.Temp & folder)
+        Next
+        files_list = My.Computer.FileSystem.GetFiles(My.Computer.FileSystem.SpecialDirectories.Temp & "/109templates", FileIO.SearchOption.SearchTopLevelOnly, "*.ini")
+        bkg_list = My.Computer.FileSystem.GetFiles(My.Computer.FileSystem.SpecialDirectories.Temp & "/109backgrounds")
 
         get_templates()
         get_bkgs()
-        status1.Text = "Successfuly loaded " & CStr(tempind - 1) & " templates! TIP: Double-click a template, from left panel, to start work!"
+        status1.Text = "Successfuly loaded " & CStr(tempind) & " templates! TIP: Double-click a template, from left panel, to start work!"
 
         ' All ten frames share one DragEnter handler and the same hover handlers. Each frame's
         ' DragDrop is wired separately through Handles.
@@ -125,7 +136,19 @@ Partial Public Class Album
         AddHandler bPlus10.MouseLeave, AddressOf bPlus_MouseLeave
         AddHandler bMinus10.MouseEnter, AddressOf bMinus_MouseEnter
         AddHandler bMinus10.MouseLeave, AddressOf bMinus_MouseLeave
+        TimerListPanel.Start()
+    End Sub
 
+    ''' <summary>
+    ''' Runs once, after the window is up: masks first, so that new thumbnails find their masks.
+    ''' </summary>
+    Private Sub TimerListPanel_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TimerListPanel.Tick
+        TimerListPanel.Stop()
+        If IsConnectionAvailable("http://www.albumvendor.example/") Then
+            dowmask()
+            dowbackg()
+            dowtempl()
+        End If
     End Sub
 
     ''' <summary>

@@ -81,10 +81,10 @@ Partial Public Class Album
     Public regok As Integer
 
     ''' <summary>
-    ''' In a VB Dim list the trailing As applies to every name, so both fields are Decimal and both
-    ''' start at zero.
+    ''' milim is hundredths of an inch (print units) per millimetre; panscan is screen pixels per
+    ''' millimetre, 2 until a template sets it.
     ''' </summary>
-    Dim milim, panscan As Decimal
+    Dim milim As Decimal = 100 / 25.4D, panscan As Decimal = 2
     Dim tempind As Integer
     ''' <summary>
     ''' Bitmap wraps an unmanaged GDI+ image, so whoever assigns a new one here also decides when

@@ -1,0 +1,10 @@
+#!/bin/sh
+# Stand-in printer for MiteZo (a device, not rebuilt): starts CUPS and makes a default queue,
+# MiteZoPDF, that prints to PDF through Debian's cups-pdf backend (the PDF folder of the job's
+# user's home), with the papers and resolutions of MiteZo-PDF.ppd beside this file. Run as root.
+set -e
+dir=$(cd "$(dirname "$0")" && pwd)
+pgrep -x cupsd >/dev/null || cupsd
+for i in $(seq 40); do lpstat -r >/dev/null 2>&1 && break; sleep 0.25; done
+lpadmin -p MiteZoPDF -v cups-pdf:/ -E -P "$dir/MiteZo-PDF.ppd"
+lpadmin -d MiteZoPDF
