@@ -5,6 +5,6 @@
 set -e
 dir=$(cd "$(dirname "$0")" && pwd)
 pgrep -x cupsd >/dev/null || cupsd
-for i in $(seq 40); do lpstat -r >/dev/null 2>&1 && break; sleep 0.25; done
+for i in $(seq 40); do lpstat -r 2>/dev/null | grep -q "is running" && break; sleep 0.25; done
 lpadmin -p MiteZoPDF -v cups-pdf:/ -E -P "$dir/MiteZo-PDF.ppd"
 lpadmin -d MiteZoPDF
