@@ -73,15 +73,9 @@ Friend Module Helpers
         End Try
     End Function
 
-    Friend Function Field(target As Object, name As String) As Object
-        Return target.GetType().GetField(name, Flags).GetValue(target)
-    End Function
-
     ''' <summary>Raises a control's event as the user's action does (OnClick, OnDoubleClick...).</summary>
     Friend Sub Raise(control As Control, onEvent As String, Optional args As EventArgs = Nothing)
-        Dim method = GetType(Control).GetMethod(onEvent, Flags)
-        If method Is Nothing Then method = control.GetType().GetMethod(onEvent, Flags)
-        Invoke(control, method.Name, If(args, EventArgs.Empty))
+        Invoke(control, onEvent, If(args, EventArgs.Empty))
     End Sub
 
     ''' <summary>

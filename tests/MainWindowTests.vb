@@ -85,6 +85,21 @@ Public Class MainWindowTests
     End Sub
 
     <Fact>
+    Public Sub MaskedTemplateGivesAThumbnailAndFramesCarryTheirMasks()
+        For Each mask In {"1.png", "2.png", "3.gif"}
+            WriteImage(Path.Combine(TempDir, "109masks", mask), 80, 80, Color.White, True)
+        Next
+        Dim album = LaidOut("page=2,4,3,1", "image=10,10,90,60,2", "image=110,10,90,60,3", "image=10,80,90,60,0")
+        Assert.Equal(1, album.listPanel.Controls.Count)
+        Assert.Equal({"2.png", "3.gif"}, {album.PictureBox1.Tag, album.PictureBox2.Tag})
+        Assert.Equal(album.Panel1.Size, album.PictureBox1.Image.Size)
+        Assert.NotNull(album.PictureBox2.Image)
+        Assert.Null(album.PictureBox3.Image)
+        Assert.Equal(New Size(40, 40), album.printPage.BackgroundImage.Size)
+        Assert.Equal(3, album.ComboBox1.SelectedIndex)
+    End Sub
+
+    <Fact>
     Public Sub BoundsSavedOnCloseComeBackOnTheNextLoad()
         Dim album = OpenAlbum()
         album.Bounds = New Rectangle(30, 40, 700, 650)
