@@ -4,7 +4,7 @@
 # user's home), with the papers and resolutions of MiteZo-PDF.ppd beside this file. Run as root.
 set -e
 dir=$(cd "$(dirname "$0")" && pwd)
-pgrep -x cupsd >/dev/null || cupsd
+lpstat -r 2>/dev/null | grep -q "is running" || cupsd
 for i in $(seq 40); do lpstat -r 2>/dev/null | grep -q "is running" && break; sleep 0.25; done
 lpadmin -p MiteZoPDF -v cups-pdf:/ -E -P "$dir/MiteZo-PDF.ppd"
 lpadmin -d MiteZoPDF
