@@ -12,6 +12,13 @@ Friend Module Helpers
         End Get
     End Property
 
+    ''' <summary>Where SAVE AS writes its pages.</summary>
+    Friend ReadOnly Property CapturesDir As String
+        Get
+            Return Path.Combine(My.Computer.FileSystem.SpecialDirectories.Desktop, "MyPhotoCaptures")
+        End Get
+    End Property
+
     ''' <summary>Empties the program's folders and registry key, and drops the last window.</summary>
     Friend Sub Reset()
         Global.MiteZo.My.MyProject.Forms.Album = Nothing
@@ -21,8 +28,7 @@ Friend Module Helpers
             If Directory.Exists(Path.Combine(TempDir, folder)) Then Directory.Delete(Path.Combine(TempDir, folder), True)
             Directory.CreateDirectory(Path.Combine(TempDir, folder))
         Next
-        Dim captures = Path.Combine(My.Computer.FileSystem.SpecialDirectories.Desktop, "MyPhotoCaptures")
-        If Directory.Exists(captures) Then Directory.Delete(captures, True)
+        If Directory.Exists(CapturesDir) Then Directory.Delete(CapturesDir, True)
         Microsoft.Win32.Registry.CurrentUser.DeleteSubKeyTree("GGALLERY", False)
     End Sub
 
@@ -79,8 +85,8 @@ Friend Module Helpers
     End Sub
 
     ''' <summary>
-    ''' Runs action, and answers the first modal window that it opens with answer, called from a
-    ''' timer on this thread while the window waits (reply). Returns the window's type name.
+    ''' Runs action, and answers the first modal window that it opens with reply, called from a
+    ''' timer on this thread while the window waits. Returns the window's type name.
     ''' </summary>
     Friend Function Answer(action As Action, reply As Action(Of Form)) As String
         Dim before = Application.OpenForms.Cast(Of Form)().ToList()
@@ -145,7 +151,7 @@ Public MustInherit Class AlbumTest
         Return album
     End Function
 
-    Protected Shared Sub Drop(album As Album, panel As Panel, file As String)
+    Protected Shared Sub Drop(panel As Panel, file As String)
         Raise(panel, "OnDragDrop", New DragEventArgs(New DataObject(DataFormats.FileDrop, New String() {file}), 0, 0, 0, DragDropEffects.All, DragDropEffects.All))
     End Sub
 

@@ -12,7 +12,7 @@ Public Class PageTests
         WriteImage(Path.Combine(TempDir, "109backgrounds", "blue.png"), 64, 64, Color.Blue)
         Dim album = LaidOut("page=2,4,3", "image=10,10,90,60,2", "textbox=10,80,190,15,Arial,8,0,0,40,15", "textbox=10,100,190,15,Arial,8,0,1,40,3")
         Raise(album.bkgPanel.Controls(0), "OnDoubleClick")
-        Drop(album, album.Panel1, ImagePath("green.png", 300, 200, Color.Lime))
+        Drop(album.Panel1, ImagePath("green.png", 300, 200, Color.Lime))
         album.TextBox1.Text = "Hello"
         album.TextBox2.Text = "World"
         Return album
@@ -48,7 +48,7 @@ Public Class PageTests
     Public Sub SaveAsWritesThePageAtItsScale()
         Dim album = Page()
         Assert.Equal("MessageBoxForm", Answer(Sub() Raise(album.bSaveAs, "OnClick"), Sub(box) box.Close()))
-        Dim saved = Directory.GetFiles(Path.Combine(My.Computer.FileSystem.SpecialDirectories.Desktop, "MyPhotoCaptures"), "*.png").Single()
+        Dim saved = Directory.GetFiles(CapturesDir, "*.png").Single()
         Using png As New Bitmap(saved)
             Assert.Equal(New Size(840, 1188), png.Size)
             AssertPage(png, 2)
@@ -135,7 +135,7 @@ Public Class PageTests
         Dim saved = Function(mode As Integer) As String
                         album.ComboBox1.SelectedIndex = mode
                         Answer(Sub() Raise(album.bSaveAs, "OnClick"), Sub(box) box.Close())
-                        Dim folder = Path.Combine(My.Computer.FileSystem.SpecialDirectories.Desktop, "MyPhotoCaptures")
+                        Dim folder = CapturesDir
                         Dim file = Directory.GetFiles(folder).Single()
                         Dim corners As String
                         Using png As New Bitmap(file)

@@ -18,9 +18,9 @@ Public Class PhotoTests
     <Fact>
     Public Sub DroppedPhotoCoversTheFrameAndOtherKindsAreIgnored()
         Dim album = LaidOut("page=2,4,3", Frame, Frame)
-        Drop(album, album.Panel2, ImagePath("tall.jpg", 100, 400, Color.Green))
+        Drop(album.Panel2, ImagePath("tall.jpg", 100, 400, Color.Green))
         Assert.Equal(New Rectangle(0, -300, 180, 720), album.PictureBox2.Bounds)
-        Drop(album, album.Panel1, ImagePath("photo.gif", 100, 400, Color.Green))
+        Drop(album.Panel1, ImagePath("photo.gif", 100, 400, Color.Green))
         Assert.Null(album.PictureBox1.BackgroundImage)
 
         Dim files As New DragEventArgs(New DataObject(DataFormats.FileDrop, New String() {"x.png"}), 0, 0, 0, DragDropEffects.All, DragDropEffects.None)
@@ -33,7 +33,7 @@ Public Class PhotoTests
     <Fact>
     Public Sub PanMovesThePhotoAndReleaseClampsItToCoverTheFrame()
         Dim album = LaidOut("page=2,4,3", Frame)
-        Drop(album, album.Panel1, ImagePath("wide.png", 400, 100, Color.Red))
+        Drop(album.Panel1, ImagePath("wide.png", 400, 100, Color.Red))
         Dim drag = Sub(fromX As Integer, toX As Integer, expected As Integer)
                        Cursor.Position = New Point(fromX, 300)
                        Raise(album.PictureBox1, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0))
@@ -55,7 +55,7 @@ Public Class PhotoTests
     <Fact>
     Public Sub ZoomStepsByATenthBetweenOneAndTwo()
         Dim album = LaidOut("page=2,4,3", Frame)
-        Drop(album, album.Panel1, ImagePath("wide.png", 400, 100, Color.Red))
+        Drop(album.Panel1, ImagePath("wide.png", 400, 100, Color.Red))
         Raise(album.bMinus1, "OnClick")
         Assert.Equal({"1", "480"}, {album.zu1.Text, CStr(album.PictureBox1.Width)})
         Raise(album.bPlus1, "OnClick")
