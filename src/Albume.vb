@@ -47,10 +47,13 @@ Partial Public Class Album
 
     Private Sub bPrintP_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bPrintP.Click
 
+        PrintDocument1.PrintController = New Printing.StandardPrintController
         With My.Forms.SplashScreen1
             .PrintPreviewControl1.Document = PrintDocument1
             .ShowDialog()
+            .Dispose()
         End With
+        PrintDocument1.PrintController = New Printing.StandardPrintController
 
     End Sub
 

@@ -79,9 +79,24 @@ Public Class PageTests
         Assert.Equal(New Size(826, 1169), pages.First().Size)
     End Sub
 
+    ''' <summary>PREVIEW, as the user sees it: the preview control's picture once it has drawn.</summary>
+    Private Shared Function Preview(album As Album) As Bitmap
+        Dim shown As Bitmap = Nothing
+        Answer(Sub() Raise(album.bPrintP, "OnClick"), Sub(window)
+                                                          Pump(1500)
+                                                          Dim control = CType(window, SplashScreen1).PrintPreviewControl1
+                                                          shown = New Bitmap(control.Width, control.Height)
+                                                          control.DrawToBitmap(shown, control.ClientRectangle)
+                                                          window.Close()
+                                                      End Sub)
+        Return shown
+    End Function
+
     <Fact>
-    Public Sub PrintWithOkLeavesAPdfOfThePage()
+    Public Sub PreviewThenPrintLeavesAPdfAndTheNextPreviewShowsTheChange()
         Dim album = Page()
+        Dim first = Preview(album)
+        Assert.NotEqual(-1, Span(first, New RectangleF(0, 0, first.Width, first.Height), Color.Lime)(0))
         Dim home = IO.File.ReadAllLines("/etc/passwd").Select(Function(l) l.Split(":"c)).First(Function(f) f(0) = Environment.UserName)(5)
         Dim folder = Path.Combine(home, "PDF")
         Dim started = Date.Now.AddSeconds(-1)
@@ -97,6 +112,9 @@ Public Class PageTests
         Assert.Matches("/MediaBox \[0 0 59[45]\.?\d* 84[12]\.?\d*\]", IO.File.ReadAllText(pdf))
         ' The page's pictures are on it; Mono's PostScript output drops text drawn in a layout box.
         Assert.Contains("/Subtype/Image", IO.File.ReadAllText(pdf).Replace(" ", ""))
+        Drop(album.Panel1, ImagePath("magenta.png", 300, 200, Color.Magenta))
+        Dim second = Preview(album)
+        Assert.NotEqual(-1, Span(second, New RectangleF(0, 0, second.Width, second.Height), Color.Magenta)(0))
     End Sub
 
     <Fact>
