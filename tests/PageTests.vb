@@ -67,30 +67,27 @@ Public Class PageTests
         End Using
     End Sub
 
+    ''' <summary>PREVIEW, as the user sees it: the preview control's picture once it has drawn.</summary>
+    Private Shared Function Preview(album As Album) As Bitmap
+        Dim shown As Bitmap = Nothing
+        Assert.Equal("SplashScreen1", Answer(Sub() Raise(album.bPrintP, "OnClick"), Sub(window)
+                                                                                          Pump(1500)
+                                                                                          Dim control = CType(window, SplashScreen1).PrintPreviewControl1
+                                                                                          shown = New Bitmap(control.Width, control.Height)
+                                                                                          control.DrawToBitmap(shown, control.ClientRectangle)
+                                                                                          window.Close()
+                                                                                      End Sub))
+        Return shown
+    End Function
+
     <Fact>
     Public Sub PreviewRendersTheTemplatePaper()
         Dim album = Page()
         Dim pages As New List(Of Rectangle)
         AddHandler album.PrintDocument1.PrintPage, Sub(sender, e) pages.Add(e.PageBounds)
-        Assert.Equal("SplashScreen1", Answer(Sub() Raise(album.bPrintP, "OnClick"), Sub(window)
-                                                                                          Pump(1500)
-                                                                                          window.Close()
-                                                                                      End Sub))
+        Preview(album)
         Assert.Equal(New Size(826, 1169), pages.First().Size)
     End Sub
-
-    ''' <summary>PREVIEW, as the user sees it: the preview control's picture once it has drawn.</summary>
-    Private Shared Function Preview(album As Album) As Bitmap
-        Dim shown As Bitmap = Nothing
-        Answer(Sub() Raise(album.bPrintP, "OnClick"), Sub(window)
-                                                          Pump(1500)
-                                                          Dim control = CType(window, SplashScreen1).PrintPreviewControl1
-                                                          shown = New Bitmap(control.Width, control.Height)
-                                                          control.DrawToBitmap(shown, control.ClientRectangle)
-                                                          window.Close()
-                                                      End Sub)
-        Return shown
-    End Function
 
     <Fact>
     Public Sub PreviewThenPrintLeavesAPdfAndTheNextPreviewShowsTheChange()

@@ -37,22 +37,21 @@ Public Class VendorTests
     Public Sub TermsBoxShowsTheBuildCodeAndKeepsAnEightCharacterKey()
         Dim album = OpenAlbum()
         Assert.Matches("^[A-Z0-9]{4}$", album.rancd)
-        Dim terms = Global.MiteZo.My.MyProject.Forms.AboutBox1
-        terms.Show()
+        ' A new terms box, as My.Forms makes it once the last one is gone.
+        Dim open = Function() As AboutBox1
+                       Global.MiteZo.My.MyProject.Forms.AboutBox1 = Nothing
+                       Global.MiteZo.My.MyProject.Forms.AboutBox1.Show()
+                       Return Global.MiteZo.My.MyProject.Forms.AboutBox1
+                   End Function
+        Dim terms = open()
         Assert.Equal(album.rancd, terms.lCode.Text)
         terms.TextCode.Text = "abcd1234"
         Raise(terms.bApply, "OnClick")
         Assert.Equal("ABCD1234", Registry.GetValue("HKEY_CURRENT_USER\GGALLERY", "KeyCode", ""))
-        Global.MiteZo.My.MyProject.Forms.AboutBox1 = Nothing
-        terms = Global.MiteZo.My.MyProject.Forms.AboutBox1
-        terms.Show()
-        Assert.Equal("ABCD1234", terms.TextCode.Text)
+        Assert.Equal("ABCD1234", open().TextCode.Text)
 
         Registry.SetValue("HKEY_CURRENT_USER\GGALLERY", "KeyCode", "ABC")
-        Global.MiteZo.My.MyProject.Forms.AboutBox1 = Nothing
-        terms = Global.MiteZo.My.MyProject.Forms.AboutBox1
-        terms.Show()
-        Assert.Equal("", terms.TextCode.Text)
+        Assert.Equal("", open().TextCode.Text)
     End Sub
 
 End Class
