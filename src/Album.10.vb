@@ -22,8 +22,7 @@ Partial Public Class Album
         ' rendered.
         e.Graphics.SmoothingMode = Drawing2D.SmoothingMode.HighQuality
         ' Any run-time error from here on, such as a missing mask file or an empty LabelBackIma
-        ' image, jumps to fine and ends the page with whatever was already drawn; no message is
-        ' shown.
+        ' image, jumps to fine, which cancels the print and tells the user.
         On Error GoTo fine
         If printPage.BackgroundImage IsNot Nothing Then
             If printPage.BackgroundImageLayout = ImageLayout.None Then
@@ -40,6 +39,7 @@ Partial Public Class Album
                 ' The texture brush repeats the image from the page origin across that same area.
                 Dim textureBrush As Brush = New TextureBrush(LabelBackIma.Image)
                 e.Graphics.FillRectangle(textureBrush, 0, 0, milim / panscan * printPage.Width, milim / panscan * printPage.Height)
+                textureBrush.Dispose()
             End If
 
             If printPage.BackgroundImageLayout = ImageLayout.Zoom Then
@@ -86,7 +86,9 @@ Partial Public Class Album
                 ' The mask file is named by the frame's Tag and is read from the 109masks folder
                 ' under the user's temp directory. It is stretched over the whole frame bitmap and
                 ' drawn on top of the photo.
-                g.DrawImage(Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & PictureBox1.Tag), 0, 0, b.Width, b.Height)
+                Dim mask As Image = Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & PictureBox1.Tag)
+                g.DrawImage(mask, 0, 0, b.Width, b.Height)
+                mask.Dispose()
                 ' This has to follow the mask: every pure white pixel, whether from the mask or
                 ' from the photo itself, becomes transparent, so the page background shows through
                 ' there.
@@ -95,6 +97,7 @@ Partial Public Class Album
             ' The finished frame is drawn into the panel's place on the page, with each coordinate
             ' multiplied by milim / panscan and truncated by Int.
             e.Graphics.DrawImage(b, Int(milim / panscan * Panel1.Left), Int(milim / panscan * Panel1.Top), Int(milim / panscan * Panel1.Width), Int(milim / panscan * Panel1.Height))
+            g.Dispose() : b.Dispose()
 
         End If
         '---------------------------------------------
@@ -107,10 +110,13 @@ Partial Public Class Album
 
             g.DrawImage(PictureBox2.BackgroundImage, PictureBox2.Left * ampl, PictureBox2.Top * ampl, PictureBox2.Width * ampl, PictureBox2.Height * ampl)
             If PictureBox2.Image IsNot Nothing Then
-                g.DrawImage(Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & PictureBox2.Tag), 0, 0, b.Width, b.Height)
+                Dim mask As Image = Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & PictureBox2.Tag)
+                g.DrawImage(mask, 0, 0, b.Width, b.Height)
+                mask.Dispose()
                 b.MakeTransparent(Color.White)
             End If
             e.Graphics.DrawImage(b, Int(milim / panscan * Panel2.Left), Int(milim / panscan * Panel2.Top), Int(milim / panscan * Panel2.Width), Int(milim / panscan * Panel2.Height))
+            g.Dispose() : b.Dispose()
 
         End If
         '-----------------------------------------------------------------
@@ -122,10 +128,13 @@ Partial Public Class Album
 
             g.DrawImage(PictureBox3.BackgroundImage, PictureBox3.Left * ampl, PictureBox3.Top * ampl, PictureBox3.Width * ampl, PictureBox3.Height * ampl)
             If PictureBox3.Image IsNot Nothing Then
-                g.DrawImage(Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & PictureBox3.Tag), 0, 0, b.Width, b.Height)
+                Dim mask As Image = Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & PictureBox3.Tag)
+                g.DrawImage(mask, 0, 0, b.Width, b.Height)
+                mask.Dispose()
                 b.MakeTransparent(Color.White)
             End If
             e.Graphics.DrawImage(b, Int(milim / panscan * Panel3.Left), Int(milim / panscan * Panel3.Top), Int(milim / panscan * Panel3.Width), Int(milim / panscan * Panel3.Height))
+            g.Dispose() : b.Dispose()
 
         End If
         '--------------------------------------------------
@@ -137,10 +146,13 @@ Partial Public Class Album
 
             g.DrawImage(PictureBox4.BackgroundImage, PictureBox4.Left * ampl, PictureBox4.Top * ampl, PictureBox4.Width * ampl, PictureBox4.Height * ampl)
             If PictureBox4.Image IsNot Nothing Then
-                g.DrawImage(Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & PictureBox4.Tag), 0, 0, b.Width, b.Height)
+                Dim mask As Image = Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & PictureBox4.Tag)
+                g.DrawImage(mask, 0, 0, b.Width, b.Height)
+                mask.Dispose()
                 b.MakeTransparent(Color.White)
             End If
             e.Graphics.DrawImage(b, Int(milim / panscan * Panel4.Left), Int(milim / panscan * Panel4.Top), Int(milim / panscan * Panel4.Width), Int(milim / panscan * Panel4.Height))
+            g.Dispose() : b.Dispose()
 
         End If
         '---------------------------------------------------------------------------
@@ -152,10 +164,13 @@ Partial Public Class Album
 
             g.DrawImage(PictureBox5.BackgroundImage, PictureBox5.Left * ampl, PictureBox5.Top * ampl, PictureBox5.Width * ampl, PictureBox5.Height * ampl)
             If PictureBox5.Image IsNot Nothing Then
-                g.DrawImage(Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & PictureBox5.Tag), 0, 0, b.Width, b.Height)
+                Dim mask As Image = Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & PictureBox5.Tag)
+                g.DrawImage(mask, 0, 0, b.Width, b.Height)
+                mask.Dispose()
                 b.MakeTransparent(Color.White)
             End If
             e.Graphics.DrawImage(b, Int(milim / panscan * Panel5.Left), Int(milim / panscan * Panel5.Top), Int(milim / panscan * Panel5.Width), Int(milim / panscan * Panel5.Height))
+            g.Dispose() : b.Dispose()
 
         End If
         '---------------------------------------------------------------------------
@@ -167,10 +182,13 @@ Partial Public Class Album
 
             g.DrawImage(PictureBox6.BackgroundImage, PictureBox6.Left * ampl, PictureBox6.Top * ampl, PictureBox6.Width * ampl, PictureBox6.Height * ampl)
             If PictureBox6.Image IsNot Nothing Then
-                g.DrawImage(Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & PictureBox6.Tag), 0, 0, b.Width, b.Height)
+                Dim mask As Image = Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & PictureBox6.Tag)
+                g.DrawImage(mask, 0, 0, b.Width, b.Height)
+                mask.Dispose()
                 b.MakeTransparent(Color.White)
             End If
             e.Graphics.DrawImage(b, Int(milim / panscan * Panel6.Left), Int(milim / panscan * Panel6.Top), Int(milim / panscan * Panel6.Width), Int(milim / panscan * Panel6.Height))
+            g.Dispose() : b.Dispose()
 
         End If
         '---------------------------------------------------------------------------
@@ -182,10 +200,13 @@ Partial Public Class Album
 
             g.DrawImage(PictureBox7.BackgroundImage, PictureBox7.Left * ampl, PictureBox7.Top * ampl, PictureBox7.Width * ampl, PictureBox7.Height * ampl)
             If PictureBox7.Image IsNot Nothing Then
-                g.DrawImage(Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & PictureBox7.Tag), 0, 0, b.Width, b.Height)
+                Dim mask As Image = Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & PictureBox7.Tag)
+                g.DrawImage(mask, 0, 0, b.Width, b.Height)
+                mask.Dispose()
                 b.MakeTransparent(Color.White)
             End If
             e.Graphics.DrawImage(b, Int(milim / panscan * Panel7.Left), Int(milim / panscan * Panel7.Top), Int(milim / panscan * Panel7.Width), Int(milim / panscan * Panel7.Height))
+            g.Dispose() : b.Dispose()
 
         End If
         '---------------------------------------------------------------------------
@@ -197,10 +218,13 @@ Partial Public Class Album
 
             g.DrawImage(PictureBox8.BackgroundImage, PictureBox8.Left * ampl, PictureBox8.Top * ampl, PictureBox8.Width * ampl, PictureBox8.Height * ampl)
             If PictureBox8.Image IsNot Nothing Then
-                g.DrawImage(Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & PictureBox8.Tag), 0, 0, b.Width, b.Height)
+                Dim mask As Image = Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & PictureBox8.Tag)
+                g.DrawImage(mask, 0, 0, b.Width, b.Height)
+                mask.Dispose()
                 b.MakeTransparent(Color.White)
             End If
             e.Graphics.DrawImage(b, Int(milim / panscan * Panel8.Left), Int(milim / panscan * Panel8.Top), Int(milim / panscan * Panel8.Width), Int(milim / panscan * Panel8.Height))
+            g.Dispose() : b.Dispose()
 
         End If
 
@@ -213,10 +237,13 @@ Partial Public Class Album
 
             g.DrawImage(PictureBox9.BackgroundImage, PictureBox9.Left * ampl, PictureBox9.Top * ampl, PictureBox9.Width * ampl, PictureBox9.Height * ampl)
             If PictureBox9.Image IsNot Nothing Then
-                g.DrawImage(Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & PictureBox9.Tag), 0, 0, b.Width, b.Height)
+                Dim mask As Image = Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & PictureBox9.Tag)
+                g.DrawImage(mask, 0, 0, b.Width, b.Height)
+                mask.Dispose()
                 b.MakeTransparent(Color.White)
             End If
             e.Graphics.DrawImage(b, Int(milim / panscan * Panel9.Left), Int(milim / panscan * Panel9.Top), Int(milim / panscan * Panel9.Width), Int(milim / panscan * Panel9.Height))
+            g.Dispose() : b.Dispose()
 
         End If
 
@@ -228,10 +255,13 @@ Partial Public Class Album
 
             g.DrawImage(PictureBox10.BackgroundImage, PictureBox10.Left * ampl, PictureBox10.Top * ampl, PictureBox10.Width * ampl, PictureBox10.Height * ampl)
             If PictureBox10.Image IsNot Nothing Then
-                g.DrawImage(Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & PictureBox10.Tag), 0, 0, b.Width, b.Height)
+                Dim mask As Image = Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & PictureBox10.Tag)
+                g.DrawImage(mask, 0, 0, b.Width, b.Height)
+                mask.Dispose()
                 b.MakeTransparent(Color.White)
             End If
             e.Graphics.DrawImage(b, Int(milim / panscan * Panel10.Left), Int(milim / panscan * Panel10.Top), Int(milim / panscan * Panel10.Width), Int(milim / panscan * Panel10.Height))
+            g.Dispose() : b.Dispose()
 
         End If
 
@@ -251,6 +281,7 @@ Partial Public Class Album
             ' The box's rectangle uses the same scale as the frames. DrawString wraps the text
             ' inside it and clips what does not fit.
             e.Graphics.DrawString(TextBox1.Text, MyFont, MyBrush, New RectangleF(Int(milim * (TextBox1.Left / panscan)), Int(milim * (TextBox1.Top / panscan)), Int(milim * (TextBox1.Width / panscan)), Int(milim * (TextBox1.Height / panscan))), sf)
+            MyFont.Dispose() : MyBrush.Dispose()
 
         End If
         '-----------------------------------------------------------------------
@@ -262,6 +293,7 @@ Partial Public Class Album
             If TextBox2.TextAlign = HorizontalAlignment.Right Then sf.Alignment = System.Drawing.StringAlignment.Far
             MyFont = New Font(TextBox2.Font.FontFamily, Int(TextBox2.Font.SizeInPoints / panscan * milim), TextBox2.Font.Style, GraphicsUnit.Point)
             e.Graphics.DrawString(TextBox2.Text, MyFont, MyBrush, New RectangleF(Int(milim * (TextBox2.Left / panscan)), Int(milim * (TextBox2.Top / panscan)), Int(milim * (TextBox2.Width / panscan)), Int(milim * (TextBox2.Height / panscan))), sf)
+            MyFont.Dispose() : MyBrush.Dispose()
 
         End If
         '-----------------------------------------------------------------------
@@ -272,6 +304,7 @@ Partial Public Class Album
             If TextBox3.TextAlign = HorizontalAlignment.Right Then sf.Alignment = System.Drawing.StringAlignment.Far
             MyFont = New Font(TextBox3.Font.FontFamily, Int(TextBox3.Font.SizeInPoints / panscan * milim), TextBox3.Font.Style, GraphicsUnit.Point)
             e.Graphics.DrawString(TextBox3.Text, MyFont, MyBrush, New RectangleF(Int(milim * (TextBox3.Left / panscan)), Int(milim * (TextBox3.Top / panscan)), Int(milim * (TextBox3.Width / panscan)), Int(milim * (TextBox3.Height / panscan))), sf)
+            MyFont.Dispose() : MyBrush.Dispose()
 
         End If
         '---------------------------------------------------------------------------
@@ -282,6 +315,7 @@ Partial Public Class Album
             If TextBox4.TextAlign = HorizontalAlignment.Right Then sf.Alignment = System.Drawing.StringAlignment.Far
             MyFont = New Font(TextBox4.Font.FontFamily, Int(TextBox4.Font.SizeInPoints / panscan * milim), TextBox4.Font.Style, GraphicsUnit.Point)
             e.Graphics.DrawString(TextBox4.Text, MyFont, MyBrush, New RectangleF(Int(milim * (TextBox4.Left / panscan)), Int(milim * (TextBox4.Top / panscan)), Int(milim * (TextBox4.Width / panscan)), Int(milim * (TextBox4.Height / panscan))), sf)
+            MyFont.Dispose() : MyBrush.Dispose()
 
         End If
         '---------------------------------------------------------------------------
@@ -292,6 +326,7 @@ Partial Public Class Album
             If TextBox5.TextAlign = HorizontalAlignment.Right Then sf.Alignment = System.Drawing.StringAlignment.Far
             MyFont = New Font(TextBox5.Font.FontFamily, Int(TextBox5.Font.SizeInPoints / panscan * milim), TextBox5.Font.Style, GraphicsUnit.Point)
             e.Graphics.DrawString(TextBox5.Text, MyFont, MyBrush, New RectangleF(Int(milim * (TextBox5.Left / panscan)), Int(milim * (TextBox5.Top / panscan)), Int(milim * (TextBox5.Width / panscan)), Int(milim * (TextBox5.Height / panscan))), sf)
+            MyFont.Dispose() : MyBrush.Dispose()
 
         End If
         '---------------------------------------------------------------------------
@@ -302,6 +337,7 @@ Partial Public Class Album
             If TextBox6.TextAlign = HorizontalAlignment.Right Then sf.Alignment = System.Drawing.StringAlignment.Far
             MyFont = New Font(TextBox6.Font.FontFamily, Int(TextBox6.Font.SizeInPoints / panscan * milim), TextBox6.Font.Style, GraphicsUnit.Point)
             e.Graphics.DrawString(TextBox6.Text, MyFont, MyBrush, New RectangleF(Int(milim * (TextBox6.Left / panscan)), Int(milim * (TextBox6.Top / panscan)), Int(milim * (TextBox6.Width / panscan)), Int(milim * (TextBox6.Height / panscan))), sf)
+            MyFont.Dispose() : MyBrush.Dispose()
 
         End If
         '-----------------------------------------------------------------------
@@ -312,6 +348,7 @@ Partial Public Class Album
             If TextBox7.TextAlign = HorizontalAlignment.Right Then sf.Alignment = System.Drawing.StringAlignment.Far
             MyFont = New Font(TextBox7.Font.FontFamily, Int(TextBox7.Font.SizeInPoints / panscan * milim), TextBox7.Font.Style, GraphicsUnit.Point)
             e.Graphics.DrawString(TextBox7.Text, MyFont, MyBrush, New RectangleF(Int(milim * (TextBox7.Left / panscan)), Int(milim * (TextBox7.Top / panscan)), Int(milim * (TextBox7.Width / panscan)), Int(milim * (TextBox7.Height / panscan))), sf)
+            MyFont.Dispose() : MyBrush.Dispose()
 
         End If
         '-----------------------------------------------------------------------
@@ -322,6 +359,7 @@ Partial Public Class Album
             If TextBox8.TextAlign = HorizontalAlignment.Right Then sf.Alignment = System.Drawing.StringAlignment.Far
             MyFont = New Font(TextBox8.Font.FontFamily, Int(TextBox8.Font.SizeInPoints / panscan * milim), TextBox8.Font.Style, GraphicsUnit.Point)
             e.Graphics.DrawString(TextBox8.Text, MyFont, MyBrush, New RectangleF(Int(milim * (TextBox8.Left / panscan)), Int(milim * (TextBox8.Top / panscan)), Int(milim * (TextBox8.Width / panscan)), Int(milim * (TextBox8.Height / panscan))), sf)
+            MyFont.Dispose() : MyBrush.Dispose()
 
         End If
         '---------------------------------------------------------------------------
@@ -332,6 +370,7 @@ Partial Public Class Album
             If TextBox9.TextAlign = HorizontalAlignment.Right Then sf.Alignment = System.Drawing.StringAlignment.Far
             MyFont = New Font(TextBox9.Font.FontFamily, Int(TextBox9.Font.SizeInPoints / panscan * milim), TextBox9.Font.Style, GraphicsUnit.Point)
             e.Graphics.DrawString(TextBox9.Text, MyFont, MyBrush, New RectangleF(Int(milim * (TextBox9.Left / panscan)), Int(milim * (TextBox9.Top / panscan)), Int(milim * (TextBox9.Width / panscan)), Int(milim * (TextBox9.Height / panscan))), sf)
+            MyFont.Dispose() : MyBrush.Dispose()
 
         End If
         '---------------------------------------------------------------------------
@@ -342,9 +381,13 @@ Partial Public Class Album
             If TextBox10.TextAlign = HorizontalAlignment.Right Then sf.Alignment = System.Drawing.StringAlignment.Far
             MyFont = New Font(TextBox10.Font.FontFamily, Int(TextBox10.Font.SizeInPoints / panscan * milim), TextBox10.Font.Style, GraphicsUnit.Point)
             e.Graphics.DrawString(TextBox10.Text, MyFont, MyBrush, New RectangleF(Int(milim * (TextBox10.Left / panscan)), Int(milim * (TextBox10.Top / panscan)), Int(milim * (TextBox10.Width / panscan)), Int(milim * (TextBox10.Height / panscan))), sf)
+            MyFont.Dispose() : MyBrush.Dispose()
 
         End If
+        Exit Sub
 fine:
+        e.Cancel = True
+        MsgBox("Sorry! For some unknown error it was not possible to print the page...")
     End Sub
 
 End Class

@@ -54,10 +54,12 @@ Partial Public Class Album
                 TileBitmap = New Bitmap(TileWidth, TileHeight)
                 TileGraphic = Graphics.FromImage(TileBitmap)
                 TileGraphic.DrawImage(LabelBackIma.Image, 0, 0, TileWidth, TileHeight)
+                TileGraphic.Dispose()
                 ' The brush repeats the tile from the bitmap origin, so tiles line up with the
                 ' top-left corner.
                 TileBrush = New TextureBrush(TileBitmap)
                 gr.FillRectangle(TileBrush, 0, 0, CSng(panscan * printPage.Width), CSng(panscan * printPage.Height))
+                TileBrush.Dispose() : TileBitmap.Dispose()
             End If
             If printPage.BackgroundImageLayout = ImageLayout.Center Then
                 Dim imwid, imhei As Integer
@@ -98,7 +100,9 @@ Partial Public Class Album
             If Not PictureBox1.Image Is Nothing Then
                 ' The mask file name comes from the picture box Tag and is read from the 109masks
                 ' folder under Temp. The file must exist there, or the error message is shown.
-                gspecial.DrawImage(Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & ("/109masks/") & PictureBox1.Tag), 0, 0, bmValid.Width, bmValid.Height)
+                Dim mask As Image = Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & ("/109masks/") & PictureBox1.Tag)
+                gspecial.DrawImage(mask, 0, 0, bmValid.Width, bmValid.Height)
+                mask.Dispose()
                 ' Any pure white pixel turns transparent, whether it came from the mask or from
                 ' the photo itself, so the background shows through there.
                 bmValid.MakeTransparent(Color.White)
@@ -106,66 +110,85 @@ Partial Public Class Album
             ' The panel-sized bitmap built at scf is resampled to panscan size here. For example,
             ' a panel 100 wide with scf 7 and panscan 4 goes from 700 to 400 pixels.
             gr.DrawImage(bmValid, Int(panscan * Panel1.Left), Int(panscan * Panel1.Top), Int(panscan * Panel1.Width), Int(panscan * Panel1.Height))
+            gspecial.Dispose() : bmValid.Dispose()
         End If
         If Not PictureBox2.BackgroundImage Is Nothing Then
             bmValid = New Bitmap(Panel2.Width * scf, Panel2.Height * scf)
             gspecial = Graphics.FromImage(bmValid)
             gspecial.DrawImage(PictureBox2.BackgroundImage, PictureBox2.Left * scf, PictureBox2.Top * scf, PictureBox2.Width * scf, PictureBox2.Height * scf)
             If Not PictureBox2.Image Is Nothing Then
-                gspecial.DrawImage(Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & ("/109masks/") & PictureBox2.Tag), 0, 0, bmValid.Width, bmValid.Height)
+                Dim mask As Image = Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & ("/109masks/") & PictureBox2.Tag)
+                gspecial.DrawImage(mask, 0, 0, bmValid.Width, bmValid.Height)
+                mask.Dispose()
                 bmValid.MakeTransparent(Color.White)
             End If
             gr.DrawImage(bmValid, Int(panscan * Panel2.Left), Int(panscan * Panel2.Top), Int(panscan * Panel2.Width), Int(panscan * Panel2.Height))
+            gspecial.Dispose() : bmValid.Dispose()
         End If
         If Not PictureBox3.BackgroundImage Is Nothing Then
             bmValid = New Bitmap(Panel3.Width * scf, Panel3.Height * scf)
             gspecial = Graphics.FromImage(bmValid)
             gspecial.DrawImage(PictureBox3.BackgroundImage, PictureBox3.Left * scf, PictureBox3.Top * scf, PictureBox3.Width * scf, PictureBox3.Height * scf)
             If Not PictureBox3.Image Is Nothing Then
-                gspecial.DrawImage(Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & ("/109masks/") & PictureBox3.Tag), 0, 0, bmValid.Width, bmValid.Height)
+                Dim mask As Image = Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & ("/109masks/") & PictureBox3.Tag)
+                gspecial.DrawImage(mask, 0, 0, bmValid.Width, bmValid.Height)
+                mask.Dispose()
                 bmValid.MakeTransparent(Color.White)
             End If
             gr.DrawImage(bmValid, Int(panscan * Panel3.Left), Int(panscan * Panel3.Top), Int(panscan * Panel3.Width), Int(panscan * Panel3.Height))
+            gspecial.Dispose() : bmValid.Dispose()
         End If
         If Not PictureBox4.BackgroundImage Is Nothing Then
             bmValid = New Bitmap(Panel4.Width * scf, Panel4.Height * scf)
             gspecial = Graphics.FromImage(bmValid)
             gspecial.DrawImage(PictureBox4.BackgroundImage, PictureBox4.Left * scf, PictureBox4.Top * scf, PictureBox4.Width * scf, PictureBox4.Height * scf)
             If Not PictureBox4.Image Is Nothing Then
-                gspecial.DrawImage(Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & ("/109masks/") & PictureBox4.Tag), 0, 0, bmValid.Width, bmValid.Height)
+                Dim mask As Image = Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & ("/109masks/") & PictureBox4.Tag)
+                gspecial.DrawImage(mask, 0, 0, bmValid.Width, bmValid.Height)
+                mask.Dispose()
                 bmValid.MakeTransparent(Color.White)
             End If
             gr.DrawImage(bmValid, Int(panscan * Panel4.Left), Int(panscan * Panel4.Top), Int(panscan * Panel4.Width), Int(panscan * Panel4.Height))
+            gspecial.Dispose() : bmValid.Dispose()
         End If
         If Not PictureBox5.BackgroundImage Is Nothing Then
             bmValid = New Bitmap(Panel5.Width * scf, Panel5.Height * scf)
             gspecial = Graphics.FromImage(bmValid)
             gspecial.DrawImage(PictureBox5.BackgroundImage, PictureBox5.Left * scf, PictureBox5.Top * scf, PictureBox5.Width * scf, PictureBox5.Height * scf)
             If Not PictureBox5.Image Is Nothing Then
-                gspecial.DrawImage(Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & ("/109masks/") & PictureBox5.Tag), 0, 0, bmValid.Width, bmValid.Height)
+                Dim mask As Image = Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & ("/109masks/") & PictureBox5.Tag)
+                gspecial.DrawImage(mask, 0, 0, bmValid.Width, bmValid.Height)
+                mask.Dispose()
                 bmValid.MakeTransparent(Color.White)
             End If
             gr.DrawImage(bmValid, Int(panscan * Panel5.Left), Int(panscan * Panel5.Top), Int(panscan * Panel5.Width), Int(panscan * Panel5.Height))
+            gspecial.Dispose() : bmValid.Dispose()
         End If
         If Not PictureBox6.BackgroundImage Is Nothing Then
             bmValid = New Bitmap(Panel6.Width * scf, Panel6.Height * scf)
             gspecial = Graphics.FromImage(bmValid)
             gspecial.DrawImage(PictureBox6.BackgroundImage, PictureBox6.Left * scf, PictureBox6.Top * scf, PictureBox6.Width * scf, PictureBox6.Height * scf)
             If Not PictureBox6.Image Is Nothing Then
-                gspecial.DrawImage(Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & ("/109masks/") & PictureBox6.Tag), 0, 0, bmValid.Width, bmValid.Height)
+                Dim mask As Image = Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & ("/109masks/") & PictureBox6.Tag)
+                gspecial.DrawImage(mask, 0, 0, bmValid.Width, bmValid.Height)
+                mask.Dispose()
                 bmValid.MakeTransparent(Color.White)
             End If
             gr.DrawImage(bmValid, Int(panscan * Panel6.Left), Int(panscan * Panel6.Top), Int(panscan * Panel6.Width), Int(panscan * Panel6.Height))
+            gspecial.Dispose() : bmValid.Dispose()
         End If
         If Not PictureBox7.BackgroundImage Is Nothing Then
             bmValid = New Bitmap(Panel7.Width * scf, Panel7.Height * scf)
             gspecial = Graphics.FromImage(bmValid)
             gspecial.DrawImage(PictureBox7.BackgroundImage, PictureBox7.Left * scf, PictureBox7.Top * scf, PictureBox7.Width * scf, PictureBox7.Height * scf)
             If Not PictureBox7.Image Is Nothing Then
-                gspecial.DrawImage(Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & ("/109masks/") & PictureBox7.Tag), 0, 0, bmValid.Width, bmValid.Height)
+                Dim mask As Image = Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & ("/109masks/") & PictureBox7.Tag)
+                gspecial.DrawImage(mask, 0, 0, bmValid.Width, bmValid.Height)
+                mask.Dispose()
                 bmValid.MakeTransparent(Color.White)
             End If
             gr.DrawImage(bmValid, Int(panscan * Panel7.Left), Int(panscan * Panel7.Top), Int(panscan * Panel7.Width), Int(panscan * Panel7.Height))
+            gspecial.Dispose() : bmValid.Dispose()
         End If
 
         If Not PictureBox8.BackgroundImage Is Nothing Then
@@ -173,30 +196,39 @@ Partial Public Class Album
             gspecial = Graphics.FromImage(bmValid)
             gspecial.DrawImage(PictureBox8.BackgroundImage, PictureBox8.Left * scf, PictureBox8.Top * scf, PictureBox8.Width * scf, PictureBox8.Height * scf)
             If Not PictureBox8.Image Is Nothing Then
-                gspecial.DrawImage(Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & ("/109masks/") & PictureBox8.Tag), 0, 0, bmValid.Width, bmValid.Height)
+                Dim mask As Image = Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & ("/109masks/") & PictureBox8.Tag)
+                gspecial.DrawImage(mask, 0, 0, bmValid.Width, bmValid.Height)
+                mask.Dispose()
                 bmValid.MakeTransparent(Color.White)
             End If
             gr.DrawImage(bmValid, Int(panscan * Panel8.Left), Int(panscan * Panel8.Top), Int(panscan * Panel8.Width), Int(panscan * Panel8.Height))
+            gspecial.Dispose() : bmValid.Dispose()
         End If
         If Not PictureBox9.BackgroundImage Is Nothing Then
             bmValid = New Bitmap(Panel9.Width * scf, Panel9.Height * scf)
             gspecial = Graphics.FromImage(bmValid)
             gspecial.DrawImage(PictureBox9.BackgroundImage, PictureBox9.Left * scf, PictureBox9.Top * scf, PictureBox9.Width * scf, PictureBox9.Height * scf)
             If Not PictureBox9.Image Is Nothing Then
-                gspecial.DrawImage(Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & ("/109masks/") & PictureBox9.Tag), 0, 0, bmValid.Width, bmValid.Height)
+                Dim mask As Image = Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & ("/109masks/") & PictureBox9.Tag)
+                gspecial.DrawImage(mask, 0, 0, bmValid.Width, bmValid.Height)
+                mask.Dispose()
                 bmValid.MakeTransparent(Color.White)
             End If
             gr.DrawImage(bmValid, Int(panscan * Panel9.Left), Int(panscan * Panel9.Top), Int(panscan * Panel9.Width), Int(panscan * Panel9.Height))
+            gspecial.Dispose() : bmValid.Dispose()
         End If
         If Not PictureBox10.BackgroundImage Is Nothing Then
             bmValid = New Bitmap(Panel10.Width * scf, Panel10.Height * scf)
             gspecial = Graphics.FromImage(bmValid)
             gspecial.DrawImage(PictureBox10.BackgroundImage, PictureBox10.Left * scf, PictureBox10.Top * scf, PictureBox10.Width * scf, PictureBox10.Height * scf)
             If Not PictureBox10.Image Is Nothing Then
-                gspecial.DrawImage(Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & ("/109masks/") & PictureBox10.Tag), 0, 0, bmValid.Width, bmValid.Height)
+                Dim mask As Image = Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & ("/109masks/") & PictureBox10.Tag)
+                gspecial.DrawImage(mask, 0, 0, bmValid.Width, bmValid.Height)
+                mask.Dispose()
                 bmValid.MakeTransparent(Color.White)
             End If
             gr.DrawImage(bmValid, Int(panscan * Panel10.Left), Int(panscan * Panel10.Top), Int(panscan * Panel10.Width), Int(panscan * Panel10.Height))
+            gspecial.Dispose() : bmValid.Dispose()
         End If
         ' Captions are drawn after all photos, so text always lies above them. Blank captions are
         ' skipped, and boxes 2 to 10 repeat this block.
@@ -214,6 +246,7 @@ Partial Public Class Album
             ' The text is laid out inside the caption box scaled by panscan and wraps within that
             ' width.
             gr.DrawString(TextBox1.Text, newFont, newBrush, New RectangleF(Int(TextBox1.Left * panscan), Int(TextBox1.Top * panscan), Int(TextBox1.Width * panscan), Int(TextBox1.Height * panscan)), sf)
+            newFont.Dispose() : newBrush.Dispose()
         End If
         If TextBox2.Text <> "" Then
             newBrush = New SolidBrush(TextBox2.ForeColor)
@@ -222,6 +255,7 @@ Partial Public Class Album
             If TextBox2.TextAlign = HorizontalAlignment.Right Then sf.Alignment = StringAlignment.Far
             newFont = New Font(TextBox2.Font.FontFamily, Int(TextBox2.Font.SizeInPoints * Convert.ToSingle(panscan)), TextBox2.Font.Style, GraphicsUnit.Point)
             gr.DrawString(TextBox2.Text, newFont, newBrush, New RectangleF(Int(TextBox2.Left * panscan), Int(TextBox2.Top * panscan), Int(TextBox2.Width * panscan), Int(TextBox2.Height * panscan)), sf)
+            newFont.Dispose() : newBrush.Dispose()
         End If
         If TextBox3.Text <> "" Then
             newBrush = New SolidBrush(TextBox3.ForeColor)
@@ -230,6 +264,7 @@ Partial Public Class Album
             If TextBox3.TextAlign = HorizontalAlignment.Right Then sf.Alignment = StringAlignment.Far
             newFont = New Font(TextBox3.Font.FontFamily, Int(TextBox3.Font.SizeInPoints * Convert.ToSingle(panscan)), TextBox3.Font.Style, GraphicsUnit.Point)
             gr.DrawString(TextBox3.Text, newFont, newBrush, New RectangleF(Int(TextBox3.Left * panscan), Int(TextBox3.Top * panscan), Int(TextBox3.Width * panscan), Int(TextBox3.Height * panscan)), sf)
+            newFont.Dispose() : newBrush.Dispose()
         End If
         If TextBox4.Text <> "" Then
             newBrush = New SolidBrush(TextBox4.ForeColor)
@@ -238,6 +273,7 @@ Partial Public Class Album
             If TextBox4.TextAlign = HorizontalAlignment.Right Then sf.Alignment = StringAlignment.Far
             newFont = New Font(TextBox4.Font.FontFamily, Int(TextBox4.Font.SizeInPoints * Convert.ToSingle(panscan)), TextBox4.Font.Style, GraphicsUnit.Point)
             gr.DrawString(TextBox4.Text, newFont, newBrush, New RectangleF(Int(TextBox4.Left * panscan), Int(TextBox4.Top * panscan), Int(TextBox4.Width * panscan), Int(TextBox4.Height * panscan)), sf)
+            newFont.Dispose() : newBrush.Dispose()
         End If
         If TextBox5.Text <> "" Then
             newBrush = New SolidBrush(TextBox5.ForeColor)
@@ -246,6 +282,7 @@ Partial Public Class Album
             If TextBox5.TextAlign = HorizontalAlignment.Right Then sf.Alignment = StringAlignment.Far
             newFont = New Font(TextBox5.Font.FontFamily, Int(TextBox5.Font.SizeInPoints * Convert.ToSingle(panscan)), TextBox5.Font.Style, GraphicsUnit.Point)
             gr.DrawString(TextBox5.Text, newFont, newBrush, New RectangleF(Int(TextBox5.Left * panscan), Int(TextBox5.Top * panscan), Int(TextBox5.Width * panscan), Int(TextBox5.Height * panscan)), sf)
+            newFont.Dispose() : newBrush.Dispose()
         End If
         If TextBox6.Text <> "" Then
             newBrush = New SolidBrush(TextBox6.ForeColor)
@@ -254,6 +291,7 @@ Partial Public Class Album
             If TextBox6.TextAlign = HorizontalAlignment.Right Then sf.Alignment = StringAlignment.Far
             newFont = New Font(TextBox6.Font.FontFamily, Int(TextBox6.Font.SizeInPoints * Convert.ToSingle(panscan)), TextBox6.Font.Style, GraphicsUnit.Point)
             gr.DrawString(TextBox6.Text, newFont, newBrush, New RectangleF(Int(TextBox6.Left * panscan), Int(TextBox6.Top * panscan), Int(TextBox6.Width * panscan), Int(TextBox6.Height * panscan)), sf)
+            newFont.Dispose() : newBrush.Dispose()
         End If
         If TextBox7.Text <> "" Then
             newBrush = New SolidBrush(TextBox7.ForeColor)
@@ -262,6 +300,7 @@ Partial Public Class Album
             If TextBox7.TextAlign = HorizontalAlignment.Right Then sf.Alignment = StringAlignment.Far
             newFont = New Font(TextBox7.Font.FontFamily, Int(TextBox7.Font.SizeInPoints * Convert.ToSingle(panscan)), TextBox7.Font.Style, GraphicsUnit.Point)
             gr.DrawString(TextBox7.Text, newFont, newBrush, New RectangleF(Int(TextBox7.Left * panscan), Int(TextBox7.Top * panscan), Int(TextBox7.Width * panscan), Int(TextBox7.Height * panscan)), sf)
+            newFont.Dispose() : newBrush.Dispose()
         End If
         If TextBox8.Text <> "" Then
             newBrush = New SolidBrush(TextBox8.ForeColor)
@@ -270,6 +309,7 @@ Partial Public Class Album
             If TextBox8.TextAlign = HorizontalAlignment.Right Then sf.Alignment = StringAlignment.Far
             newFont = New Font(TextBox8.Font.FontFamily, Int(TextBox8.Font.SizeInPoints * Convert.ToSingle(panscan)), TextBox8.Font.Style, GraphicsUnit.Point)
             gr.DrawString(TextBox8.Text, newFont, newBrush, New RectangleF(Int(TextBox8.Left * panscan), Int(TextBox8.Top * panscan), Int(TextBox8.Width * panscan), Int(TextBox8.Height * panscan)), sf)
+            newFont.Dispose() : newBrush.Dispose()
         End If
 
         If TextBox9.Text <> "" Then
@@ -279,6 +319,7 @@ Partial Public Class Album
             If TextBox9.TextAlign = HorizontalAlignment.Right Then sf.Alignment = StringAlignment.Far
             newFont = New Font(TextBox9.Font.FontFamily, Int(TextBox9.Font.SizeInPoints * Convert.ToSingle(panscan)), TextBox9.Font.Style, GraphicsUnit.Point)
             gr.DrawString(TextBox9.Text, newFont, newBrush, New RectangleF(Int(TextBox9.Left * panscan), Int(TextBox9.Top * panscan), Int(TextBox9.Width * panscan), Int(TextBox9.Height * panscan)), sf)
+            newFont.Dispose() : newBrush.Dispose()
         End If
 
         If TextBox10.Text <> "" Then
@@ -288,6 +329,7 @@ Partial Public Class Album
             If TextBox10.TextAlign = HorizontalAlignment.Right Then sf.Alignment = StringAlignment.Far
             newFont = New Font(TextBox10.Font.FontFamily, Int(TextBox10.Font.SizeInPoints * Convert.ToSingle(panscan)), TextBox10.Font.Style, GraphicsUnit.Point)
             gr.DrawString(TextBox10.Text, newFont, newBrush, New RectangleF(Int(TextBox10.Left * panscan), Int(TextBox10.Top * panscan), Int(TextBox10.Width * panscan), Int(TextBox10.Height * panscan)), sf)
+            newFont.Dispose() : newBrush.Dispose()
         End If
 
         gr.SmoothingMode = Drawing2D.SmoothingMode.HighQuality
@@ -299,6 +341,7 @@ Partial Public Class Album
         ' Two saves within the same second produce the same name.
         picname = "/MyPhotoCaptures/" & Date.Today.Year & Date.Today.Month.ToString("00") & Date.Today.Day.ToString("00") & Date.Now.Hour.ToString("00") & Date.Now.Minute.ToString("00") & Date.Now.Second.ToString("00") & ".png"
         bm.Save(My.Computer.FileSystem.SpecialDirectories.Desktop & picname, System.Drawing.Imaging.ImageFormat.Png)
+        gr.Dispose() : bm.Dispose()
         MsgBox("Successfuly saved to: ...\Desktop" & picname)
 
         ' This keeps the success path from falling through into the error message.

@@ -451,7 +451,8 @@ oops:
 
         For Each x As String In bkg_list
             ' A failing file jumps to err2 before its control is added or xpos moves on, so that
-            ' file is skipped.
+            ' file is skipped; On Error GoTo -1 there ends that error, so the next file's can be
+            ' caught too.
             On Error GoTo err2
             ' The extension test is case-sensitive, so ".PNG" or ".JPG" files are not shown.
             If x.EndsWith(".png") Or x.EndsWith(".gif") Or x.EndsWith(".jpg") Then
@@ -479,14 +480,16 @@ oops:
                 ' png and gif backgrounds.
                 tGraph.FillRectangle(tbr, 0, 0, thumb.Width, thumb.Height)
 
-                tGraph.DrawImage(Image.FromFile(x), 0, 0, thumb.Width, thumb.Height)
+                Dim bkgImage As Image = Image.FromFile(x)
+                tGraph.DrawImage(bkgImage, 0, 0, thumb.Width, thumb.Height)
                 tGraph.DrawRectangle(Pens.Gray, 0, 0, thumb.Width - 1, thumb.Height - 1)
+                bkgImage.Dispose() : tGraph.Dispose()
 
                 nuimage.BackgroundImage = thumb
 
-                ' Bkg_doubleclick uses this tag as an index into bkg_list. It matches the file's
-                ' position only while every earlier entry was also accepted.
-                nuimage.Tag = xpos
+                ' Bkg_doubleclick uses this tag as an index into bkg_list, so it is the file's own
+                ' position there, whatever entries before it were skipped.
+                nuimage.Tag = bkg_list.IndexOf(x)
 
                 AddHandler nuimage.DoubleClick, AddressOf Me.Bkg_doubleclick
                 AddHandler nuimage.MouseEnter, AddressOf Me.Bkg_mouseEnter
@@ -496,6 +499,7 @@ oops:
                 xpos += 1
             End If
 err2:
+            On Error GoTo -1
         Next
     End Sub
 
@@ -523,16 +527,19 @@ err2:
         ' The image is shrunk by milim / panscan. Width 1000 with milim 10 and panscan 2 gives
         ' 200. That ratio must be nonzero, and the result at least 1 pixel, or the division or the
         ' Bitmap constructor throws.
-        xpos = Convert.ToInt32(Int(Image.FromFile(bkg_list.item(tagn)).Width / (milim / panscan)))
-        ypos = Convert.ToInt32(Int(Image.FromFile(bkg_list.item(tagn)).Height / (milim / panscan)))
+        ' The file is loaded once; LabelBackIma keeps it below.
+        Dim bkgImage As Image = Image.FromFile(bkg_list.item(tagn))
+        xpos = Convert.ToInt32(Int(bkgImage.Width / (milim / panscan)))
+        ypos = Convert.ToInt32(Int(bkgImage.Height / (milim / panscan)))
         bmp = New Bitmap(xpos, ypos)
         tGraph = Graphics.FromImage(bmp)
-        tGraph.DrawImage(Image.FromFile(bkg_list.item(tagn)), 0, 0, bmp.Width, bmp.Height)
+        tGraph.DrawImage(bkgImage, 0, 0, bmp.Width, bmp.Height)
+        tGraph.Dispose()
         ' A scaled width under 256 selects item 1 of ComboBox1, anything wider item 3. In the
         ' example above, 200 selects item 1.
         If bmp.Width < 256 Then ComboBox1.SelectedIndex = 1 Else ComboBox1.SelectedIndex = 3
         printPage.BackgroundImage = bmp
-        LabelBackIma.Image = Image.FromFile(bkg_list.item(tagn))
+        LabelBackIma.Image = bkgImage
     End Sub
 
     Private Sub Bkg_mouseEnter(ByVal sender As Object, ByVal e As System.EventArgs)

@@ -8,8 +8,9 @@ Partial Public Class Album
 
 
     ''' <summary>
-    ''' Returns False at the first malformed page, textbox or image line. A missing file, or a file
-    ''' with no such lines, leaves the result True.
+    ''' Returns False at the first malformed page, textbox or image line, and for a file with no
+    ''' page line before its image lines or none at all, which draw_thumb needs. A missing file
+    ''' leaves the result True.
     ''' </summary>
     Private Function chc_Validity(ByVal x As String) As Boolean
         chc_Validity = True
@@ -19,6 +20,7 @@ Partial Public Class Album
             ' dropped.
             Dim xarr As System.Array = hd_txt.Split(vbNewLine)
             Dim s_arr As System.Array
+            Dim paged As Boolean = False
             For Each ch As String In xarr
                 ' Lines of six characters or fewer are skipped here and in draw_thumb, so both
                 ' walk the same set of lines.
@@ -26,6 +28,7 @@ Partial Public Class Album
                     Dim line As System.Array = ch.Split("=")
                     If line.GetValue(0).ToString.ToLower.Substring(1) = "page" Then
                         s_arr = line.GetValue(1).split(",")
+                        paged = True
                         If s_arr.Length > 1 Then
                             ' Field 0 picks one of seven preview shapes, 0 to 6, in draw_thumb.
                             ' Field 1 must be from 3 to 8.
@@ -39,38 +42,40 @@ Partial Public Class Album
                         s_arr = line.GetValue(1).split(",")
                         ' A textbox line needs exactly ten fields. Field 4 must have at least two
                         ' characters, fields 6 and 7 are limited to 0-3 and 0-2, and fields 5 to 9
-                        ' are compared with spaces removed.
+                        ' are read as draw_template reads them, so text that is no number gives -1.
                         If s_arr.Length = 10 Then
                             If get_no(s_arr.GetValue(0)) < 0 Then chc_Validity = False : Exit Function
                             If get_no(s_arr.GetValue(1)) < 0 Then chc_Validity = False : Exit Function
                             If get_no(s_arr.GetValue(2)) < 0 Then chc_Validity = False : Exit Function
                             If get_no(s_arr.GetValue(3)) < 0 Then chc_Validity = False : Exit Function
                             If s_arr.GetValue(4).length < 2 Then chc_Validity = False : Exit Function
-                            If s_arr.GetValue(5).replace(" ", "") < 0 Then chc_Validity = False : Exit Function
-                            If s_arr.GetValue(6).replace(" ", "") < 0 Or s_arr.GetValue(6).replace(" ", "") > 3 Then chc_Validity = False : Exit Function
-                            If s_arr.GetValue(7).replace(" ", "") < 0 Or s_arr.GetValue(7).replace(" ", "") > 2 Then chc_Validity = False : Exit Function
-                            If s_arr.GetValue(8).replace(" ", "") < 0 Then chc_Validity = False : Exit Function
-                            If s_arr.GetValue(9).replace(" ", "") < 0 Then chc_Validity = False : Exit Function
+                            If get_no(s_arr.GetValue(5)) < 0 Then chc_Validity = False : Exit Function
+                            If get_no1(s_arr.GetValue(6)) < 0 Or get_no1(s_arr.GetValue(6)) > 3 Then chc_Validity = False : Exit Function
+                            If get_no1(s_arr.GetValue(7)) < 0 Or get_no1(s_arr.GetValue(7)) > 2 Then chc_Validity = False : Exit Function
+                            If get_no1(s_arr.GetValue(8)) < 0 Then chc_Validity = False : Exit Function
+                            If get_no1(s_arr.GetValue(9)) < 0 Then chc_Validity = False : Exit Function
                         Else
                             chc_Validity = False : Exit Function
                         End If
                     End If
                     If line.GetValue(0).ToString.ToLower.Substring(1) = "image" Then
                         s_arr = line.GetValue(1).split(",")
-                        ' An image line needs exactly five fields: four box values, then a mask
-                        ' number.
+                        ' An image line needs a page line before it, and exactly five fields: four
+                        ' box values, then a mask number.
+                        If Not paged Then chc_Validity = False : Exit Function
                         If s_arr.Length = 5 Then
                             If get_no(s_arr.GetValue(0)) < 0 Then chc_Validity = False : Exit Function
                             If get_no(s_arr.GetValue(1)) < 0 Then chc_Validity = False : Exit Function
                             If get_no(s_arr.GetValue(2)) < 0 Then chc_Validity = False : Exit Function
                             If get_no(s_arr.GetValue(3)) < 0 Then chc_Validity = False : Exit Function
-                            If s_arr.GetValue(4).replace(" ", "") < 0 Then chc_Validity = False : Exit Function
+                            If get_no1(s_arr.GetValue(4)) < 0 Then chc_Validity = False : Exit Function
                         Else
                             chc_Validity = False : Exit Function
                         End If
                     End If
                 End If
             Next
+            If Not paged Then chc_Validity = False
         End If
     End Function
     ''' <summary>
@@ -163,6 +168,7 @@ Partial Public Class Album
                             G.FillRectangle(Brushes.White, New RectangleF(0, 0, 91, 91))
                             pCode = "SQ"
                         End If
+                        G.Dispose()
                         ' A transparent layer the size of the page that holds the optional page
                         ' mask, named by field 3. A .png is used in preference to a .gif.
                         thubk = New Drawing.Bitmap(pic.Width, pic.Height, Imaging.PixelFormat.Format32bppArgb)
@@ -170,12 +176,16 @@ Partial Public Class Album
 
                         If s_arr.Length > 3 Then
                             If My.Computer.FileSystem.FileExists(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & get_no1(s_arr.GetValue(3)) & ".png") Then
-                                G2.DrawImage(Drawing.Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & get_no1(s_arr.GetValue(3)) & ".png"), New RectangleF(0, 0, pic.Width, pic.Height))
+                                Using mask As Image = Drawing.Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & get_no1(s_arr.GetValue(3)) & ".png")
+                                    G2.DrawImage(mask, New RectangleF(0, 0, pic.Width, pic.Height))
+                                End Using
                             ElseIf My.Computer.FileSystem.FileExists(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & get_no1(s_arr.GetValue(3)) & ".gif") Then
-                                G2.DrawImage(Drawing.Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & get_no1(s_arr.GetValue(3)) & ".gif"), New RectangleF(0, 0, pic.Width, pic.Height))
+                                Using mask As Image = Drawing.Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & get_no1(s_arr.GetValue(3)) & ".gif")
+                                    G2.DrawImage(mask, New RectangleF(0, 0, pic.Width, pic.Height))
+                                End Using
                             End If
                         End If
-
+                        G2.Dispose()
 
                     End If
 #End Region
@@ -193,21 +203,27 @@ Partial Public Class Album
                         If get_no(s_arr.GetValue(4)) > 0 Then
                             ' The box mask is drawn one pixel wider and taller than the box.
                             If My.Computer.FileSystem.FileExists(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & get_no1(s_arr.GetValue(4)) & ".png") Then
-                                G.DrawImage(Drawing.Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & get_no1(s_arr.GetValue(4)) & ".png"), New RectangleF(get_half_no(s_arr.GetValue(0)), get_half_no(s_arr.GetValue(1)), get_half_no(s_arr.GetValue(2)) + 1, get_half_no(s_arr.GetValue(3)) + 1))
+                                Using mask As Image = Drawing.Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & get_no1(s_arr.GetValue(4)) & ".png")
+                                    G.DrawImage(mask, New RectangleF(get_half_no(s_arr.GetValue(0)), get_half_no(s_arr.GetValue(1)), get_half_no(s_arr.GetValue(2)) + 1, get_half_no(s_arr.GetValue(3)) + 1))
+                                End Using
                             ElseIf My.Computer.FileSystem.FileExists(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & get_no1(s_arr.GetValue(4)) & ".gif") Then
-                                G.DrawImage(Drawing.Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & get_no1(s_arr.GetValue(4)) & ".gif"), New RectangleF(get_half_no(s_arr.GetValue(0)), get_half_no(s_arr.GetValue(1)), get_half_no(s_arr.GetValue(2)) + 1, get_half_no(s_arr.GetValue(3)) + 1))
+                                Using mask As Image = Drawing.Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & get_no1(s_arr.GetValue(4)) & ".gif")
+                                    G.DrawImage(mask, New RectangleF(get_half_no(s_arr.GetValue(0)), get_half_no(s_arr.GetValue(1)), get_half_no(s_arr.GetValue(2)) + 1, get_half_no(s_arr.GetValue(3)) + 1))
+                                End Using
                             End If
                         End If
                         ' The border and page label are drawn only inside image handling, after
                         ' each box, so they stay on top. A page with no image lines gets neither.
                         G.DrawRectangle(Pens.SlateGray, New Rectangle(0, 0, pic.Width - 1, pic.Height - 1))
                         G.DrawString(pCode, fnt, Brushes.Maroon, New RectangleF(1, 1, pic.Width - 1, pic.Height - 1), fmt)
+                        G.Dispose()
                         temp_clr = temp_clr + 1
                         If temp_clr >= 12 Then temp_clr = 0
                     End If
 
                 End If
             Next
+            fnt.Dispose() : fmt.Dispose()
             Randomize()
             ' Random value from 1 to 6, so each preview's left edge falls between 5 and 10 pixels.
             Dim imr As Integer = Int((6 * Rnd()) + 1)

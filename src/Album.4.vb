@@ -51,42 +51,49 @@ Partial Public Class Album
                             pic = New Bitmap(93, 120)
                             Dim gpic As Graphics = Graphics.FromImage(pic)
                             gpic.FillRectangle(Brushes.White, New RectangleF(0, 0, 93, 120))
+                            gpic.Dispose()
                             x_paper = "Letter"
                         End If
                         If get_no1(segs_size.GetValue(0)) = 1 Then 'Letter Portrait
                             pic = New Bitmap(120, 93)
                             Dim gpic As Graphics = Graphics.FromImage(pic)
                             gpic.FillRectangle(Brushes.White, New RectangleF(0, 0, 120, 93))
+                            gpic.Dispose()
                             x_paper = "Letter"
                         End If
                         If get_no1(segs_size.GetValue(0)) = 2 Then 'A4 landscape
                             pic = New Bitmap(91, 128)
                             Dim gpic As Graphics = Graphics.FromImage(pic)
                             gpic.FillRectangle(Brushes.White, New RectangleF(0, 0, 91, 128))
+                            gpic.Dispose()
                             x_paper = "A4"
                         End If
                         If get_no1(segs_size.GetValue(0)) = 3 Then 'a4 Portrait
                             pic = New Bitmap(128, 91)
                             Dim gpic As Graphics = Graphics.FromImage(pic)
                             gpic.FillRectangle(Brushes.White, New RectangleF(0, 0, 128, 91))
+                            gpic.Dispose()
                             x_paper = "A4"
                         End If
                         If get_no1(segs_size.GetValue(0)) = 4 Then 'a5 landscape
                             pic = New Bitmap(46, 128)
                             Dim gpic As Graphics = Graphics.FromImage(pic)
                             gpic.FillRectangle(Brushes.White, New RectangleF(0, 0, 46, 128))
+                            gpic.Dispose()
                             x_paper = "A5"
                         End If
                         If get_no1(segs_size.GetValue(0)) = 5 Then 'a5 portrait
                             pic = New Bitmap(128, 46)
                             Dim gpic As Graphics = Graphics.FromImage(pic)
                             gpic.FillRectangle(Brushes.White, New RectangleF(0, 0, 128, 46))
+                            gpic.Dispose()
                             x_paper = "A5"
                         End If
                         If get_no1(segs_size.GetValue(0)) = 6 Then 'square
                             pic = New Bitmap(91, 91)
                             Dim gpic As Graphics = Graphics.FromImage(pic)
                             gpic.FillRectangle(Brushes.White, New RectangleF(0, 0, 91, 91))
+                            gpic.Dispose()
 
                             x_paper = "SQ"
                         End If
@@ -99,14 +106,19 @@ Partial Public Class Album
                         ' .gif of the same number.
                         If segs_size.Length > 3 Then
                             If My.Computer.FileSystem.FileExists(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & get_no1(segs_size.GetValue(3)) & ".png") Then
-                                gpx.DrawImage(System.Drawing.Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & get_no1(segs_size.GetValue(3)) & ".png"), New RectangleF(0, 0, pic.Width, pic.Height))
+                                Using mask As Image = System.Drawing.Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & get_no1(segs_size.GetValue(3)) & ".png")
+                                    gpx.DrawImage(mask, New RectangleF(0, 0, pic.Width, pic.Height))
+                                End Using
 
                             ElseIf My.Computer.FileSystem.FileExists(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & get_no1(segs_size.GetValue(3)) & ".gif") Then
-                                gpx.DrawImage(System.Drawing.Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & get_no1(segs_size.GetValue(3)) & ".gif"), New RectangleF(0, 0, pic.Width, pic.Height))
+                                Using mask As Image = System.Drawing.Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & get_no1(segs_size.GetValue(3)) & ".gif")
+                                    gpx.DrawImage(mask, New RectangleF(0, 0, pic.Width, pic.Height))
+                                End Using
 
                             End If
 
                         End If
+                        gpx.Dispose()
                     End If
                     ' Image
                     '---------------------------
@@ -127,10 +139,14 @@ Partial Public Class Album
                         ' wider and taller than its slot.
                         If get_no(segs_size.GetValue(4)) > 0 Then
                             If My.Computer.FileSystem.FileExists(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & get_no1(segs_size.GetValue(4)) & ".png") Then
-                                g.DrawImage(System.Drawing.Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & get_no1(segs_size.GetValue(4)) & ".png"), New RectangleF(get_half_no(segs_size.GetValue(0)), get_half_no(segs_size.GetValue(1)), get_half_no(segs_size.GetValue(2)) + 1, get_half_no(segs_size.GetValue(3)) + 1))
+                                Using mask As Image = System.Drawing.Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & get_no1(segs_size.GetValue(4)) & ".png")
+                                    g.DrawImage(mask, New RectangleF(get_half_no(segs_size.GetValue(0)), get_half_no(segs_size.GetValue(1)), get_half_no(segs_size.GetValue(2)) + 1, get_half_no(segs_size.GetValue(3)) + 1))
+                                End Using
 
                             ElseIf My.Computer.FileSystem.FileExists(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & get_no1(segs_size.GetValue(4)) & ".gif") Then
-                                g.DrawImage(System.Drawing.Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & get_no1(segs_size.GetValue(4)) & ".gif"), New RectangleF(get_half_no(segs_size.GetValue(0)), get_half_no(segs_size.GetValue(1)), get_half_no(segs_size.GetValue(2)) + 1, get_half_no(segs_size.GetValue(3)) + 1))
+                                Using mask As Image = System.Drawing.Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & get_no1(segs_size.GetValue(4)) & ".gif")
+                                    g.DrawImage(mask, New RectangleF(get_half_no(segs_size.GetValue(0)), get_half_no(segs_size.GetValue(1)), get_half_no(segs_size.GetValue(2)) + 1, get_half_no(segs_size.GetValue(3)) + 1))
+                                End Using
 
                             End If
                         End If
@@ -144,6 +160,7 @@ Partial Public Class Album
                         ' 64 icon beyond the bitmap are clipped, for example below row 46 on A5
                         ' portrait.
                         g.DrawImage(My.Resources._stop, 1, 1, 64, 64)
+                        g.Dispose()
 
                         XY = XY + 1
                         ' Colours cycle through the first twelve brushes only, so the thirteenth
@@ -153,6 +170,7 @@ Partial Public Class Album
                 End If
 
             Next Line
+            fnt.Dispose() : Layout.Dispose()
             Randomize()
             ' Gives 1 to 6, so thumbnails start 5 to 10 pixels from the left edge.
             Dim Random32 As Integer = Int((6 * Rnd()) + 1)

@@ -22,9 +22,9 @@ Partial Public Class Album
         If My.Computer.FileSystem.FileExists(x) AndAlso chc_Validity(x) Then validTemplate = 1 Else validTemplate = 0
         If validTemplate Then
             printPage.Visible = True
-            ' PrinterResolutions is the current printer's own list. This takes its third entry, so
-            ' the printer must report at least three.
-            PrintDocument1.DefaultPageSettings.PrinterResolution = PrintDocument1.PrinterSettings.PrinterResolutions(2)
+            ' PrinterResolutions is the current printer's own list. This takes its third entry, or
+            ' its last when it reports fewer.
+            If PrintDocument1.PrinterSettings.PrinterResolutions.Count > 0 Then PrintDocument1.DefaultPageSettings.PrinterResolution = PrintDocument1.PrinterSettings.PrinterResolutions(Math.Min(2, PrintDocument1.PrinterSettings.PrinterResolutions.Count - 1))
             Dim doc As Array
             ' Splitting on carriage return only leaves the line feed of a CRLF file at the start
             ' of every line after the first. The Substring(1) key checks below rely on that one
@@ -62,10 +62,9 @@ Partial Public Class Album
                             ' CInt rounds the pixel size. At panscan 1.25, 279 mm becomes 348.75
                             ' and then 349 pixels.
                             printPage.Width = CInt(216 * panscan) : printPage.Height = CInt(279 * panscan)
-                            ' PaperSizes is indexed by position in the current printer's list.
-                            ' Which paper index 13, 0 or 4 selects therefore depends on the
-                            ' installed driver, and a shorter list throws.
-                            PrintDocument1.DefaultPageSettings.PaperSize = PrintDocument1.PrinterSettings.PaperSizes(13)
+                            ' paper_of finds Letter, A4 or A5 in the current printer's own list,
+                            ' wherever its driver puts it.
+                            PrintDocument1.DefaultPageSettings.PaperSize = paper_of(PaperKind.Letter)
                             PrintDocument1.DefaultPageSettings.Landscape = False
                             Me.Text = "MiteZo - Letter"
                             Label11.Text = "Letter"
@@ -73,7 +72,7 @@ Partial Public Class Album
                         End If
                         If get_no1(prop.GetValue(0)) = 1 Then
                             printPage.Width = CInt(279 * panscan) : printPage.Height = CInt(216 * panscan)
-                            PrintDocument1.DefaultPageSettings.PaperSize = PrintDocument1.PrinterSettings.PaperSizes(13)
+                            PrintDocument1.DefaultPageSettings.PaperSize = paper_of(PaperKind.Letter)
                             ' The printer paper stays the same as for portrait and the Landscape
                             ' flag turns the print. The on-screen page swaps width and height by
                             ' itself.
@@ -85,7 +84,7 @@ Partial Public Class Album
                         End If
                         If get_no1(prop.GetValue(0)) = 2 Then
                             printPage.Width = CInt(210 * panscan) : printPage.Height = CInt(297 * panscan)
-                            PrintDocument1.DefaultPageSettings.PaperSize = PrintDocument1.PrinterSettings.PaperSizes(0)
+                            PrintDocument1.DefaultPageSettings.PaperSize = paper_of(PaperKind.A4)
                             PrintDocument1.DefaultPageSettings.Landscape = False
                             Me.Text = "MiteZo - A4"
                             Label11.Text = "A4"
@@ -93,7 +92,7 @@ Partial Public Class Album
                         End If
                         If get_no1(prop.GetValue(0)) = 3 Then
                             printPage.Width = CInt(297 * panscan) : printPage.Height = CInt(210 * panscan)
-                            PrintDocument1.DefaultPageSettings.PaperSize = PrintDocument1.PrinterSettings.PaperSizes(0)
+                            PrintDocument1.DefaultPageSettings.PaperSize = paper_of(PaperKind.A4)
                             PrintDocument1.DefaultPageSettings.Landscape = True
 
                             Me.Text = "MiteZo - A4"
@@ -102,7 +101,7 @@ Partial Public Class Album
                         End If
                         If get_no1(prop.GetValue(0)) = 4 Then
                             printPage.Width = CInt(148 * panscan) : printPage.Height = CInt(210 * panscan)
-                            PrintDocument1.DefaultPageSettings.PaperSize = PrintDocument1.PrinterSettings.PaperSizes(4)
+                            PrintDocument1.DefaultPageSettings.PaperSize = paper_of(PaperKind.A5)
                             PrintDocument1.DefaultPageSettings.Landscape = False
                             Me.Text = "MiteZo - A5"
                             Label11.Text = "A5"
@@ -110,7 +109,7 @@ Partial Public Class Album
                         End If
                         If get_no1(prop.GetValue(0)) = 5 Then
                             printPage.Width = CInt(210 * panscan) : printPage.Height = CInt(148 * panscan)
-                            PrintDocument1.DefaultPageSettings.PaperSize = PrintDocument1.PrinterSettings.PaperSizes(4)
+                            PrintDocument1.DefaultPageSettings.PaperSize = paper_of(PaperKind.A5)
                             PrintDocument1.DefaultPageSettings.Landscape = True
 
                             Me.Text = "MiteZo - A5"
@@ -121,7 +120,7 @@ Partial Public Class Album
                             ' Square prints on the same printer paper as A4 portrait. Only the
                             ' on-screen page is cut to 210 x 210.
                             printPage.Width = CInt(210 * panscan) : printPage.Height = CInt(210 * panscan)
-                            PrintDocument1.DefaultPageSettings.PaperSize = PrintDocument1.PrinterSettings.PaperSizes(0)
+                            PrintDocument1.DefaultPageSettings.PaperSize = paper_of(PaperKind.A4)
                             PrintDocument1.DefaultPageSettings.Landscape = False
                             Me.Text = "MiteZo - Square"
                             Label11.Text = "SQ"
@@ -138,20 +137,22 @@ Partial Public Class Album
                                 ' that ratio at 2, a 1000 x 1400 image becomes 500 x 700. A ratio
                                 ' larger than a side gives 0, and the Bitmap constructor then
                                 ' throws.
-                                Dim w As Integer = Int(Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & get_no1(prop.GetValue(3)) & ".png").Width / (milim / panscan))
-                                Dim h As Integer = Int(Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & get_no1(prop.GetValue(3)) & ".png").Height / (milim / panscan))
+                                Dim pageMask As Image = Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & get_no1(prop.GetValue(3)) & ".png")
+                                Dim w As Integer = Int(pageMask.Width / (milim / panscan))
+                                Dim h As Integer = Int(pageMask.Height / (milim / panscan))
                                 Dim bm As New Bitmap(w, h) : Dim g As Graphics = Graphics.FromImage(bm)
-                                g.DrawImage(Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & get_no1(prop.GetValue(3)) & ".png"), 0, 0, bm.Width, bm.Height)
+                                g.DrawImage(pageMask, 0, 0, bm.Width, bm.Height) : g.Dispose()
                                 ' ComboBox1 is only set when a mask file is found, and an index
                                 ' outside its item list throws. printPage gets the scaled copy,
                                 ' while LabelBackIma gets the file at its own size.
-                                ComboBox1.SelectedIndex = CInt(get_no1(prop.GetValue(2))) : printPage.BackgroundImage = bm : LabelBackIma.Image = Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & get_no1(prop.GetValue(3)) & ".png")
+                                ComboBox1.SelectedIndex = CInt(get_no1(prop.GetValue(2))) : printPage.BackgroundImage = bm : LabelBackIma.Image = pageMask
                             ElseIf My.Computer.FileSystem.FileExists(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & get_no1(prop.GetValue(3)) & ".gif") = True Then
-                                Dim w As Integer = Int(Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & get_no1(prop.GetValue(3)) & ".gif").Width / (milim / panscan))
-                                Dim h As Integer = Int(Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & get_no1(prop.GetValue(3)) & ".gif").Height / (milim / panscan))
+                                Dim pageMask As Image = Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & get_no1(prop.GetValue(3)) & ".gif")
+                                Dim w As Integer = Int(pageMask.Width / (milim / panscan))
+                                Dim h As Integer = Int(pageMask.Height / (milim / panscan))
                                 Dim bm As New Bitmap(w, h) : Dim g As Graphics = Graphics.FromImage(bm)
-                                g.DrawImage(Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & get_no1(prop.GetValue(3)) & ".gif"), 0, 0, bm.Width, bm.Height)
-                                ComboBox1.SelectedIndex = CInt(get_no1(prop.GetValue(2))) : printPage.BackgroundImage = bm : LabelBackIma.Image = Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & get_no1(prop.GetValue(3)) & ".gif")
+                                g.DrawImage(pageMask, 0, 0, bm.Width, bm.Height) : g.Dispose()
+                                ComboBox1.SelectedIndex = CInt(get_no1(prop.GetValue(2))) : printPage.BackgroundImage = bm : LabelBackIma.Image = pageMask
                             End If
                         End If
                     End If
@@ -186,14 +187,20 @@ Partial Public Class Album
                                 Dim ni1 As New Bitmap(Panel1.Width, Panel1.Height)
                                 If My.Computer.FileSystem.FileExists(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & get_no1(prop.GetValue(4)) & ".png") = True Then
                                     Dim g As Graphics = Graphics.FromImage(ni1)
-                                    g.DrawImage(Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & get_no1(prop.GetValue(4)) & ".png"), 0, 0, Panel1.Width, Panel1.Height)
+                                    Using mask As Image = Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & get_no1(prop.GetValue(4)) & ".png")
+                                        g.DrawImage(mask, 0, 0, Panel1.Width, Panel1.Height)
+                                    End Using
+                                    g.Dispose()
                                     PictureBox1.Image = ni1
                                     ' Tag holds the mask file name with its extension. It is only
                                     ' set when the mask was drawn.
                                     PictureBox1.Tag = get_no1(prop.GetValue(4)) & ".png"
                                 ElseIf My.Computer.FileSystem.FileExists(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & get_no1(prop.GetValue(4)) & ".gif") = True Then
                                     Dim g As Graphics = Graphics.FromImage(ni1)
-                                    g.DrawImage(Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & get_no1(prop.GetValue(4)) & ".gif"), 0, 0, Panel1.Width, Panel1.Height)
+                                    Using mask As Image = Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & get_no1(prop.GetValue(4)) & ".gif")
+                                        g.DrawImage(mask, 0, 0, Panel1.Width, Panel1.Height)
+                                    End Using
+                                    g.Dispose()
                                     PictureBox1.Image = ni1
                                     PictureBox1.Tag = get_no1(prop.GetValue(4)) & ".gif"
                                 End If
@@ -211,12 +218,18 @@ Partial Public Class Album
                                 Dim ni1 As New Bitmap(Panel2.Width, Panel2.Height)
                                 If My.Computer.FileSystem.FileExists(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & get_no1(prop.GetValue(4)) & ".png") = True Then
                                     Dim g As Graphics = Graphics.FromImage(ni1)
-                                    g.DrawImage(Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & get_no1(prop.GetValue(4)) & ".png"), 0, 0, Panel2.Width, Panel2.Height)
+                                    Using mask As Image = Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & get_no1(prop.GetValue(4)) & ".png")
+                                        g.DrawImage(mask, 0, 0, Panel2.Width, Panel2.Height)
+                                    End Using
+                                    g.Dispose()
                                     PictureBox2.Image = ni1
                                     PictureBox2.Tag = get_no1(prop.GetValue(4)) & ".png"
                                 ElseIf My.Computer.FileSystem.FileExists(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & get_no1(prop.GetValue(4)) & ".gif") = True Then
                                     Dim g As Graphics = Graphics.FromImage(ni1)
-                                    g.DrawImage(Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & get_no1(prop.GetValue(4)) & ".gif"), 0, 0, Panel2.Width, Panel2.Height)
+                                    Using mask As Image = Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & get_no1(prop.GetValue(4)) & ".gif")
+                                        g.DrawImage(mask, 0, 0, Panel2.Width, Panel2.Height)
+                                    End Using
+                                    g.Dispose()
                                     PictureBox2.Image = ni1
                                     PictureBox2.Tag = get_no1(prop.GetValue(4)) & ".gif"
                                 End If
@@ -233,12 +246,18 @@ Partial Public Class Album
                                 Dim ni1 As New Bitmap(Panel3.Width, Panel3.Height)
                                 If My.Computer.FileSystem.FileExists(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & get_no1(prop.GetValue(4)) & ".png") = True Then
                                     Dim g As Graphics = Graphics.FromImage(ni1)
-                                    g.DrawImage(Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & get_no1(prop.GetValue(4)) & ".png"), 0, 0, Panel3.Width, Panel3.Height)
+                                    Using mask As Image = Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & get_no1(prop.GetValue(4)) & ".png")
+                                        g.DrawImage(mask, 0, 0, Panel3.Width, Panel3.Height)
+                                    End Using
+                                    g.Dispose()
                                     PictureBox3.Image = ni1
                                     PictureBox3.Tag = get_no1(prop.GetValue(4)) & ".png"
                                 ElseIf My.Computer.FileSystem.FileExists(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & get_no1(prop.GetValue(4)) & ".gif") = True Then
                                     Dim g As Graphics = Graphics.FromImage(ni1)
-                                    g.DrawImage(Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & get_no1(prop.GetValue(4)) & ".gif"), 0, 0, Panel3.Width, Panel3.Height)
+                                    Using mask As Image = Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & get_no1(prop.GetValue(4)) & ".gif")
+                                        g.DrawImage(mask, 0, 0, Panel3.Width, Panel3.Height)
+                                    End Using
+                                    g.Dispose()
                                     PictureBox3.Image = ni1
                                     PictureBox3.Tag = get_no1(prop.GetValue(4)) & ".gif"
                                 End If
@@ -255,12 +274,18 @@ Partial Public Class Album
                                 Dim ni1 As New Bitmap(Panel4.Width, Panel4.Height)
                                 If My.Computer.FileSystem.FileExists(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & get_no1(prop.GetValue(4)) & ".png") = True Then
                                     Dim g As Graphics = Graphics.FromImage(ni1)
-                                    g.DrawImage(Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & get_no1(prop.GetValue(4)) & ".png"), 0, 0, Panel4.Width, Panel4.Height)
+                                    Using mask As Image = Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & get_no1(prop.GetValue(4)) & ".png")
+                                        g.DrawImage(mask, 0, 0, Panel4.Width, Panel4.Height)
+                                    End Using
+                                    g.Dispose()
                                     PictureBox4.Image = ni1
                                     PictureBox4.Tag = get_no1(prop.GetValue(4)) & ".png"
                                 ElseIf My.Computer.FileSystem.FileExists(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & get_no1(prop.GetValue(4)) & ".gif") = True Then
                                     Dim g As Graphics = Graphics.FromImage(ni1)
-                                    g.DrawImage(Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & get_no1(prop.GetValue(4)) & ".gif"), 0, 0, Panel4.Width, Panel4.Height)
+                                    Using mask As Image = Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & get_no1(prop.GetValue(4)) & ".gif")
+                                        g.DrawImage(mask, 0, 0, Panel4.Width, Panel4.Height)
+                                    End Using
+                                    g.Dispose()
                                     PictureBox4.Image = ni1
                                     PictureBox4.Tag = get_no1(prop.GetValue(4)) & ".gif"
                                 End If
@@ -277,12 +302,18 @@ Partial Public Class Album
                                 Dim ni1 As New Bitmap(Panel5.Width, Panel5.Height)
                                 If My.Computer.FileSystem.FileExists(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & get_no1(prop.GetValue(4)) & ".png") = True Then
                                     Dim g As Graphics = Graphics.FromImage(ni1)
-                                    g.DrawImage(Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & get_no1(prop.GetValue(4)) & ".png"), 0, 0, Panel5.Width, Panel5.Height)
+                                    Using mask As Image = Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & get_no1(prop.GetValue(4)) & ".png")
+                                        g.DrawImage(mask, 0, 0, Panel5.Width, Panel5.Height)
+                                    End Using
+                                    g.Dispose()
                                     PictureBox5.Image = ni1
                                     PictureBox5.Tag = get_no1(prop.GetValue(4)) & ".png"
                                 ElseIf My.Computer.FileSystem.FileExists(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & get_no1(prop.GetValue(4)) & ".gif") = True Then
                                     Dim g As Graphics = Graphics.FromImage(ni1)
-                                    g.DrawImage(Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & get_no1(prop.GetValue(4)) & ".gif"), 0, 0, Panel5.Width, Panel5.Height)
+                                    Using mask As Image = Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & get_no1(prop.GetValue(4)) & ".gif")
+                                        g.DrawImage(mask, 0, 0, Panel5.Width, Panel5.Height)
+                                    End Using
+                                    g.Dispose()
                                     PictureBox5.Image = ni1
                                     PictureBox5.Tag = get_no1(prop.GetValue(4)) & ".gif"
                                 End If
@@ -299,12 +330,18 @@ Partial Public Class Album
                                 Dim ni1 As New Bitmap(Panel6.Width, Panel6.Height)
                                 If My.Computer.FileSystem.FileExists(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & get_no1(prop.GetValue(4)) & ".png") = True Then
                                     Dim g As Graphics = Graphics.FromImage(ni1)
-                                    g.DrawImage(Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & get_no1(prop.GetValue(4)) & ".png"), 0, 0, Panel6.Width, Panel6.Height)
+                                    Using mask As Image = Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & get_no1(prop.GetValue(4)) & ".png")
+                                        g.DrawImage(mask, 0, 0, Panel6.Width, Panel6.Height)
+                                    End Using
+                                    g.Dispose()
                                     PictureBox6.Image = ni1
                                     PictureBox6.Tag = get_no1(prop.GetValue(4)) & ".png"
                                 ElseIf My.Computer.FileSystem.FileExists(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & get_no1(prop.GetValue(4)) & ".gif") = True Then
                                     Dim g As Graphics = Graphics.FromImage(ni1)
-                                    g.DrawImage(Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & get_no1(prop.GetValue(4)) & ".gif"), 0, 0, Panel6.Width, Panel6.Height)
+                                    Using mask As Image = Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & get_no1(prop.GetValue(4)) & ".gif")
+                                        g.DrawImage(mask, 0, 0, Panel6.Width, Panel6.Height)
+                                    End Using
+                                    g.Dispose()
                                     PictureBox6.Image = ni1
                                     PictureBox6.Tag = get_no1(prop.GetValue(4)) & ".gif"
                                 End If
@@ -321,12 +358,18 @@ Partial Public Class Album
                                 Dim ni1 As New Bitmap(Panel7.Width, Panel7.Height)
                                 If My.Computer.FileSystem.FileExists(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & get_no1(prop.GetValue(4)) & ".png") = True Then
                                     Dim g As Graphics = Graphics.FromImage(ni1)
-                                    g.DrawImage(Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & get_no1(prop.GetValue(4)) & ".png"), 0, 0, Panel7.Width, Panel7.Height)
+                                    Using mask As Image = Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & get_no1(prop.GetValue(4)) & ".png")
+                                        g.DrawImage(mask, 0, 0, Panel7.Width, Panel7.Height)
+                                    End Using
+                                    g.Dispose()
                                     PictureBox7.Image = ni1
                                     PictureBox7.Tag = get_no1(prop.GetValue(4)) & ".png"
                                 ElseIf My.Computer.FileSystem.FileExists(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & get_no1(prop.GetValue(4)) & ".gif") = True Then
                                     Dim g As Graphics = Graphics.FromImage(ni1)
-                                    g.DrawImage(Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & get_no1(prop.GetValue(4)) & ".gif"), 0, 0, Panel7.Width, Panel7.Height)
+                                    Using mask As Image = Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & get_no1(prop.GetValue(4)) & ".gif")
+                                        g.DrawImage(mask, 0, 0, Panel7.Width, Panel7.Height)
+                                    End Using
+                                    g.Dispose()
                                     PictureBox7.Image = ni1
                                     PictureBox7.Tag = get_no1(prop.GetValue(4)) & ".gif"
                                 End If
@@ -343,12 +386,18 @@ Partial Public Class Album
                                 Dim ni1 As New Bitmap(Panel8.Width, Panel8.Height)
                                 If My.Computer.FileSystem.FileExists(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & get_no1(prop.GetValue(4)) & ".png") = True Then
                                     Dim g As Graphics = Graphics.FromImage(ni1)
-                                    g.DrawImage(Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & get_no1(prop.GetValue(4)) & ".png"), 0, 0, Panel8.Width, Panel8.Height)
+                                    Using mask As Image = Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & get_no1(prop.GetValue(4)) & ".png")
+                                        g.DrawImage(mask, 0, 0, Panel8.Width, Panel8.Height)
+                                    End Using
+                                    g.Dispose()
                                     PictureBox8.Image = ni1
                                     PictureBox8.Tag = get_no1(prop.GetValue(4)) & ".png"
                                 ElseIf My.Computer.FileSystem.FileExists(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & get_no1(prop.GetValue(4)) & ".gif") = True Then
                                     Dim g As Graphics = Graphics.FromImage(ni1)
-                                    g.DrawImage(Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & get_no1(prop.GetValue(4)) & ".gif"), 0, 0, Panel8.Width, Panel8.Height)
+                                    Using mask As Image = Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & get_no1(prop.GetValue(4)) & ".gif")
+                                        g.DrawImage(mask, 0, 0, Panel8.Width, Panel8.Height)
+                                    End Using
+                                    g.Dispose()
                                     PictureBox8.Image = ni1
                                     PictureBox8.Tag = get_no1(prop.GetValue(4)) & ".gif"
                                 End If
@@ -365,12 +414,18 @@ Partial Public Class Album
                                 Dim ni1 As New Bitmap(Panel9.Width, Panel9.Height)
                                 If My.Computer.FileSystem.FileExists(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & get_no1(prop.GetValue(4)) & ".png") = True Then
                                     Dim g As Graphics = Graphics.FromImage(ni1)
-                                    g.DrawImage(Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & get_no1(prop.GetValue(4)) & ".png"), 0, 0, Panel9.Width, Panel9.Height)
+                                    Using mask As Image = Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & get_no1(prop.GetValue(4)) & ".png")
+                                        g.DrawImage(mask, 0, 0, Panel9.Width, Panel9.Height)
+                                    End Using
+                                    g.Dispose()
                                     PictureBox9.Image = ni1
                                     PictureBox9.Tag = get_no1(prop.GetValue(4)) & ".png"
                                 ElseIf My.Computer.FileSystem.FileExists(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & get_no1(prop.GetValue(4)) & ".gif") = True Then
                                     Dim g As Graphics = Graphics.FromImage(ni1)
-                                    g.DrawImage(Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & get_no1(prop.GetValue(4)) & ".gif"), 0, 0, Panel9.Width, Panel9.Height)
+                                    Using mask As Image = Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & get_no1(prop.GetValue(4)) & ".gif")
+                                        g.DrawImage(mask, 0, 0, Panel9.Width, Panel9.Height)
+                                    End Using
+                                    g.Dispose()
                                     PictureBox9.Image = ni1
                                     PictureBox9.Tag = get_no1(prop.GetValue(4)) & ".gif"
                                 End If
@@ -387,12 +442,18 @@ Partial Public Class Album
                                 Dim ni1 As New Bitmap(Panel10.Width, Panel10.Height)
                                 If My.Computer.FileSystem.FileExists(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & get_no1(prop.GetValue(4)) & ".png") = True Then
                                     Dim g As Graphics = Graphics.FromImage(ni1)
-                                    g.DrawImage(Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & get_no1(prop.GetValue(4)) & ".png"), 0, 0, Panel10.Width, Panel10.Height)
+                                    Using mask As Image = Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & get_no1(prop.GetValue(4)) & ".png")
+                                        g.DrawImage(mask, 0, 0, Panel10.Width, Panel10.Height)
+                                    End Using
+                                    g.Dispose()
                                     PictureBox10.Image = ni1
                                     PictureBox10.Tag = get_no1(prop.GetValue(4)) & ".png"
                                 ElseIf My.Computer.FileSystem.FileExists(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & get_no1(prop.GetValue(4)) & ".gif") = True Then
                                     Dim g As Graphics = Graphics.FromImage(ni1)
-                                    g.DrawImage(Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & get_no1(prop.GetValue(4)) & ".gif"), 0, 0, Panel10.Width, Panel10.Height)
+                                    Using mask As Image = Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & get_no1(prop.GetValue(4)) & ".gif")
+                                        g.DrawImage(mask, 0, 0, Panel10.Width, Panel10.Height)
+                                    End Using
+                                    g.Dispose()
                                     PictureBox10.Image = ni1
                                     PictureBox10.Tag = get_no1(prop.GetValue(4)) & ".gif"
                                 End If
@@ -482,6 +543,17 @@ Partial Public Class Album
             Next
         End If
     End Sub
+
+    ''' <summary>
+    ''' The current printer's paper of that kind, found by its kind or, where the driver does not
+    ''' report the kind, by its name; the paper already set when the printer has neither.
+    ''' </summary>
+    Private Function paper_of(ByVal kind As PaperKind) As PaperSize
+        For Each paper As PaperSize In PrintDocument1.PrinterSettings.PaperSizes
+            If paper.Kind = kind OrElse paper.PaperName = kind.ToString Then Return paper
+        Next
+        Return PrintDocument1.DefaultPageSettings.PaperSize
+    End Function
 #End Region
 #End Region
 End Class

@@ -9,7 +9,8 @@ Partial Public Class Album
         If Me.WindowState = FormWindowState.Normal Then
             My.Computer.Registry.SetValue("HKEY_CURRENT_USER\GGALLERY", "Show", CType(Left, String) & "," & CType(Top, String) & "," & CType(Width, String) & "," & CType(Height, String) & ",")
         Else
-            My.Computer.Registry.SetValue("HKEY_CURRENT_USER\GGALLERY", "Show", CType(Left, String) & "," & CType(Top, String) & "," & CType(Width, String) & "," & CType(Height, String) & ",")
+            ' Minimized or maximized: the bounds the window goes back to are the ones kept.
+            My.Computer.Registry.SetValue("HKEY_CURRENT_USER\GGALLERY", "Show", CType(RestoreBounds.Left, String) & "," & CType(RestoreBounds.Top, String) & "," & CType(RestoreBounds.Width, String) & "," & CType(RestoreBounds.Height, String) & ",")
         End If
     End Sub
 
@@ -250,6 +251,7 @@ Partial Public Class Album
                 mygraph = Graphics.FromImage(myim)
                 mygraph.DrawImage(myimage2, 0, 0, imw, imh)
                 myimage2.Dispose()
+                mygraph.Dispose()
 
                 PictureBox1.BackgroundImage = myim
                 ' Index 0 records the picture size at zoom 1.
@@ -303,6 +305,7 @@ Partial Public Class Album
             mygraph = Graphics.FromImage(myim)
             mygraph.DrawImage(myimage2, 0, 0, imw, imh)
             myimage2.Dispose()
+            mygraph.Dispose()
 
             PictureBox1.BackgroundImage = myim
             norimw.SetValue(PictureBox1.Width, 0)
@@ -359,8 +362,8 @@ Partial Public Class Album
 
     ''' <summary>
     ''' Each step adds 10% of the current size while the counter moves by 0.1, so sizes compound.
-    ''' Ten steps from 1 give about 2.59 times the fitted size, and plus then minus takes 100 to 110
-    ''' and then to 99.
+    ''' Ten steps from 1 give about 2.59 times the fitted size. A step out takes off an eleventh,
+    ''' which undoes one step in: plus then minus takes 100 to 110 and back to 100.
     ''' </summary>
     Private Sub bPlus1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bPlus1.Click
         Dim co As Decimal = CType(zu1.Text, Decimal)
@@ -381,8 +384,8 @@ Partial Public Class Album
     Private Sub bMinus1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bMinus1.Click
         Dim co As Decimal = CType(zu1.Text, Decimal)
         Dim imw, imh As Decimal
-        imw = PictureBox1.Width / 10
-        imh = PictureBox1.Height / 10
+        imw = PictureBox1.Width / 11
+        imh = PictureBox1.Height / 11
 
         If co > 1 Then
             zu1.Text = co - 0.1
@@ -431,6 +434,7 @@ Partial Public Class Album
                 mygraph = Graphics.FromImage(myim)
                 mygraph.DrawImage(myimage2, 0, 0, imw, imh)
                 myimage2.Dispose()
+                mygraph.Dispose()
 
                 PictureBox2.BackgroundImage = myim
                 norimw.SetValue(PictureBox2.Width, 0)

@@ -51,6 +51,7 @@ Partial Public Class Album
             sursa = Graphics.FromImage(imagine)
             sursa.DrawImage(img, 0, 0, lat, inalt)
             img.Dispose()
+            sursa.Dispose()
             PictureBox2.BackgroundImage = imagine
             ' Stores the fitted size, which is the size at zoom 1.
             norimw.SetValue(PictureBox2.Width, 0)
@@ -118,10 +119,10 @@ Partial Public Class Album
     Private Sub bMinus2_Click(sender As Object, e As EventArgs) Handles bMinus2.Click
         ' The value is read back from the label text, so it must still parse as a number.
         Dim zoom As Decimal = zu2.Text
-        Dim dw As Decimal = PictureBox2.Width / 10
-        Dim dh As Decimal = PictureBox2.Height / 10
-        ' Zooming out is allowed only while the label value is above 1. A step removes a tenth of
-        ' the current size, so 390 shrinks to 351, not back to 355.
+        Dim dw As Decimal = PictureBox2.Width / 11
+        Dim dh As Decimal = PictureBox2.Height / 11
+        ' Zooming out is allowed only while the label value is above 1. A step removes an eleventh
+        ' of the current size, which undoes one step in, so 390 shrinks back to 355.
         If zoom > 1 Then
             zu2.Text = zoom - 0.1
             PictureBox2.Width = PictureBox2.Width - dw
@@ -171,6 +172,7 @@ Partial Public Class Album
                 sursa = Graphics.FromImage(imagine)
                 sursa.DrawImage(img, 0, 0, lat, inalt)
                 img.Dispose()
+                sursa.Dispose()
                 PictureBox3.BackgroundImage = imagine
                 norimw.SetValue(PictureBox3.Width, 0)
                 norimh.SetValue(PictureBox3.Height, 0)
@@ -221,6 +223,7 @@ Partial Public Class Album
             sursa = Graphics.FromImage(imagine)
             sursa.DrawImage(img, 0, 0, lat, inalt)
             img.Dispose()
+            sursa.Dispose()
             PictureBox3.BackgroundImage = imagine
             norimw.SetValue(PictureBox3.Width, 0)
             norimh.SetValue(PictureBox3.Height, 0)
@@ -274,8 +277,8 @@ Partial Public Class Album
     Private Sub bMinus3_Click(sender As Object, e As EventArgs) Handles bMinus3.Click
         ' Uses the same zoom rules as bMinus2_Click.
         Dim zoom As Decimal = zu3.Text
-        Dim dw As Decimal = PictureBox3.Width / 10
-        Dim dh As Decimal = PictureBox3.Height / 10
+        Dim dw As Decimal = PictureBox3.Width / 11
+        Dim dh As Decimal = PictureBox3.Height / 11
         If zoom > 1 Then
             zu3.Text = zoom - 0.1
             PictureBox3.Width = PictureBox3.Width - dw
@@ -321,6 +324,7 @@ Partial Public Class Album
                 sursa = Graphics.FromImage(imagine)
                 sursa.DrawImage(img, 0, 0, lat, inalt)
                 img.Dispose()
+                sursa.Dispose()
                 PictureBox4.BackgroundImage = imagine
                 norimw.SetValue(PictureBox4.Width, 0)
                 norimh.SetValue(PictureBox4.Height, 0)
@@ -371,6 +375,7 @@ Partial Public Class Album
             sursa = Graphics.FromImage(imagine)
             sursa.DrawImage(img, 0, 0, lat, inalt)
             img.Dispose()
+            sursa.Dispose()
             PictureBox4.BackgroundImage = imagine
             norimw.SetValue(PictureBox4.Width, 0)
             norimh.SetValue(PictureBox4.Height, 0)
@@ -421,8 +426,8 @@ Partial Public Class Album
 
     Private Sub bMinus4_Click(sender As Object, e As EventArgs) Handles bMinus4.Click
         Dim zoom As Decimal = zu4.Text
-        Dim dw As Decimal = PictureBox4.Width / 10
-        Dim dh As Decimal = PictureBox4.Height / 10
+        Dim dw As Decimal = PictureBox4.Width / 11
+        Dim dh As Decimal = PictureBox4.Height / 11
         If zoom > 1 Then
             zu4.Text = zoom - 0.1
             PictureBox4.Width = PictureBox4.Width - dw
@@ -468,6 +473,7 @@ Partial Public Class Album
                 sursa = Graphics.FromImage(imagine)
                 sursa.DrawImage(img, 0, 0, lat, inalt)
                 img.Dispose()
+                sursa.Dispose()
                 PictureBox5.BackgroundImage = imagine
                 norimw.SetValue(PictureBox5.Width, 0)
                 norimh.SetValue(PictureBox5.Height, 0)
@@ -517,6 +523,7 @@ Partial Public Class Album
             sursa = Graphics.FromImage(imagine)
             sursa.DrawImage(img, 0, 0, lat, inalt)
             img.Dispose()
+            sursa.Dispose()
             PictureBox5.BackgroundImage = imagine
             norimw.SetValue(PictureBox5.Width, 0)
             norimh.SetValue(PictureBox5.Height, 0)

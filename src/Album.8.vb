@@ -55,8 +55,8 @@ Partial Public Class Album
         Dim redw As Decimal
         Dim redh As Decimal
         nrscal = CDec(zu5.Text)
-        redw = PictureBox5.Width / 10
-        redh = PictureBox5.Height / 10
+        redw = PictureBox5.Width / 11
+        redh = PictureBox5.Height / 11
         If nrscal > 1 Then
             zu5.Text = CDbl(nrscal) - 0.1
             PictureBox5.Width = CInt(PictureBox5.Width - redw)
@@ -101,6 +101,7 @@ Partial Public Class Album
                 Dim g As Graphics = Graphics.FromImage(bmp)
                 g.DrawImage(img1, 0, 0, width, height)
                 img1.Dispose()
+                g.Dispose()
                 PictureBox6.BackgroundImage = bmp
                 norimw.SetValue(PictureBox6.Width, 0)
                 norimh.SetValue(PictureBox6.Height, 0)
@@ -144,6 +145,7 @@ Partial Public Class Album
             Dim g As Graphics = Graphics.FromImage(bmp)
             g.DrawImage(img1, 0, 0, width, height)
             img1.Dispose()
+            g.Dispose()
             PictureBox6.BackgroundImage = bmp
             norimw.SetValue(PictureBox6.Width, 0)
             norimh.SetValue(PictureBox6.Height, 0)
@@ -218,16 +220,16 @@ Partial Public Class Album
         End If
     End Sub
     ''' <summary>
-    ''' This zooms out for frame 6. The step is a tenth of the current size, with the same label
-    ''' rules as zooming in.
+    ''' This zooms out for frame 6. The step is an eleventh of the current size, which undoes one
+    ''' step in, with the same label rules as zooming in.
     ''' </summary>
     Private Sub bMinus6_Click(sender As System.Object, e As System.EventArgs) Handles bMinus6.Click
         Dim nrscal As Decimal
         Dim redw As Decimal
         Dim redh As Decimal
         nrscal = CDec(zu6.Text)
-        redw = PictureBox6.Width / 10
-        redh = PictureBox6.Height / 10
+        redw = PictureBox6.Width / 11
+        redh = PictureBox6.Height / 11
         ' Nothing shrinks while the label reads 1 or less.
         If nrscal > 1 Then
             zu6.Text = CDbl(nrscal) - 0.1
@@ -262,6 +264,7 @@ Partial Public Class Album
                 Dim g As Graphics = Graphics.FromImage(bmp)
                 g.DrawImage(img1, 0, 0, width, height)
                 img1.Dispose()
+                g.Dispose()
                 PictureBox7.BackgroundImage = bmp
                 norimw.SetValue(PictureBox7.Width, 0)
                 norimh.SetValue(PictureBox7.Height, 0)
@@ -300,6 +303,7 @@ Partial Public Class Album
             Dim g As Graphics = Graphics.FromImage(bmp)
             g.DrawImage(img1, 0, 0, width, height)
             img1.Dispose()
+            g.Dispose()
             PictureBox7.BackgroundImage = bmp
             norimw.SetValue(PictureBox7.Width, 0)
             norimh.SetValue(PictureBox7.Height, 0)
@@ -367,8 +371,8 @@ Partial Public Class Album
         Dim redw As Decimal
         Dim redh As Decimal
         nrscal = CDec(zu7.Text)
-        redw = PictureBox7.Width / 10
-        redh = PictureBox7.Height / 10
+        redw = PictureBox7.Width / 11
+        redh = PictureBox7.Height / 11
         If nrscal > 1 Then
             zu7.Text = CDbl(nrscal) - 0.1
             PictureBox7.Width = CInt(PictureBox7.Width - redw)
@@ -402,6 +406,7 @@ Partial Public Class Album
                 Dim g As Graphics = Graphics.FromImage(bmp)
                 g.DrawImage(img1, 0, 0, width, height)
                 img1.Dispose()
+                g.Dispose()
                 PictureBox8.BackgroundImage = bmp
                 norimw.SetValue(PictureBox8.Width, 0)
                 norimh.SetValue(PictureBox8.Height, 0)
@@ -440,6 +445,7 @@ Partial Public Class Album
             Dim g As Graphics = Graphics.FromImage(bmp)
             g.DrawImage(img1, 0, 0, width, height)
             img1.Dispose()
+            g.Dispose()
             PictureBox8.BackgroundImage = bmp
             norimw.SetValue(PictureBox8.Width, 0)
             norimh.SetValue(PictureBox8.Height, 0)
@@ -507,8 +513,8 @@ Partial Public Class Album
         Dim redw As Decimal
         Dim redh As Decimal
         nrscal = CDec(zu8.Text)
-        redw = PictureBox8.Width / 10
-        redh = PictureBox8.Height / 10
+        redw = PictureBox8.Width / 11
+        redh = PictureBox8.Height / 11
         If nrscal > 1 Then
             zu8.Text = CDbl(nrscal) - 0.1
             PictureBox8.Width = CInt(PictureBox8.Width - redw)

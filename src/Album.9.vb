@@ -47,6 +47,7 @@ Partial Public Class Album
                 Dim niufara As Graphics = Graphics.FromImage(targ)
                 niufara.DrawImage(fara, 0, 0, latimea, lungimea)
                 fara.Dispose()
+                niufara.Dispose()
 
                 PictureBox9.BackgroundImage = targ
                 norimw.SetValue(PictureBox9.Width, 0)
@@ -99,6 +100,7 @@ Partial Public Class Album
             Dim niufara As Graphics = Graphics.FromImage(targ)
             niufara.DrawImage(fara, 0, 0, latimea, lungimea)
             fara.Dispose()
+            niufara.Dispose()
 
             PictureBox9.BackgroundImage = targ
             norimw.SetValue(PictureBox9.Width, 0)
@@ -166,13 +168,14 @@ Partial Public Class Album
     End Sub
 
     ''' <summary>
-    ''' Zooms out by a tenth of the current size. It only acts while the factor reads above 1. The
-    ''' position is not re-clamped here. That only happens on the next MouseUp.
+    ''' Zooms out by an eleventh of the current size, which undoes one step in. It only acts while
+    ''' the factor reads above 1. The position is not re-clamped here. That only happens on the
+    ''' next MouseUp.
     ''' </summary>
     Private Sub bMinus9_Click(sender As Object, e As System.EventArgs) Handles bMinus9.Click
         Dim chestie As Decimal = zu9.Text
-        Dim chestie_w As Decimal = PictureBox9.Width / 10
-        Dim chestie_h As Decimal = PictureBox9.Height / 10
+        Dim chestie_w As Decimal = PictureBox9.Width / 11
+        Dim chestie_h As Decimal = PictureBox9.Height / 11
 
         If chestie > 1 Then
             zu9.Text = chestie - 0.1
@@ -223,6 +226,7 @@ Partial Public Class Album
                 Dim niufari As Graphics = Graphics.FromImage(targi)
                 niufari.DrawImage(fari, 0, 0, latimea, lungimea)
                 fari.Dispose()
+                niufari.Dispose()
 
                 PictureBox10.BackgroundImage = targi
                 norimw.SetValue(PictureBox10.Width, 0)
@@ -269,6 +273,7 @@ Partial Public Class Album
             Dim niufari As Graphics = Graphics.FromImage(targi)
             niufari.DrawImage(Fari, 0, 0, latimea, lungimea)
             Fari.Dispose()
+            niufari.Dispose()
 
             PictureBox10.BackgroundImage = targi
             norimw.SetValue(PictureBox10.Width, 0)
@@ -329,8 +334,8 @@ Partial Public Class Album
 
     Private Sub bMinus10_Click(sender As Object, e As System.EventArgs) Handles bMinus10.Click
         Dim chestie As Decimal = zu10.Text
-        Dim chestie_w As Decimal = PictureBox10.Width / 10
-        Dim chestie_h As Decimal = PictureBox10.Height / 10
+        Dim chestie_w As Decimal = PictureBox10.Width / 11
+        Dim chestie_h As Decimal = PictureBox10.Height / 11
 
         If chestie > 1 Then
             zu10.Text = chestie - 0.1

@@ -27,11 +27,14 @@ Partial Public Class Album
                 ' Pixels are divided by milim/panscan; with a ratio of 2, 1000 pixels become 500,
                 ' floored by Int. A zero milim throws, and a zero result makes the Bitmap
                 ' constructor fail.
-                Dim wq As Integer = CInt(Int(Decimal.Divide(Image.FromFile(OpenFileDialog1.FileName).Width, Decimal.Divide(milim, panscan))))
-                Dim hq As Integer = CInt(Int(Decimal.Divide(Image.FromFile(OpenFileDialog1.FileName).Height, Decimal.Divide(milim, panscan))))
+                ' The file is loaded once; LabelBackIma keeps it below.
+                Dim chosen As Image = Image.FromFile(OpenFileDialog1.FileName)
+                Dim wq As Integer = CInt(Int(Decimal.Divide(chosen.Width, Decimal.Divide(milim, panscan))))
+                Dim hq As Integer = CInt(Int(Decimal.Divide(chosen.Height, Decimal.Divide(milim, panscan))))
                 Dim manbp As New Bitmap(wq, hq)
                 Dim manhl As Graphics = Graphics.FromImage(manbp)
-                manhl.DrawImage(Image.FromFile(OpenFileDialog1.FileName), 0, 0, manbp.Width, manbp.Height)
+                manhl.DrawImage(chosen, 0, 0, manbp.Width, manbp.Height)
+                manhl.Dispose()
                 ' Setting the index raises SelectedIndexChanged, which applies Tile or Stretch
                 ' before the image is assigned.
                 If manbp.Width < 256 Then
@@ -40,7 +43,7 @@ Partial Public Class Album
                     ComboBox1.SelectedIndex = 3
                 End If
                 printPage.BackgroundImage = manbp
-                LabelBackIma.Image = Image.FromFile(OpenFileDialog1.FileName)
+                LabelBackIma.Image = chosen
             End If
         End If
     End Sub

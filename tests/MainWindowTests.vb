@@ -34,13 +34,24 @@ Public Class MainWindowTests
         WriteTemplate("b.ini", "page=0,4,3", "textbox=10,80,190,15,Arial,6,1,2,40,3")
         WriteTemplate("bad.ini", "page=9,4,3", "image=10,10,90,60,0")
         WriteTemplate("notes.txt", "page=2,4,3")
-        For Each name In {"one.png", "two.gif", "three.jpg", "four.bmp"}
-            WriteImage(Path.Combine(TempDir, "109backgrounds", name), 64, 64, Color.Blue)
+        Dim names = {"one.png", "two.gif", "three.jpg", "four.bmp"}, colours = {Color.Blue, Color.Red, Color.Lime, Color.Blue}
+        For i = 0 To 3
+            WriteImage(Path.Combine(TempDir, "109backgrounds", names(i)), 64, 64, colours(i))
         Next
+        ' Files that fail to load are skipped, however many.
+        IO.File.WriteAllText(Path.Combine(TempDir, "109backgrounds", "broken.png"), "no image")
+        IO.File.WriteAllText(Path.Combine(TempDir, "109backgrounds", "broken.gif"), "no image")
         Dim album = OpenAlbum()
         Assert.Equal(2, album.listPanel.Controls.Count)
         Assert.Equal(3, album.bkgPanel.Controls.OfType(Of PictureBox)().Count())
         Assert.StartsWith("Successfuly loaded 2 templates!", album.status1.Text)
+        ' Each tile lays out its own file, whatever files before it were skipped.
+        Raise(album.listPanel.Controls(0), "OnDoubleClick")
+        Dim colour = Function(c As Color) If(c.R > 150, "red", If(c.G > 150, "lime", "blue"))
+        For Each tile In album.bkgPanel.Controls.OfType(Of PictureBox)()
+            Raise(tile, "OnDoubleClick")
+            Assert.Equal(colour(CType(tile.BackgroundImage, Bitmap).GetPixel(32, 32)), colour(CType(album.printPage.BackgroundImage, Bitmap).GetPixel(0, 0)))
+        Next
     End Sub
 
     <Fact>
@@ -52,14 +63,16 @@ Public Class MainWindowTests
         Assert.False(valid("page=7,4"))
         Assert.False(valid("page=2,2"))
         Assert.False(valid("page=2"))
-        Assert.False(valid("image=10,10,90,60"))
-        Assert.False(valid("image=10,x,90,60,0"))
-        Assert.False(valid("image=10,10,90,60,-1"))
-        Assert.False(valid("textbox=10,80,190,15,Arial,6,1,2,40"))
-        Assert.False(valid("textbox=10,80,190,15,A,6,1,2,40,3"))
-        Assert.False(valid("textbox=10,80,190,15,Arial,6,4,2,40,3"))
-        Assert.False(valid("textbox=10,80,190,15,Arial,6,1,3,40,3"))
-        Assert.False(valid("textbox=-10,80,190,15,Arial,6,1,2,40,3"))
+        Assert.False(valid("page=2,4|image=10,10,90,60"))
+        Assert.False(valid("page=2,4|image=10,x,90,60,0"))
+        Assert.False(valid("page=2,4|image=10,10,90,60,-1"))
+        Assert.False(valid("page=2,4|image=10,10,90,60,x"))
+        Assert.False(valid("page=2,4|textbox=10,80,190,15,Arial,6,1,2,40"))
+        Assert.False(valid("page=2,4|textbox=10,80,190,15,A,6,1,2,40,3"))
+        Assert.False(valid("page=2,4|textbox=10,80,190,15,Arial,6,4,2,40,3"))
+        Assert.False(valid("page=2,4|textbox=10,80,190,15,Arial,6,1,3,40,3"))
+        Assert.False(valid("page=2,4|textbox=-10,80,190,15,Arial,6,1,2,40,3"))
+        Assert.False(valid("page=2,4|textbox=10,80,190,15,Arial,big,bold,2,40,3"))
     End Sub
 
     <Fact>

@@ -65,6 +65,10 @@ Public Class PageTests
             ' Page units are hundredths of an inch: the page is 827 wide, 100 / 25.4 / 2 a pixel.
             AssertPage(printed, printed.Width / 827 * 100 / 25.4 / 2)
         End Using
+        ' A page that cannot be drawn, here for a mask gone since the layout, is not passed off as printed.
+        IO.File.Delete(Path.Combine(TempDir, "109masks", "2.png"))
+        album.PrintDocument1.PrintController = New PreviewPrintController
+        Assert.Equal("MessageBoxForm", Answer(Sub() album.PrintDocument1.Print(), Sub(box) box.Close()))
     End Sub
 
     ''' <summary>PREVIEW, as the user sees it: the preview control's picture once it has drawn.</summary>
@@ -163,15 +167,17 @@ Public Class PageTests
         Assert.Equal({"RWW", "RRR", "WRW", "RRR", "WRW"}, {saved(0), saved(1), saved(2), saved(3), saved(4)})
     End Sub
 
+    ''' <summary>The stand-in printer's driver lists US Letter first, A4 and A5 further down.</summary>
     <Theory>
-    <InlineData("0", "Letter", False, 432, 558)>
-    <InlineData("1", "Letter", True, 558, 432)>
-    <InlineData("3", "A4", True, 594, 420)>
-    <InlineData("4", "A5", False, 296, 420)>
-    <InlineData("6", "A4", False, 420, 420)>
+    <InlineData("0", "850x1100", False, 432, 558)>
+    <InlineData("1", "850x1100", True, 558, 432)>
+    <InlineData("3", "826x1169", True, 594, 420)>
+    <InlineData("4", "583x826", False, 296, 420)>
+    <InlineData("6", "826x1169", False, 420, 420)>
     Public Sub EachPaperCodePicksItsPaperAndOrientation(code As String, paper As String, landscape As Boolean, width As Integer, height As Integer)
         Dim album = LaidOut("page=" & code & ",4,3", "image=10,10,90,60,0")
-        Assert.Equal(paper, album.PrintDocument1.DefaultPageSettings.PaperSize.PaperName)
+        Dim chosen = album.PrintDocument1.DefaultPageSettings.PaperSize
+        Assert.Equal(paper, chosen.Width & "x" & chosen.Height)
         Assert.Equal(landscape, album.PrintDocument1.DefaultPageSettings.Landscape)
         Assert.Equal(New Size(width, height), album.printPage.Size)
     End Sub

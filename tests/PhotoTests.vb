@@ -54,18 +54,27 @@ Public Class PhotoTests
 
     <Fact>
     Public Sub ZoomStepsByATenthBetweenOneAndTwo()
-        Dim album = LaidOut("page=2,4,3", Frame)
+        Dim album = LaidOut({"page=2,4,3"}.Concat(Enumerable.Repeat(Frame, 10)).ToArray())
         Drop(album.Panel1, ImagePath("wide.png", 400, 100, Color.Red))
         Raise(album.bMinus1, "OnClick")
         Assert.Equal({"1", "480"}, {album.zu1.Text, CStr(album.PictureBox1.Width)})
         Raise(album.bPlus1, "OnClick")
         Assert.Equal({"1.1", "528", "132"}, {album.zu1.Text, CStr(album.PictureBox1.Width), CStr(album.PictureBox1.Height)})
         Raise(album.bMinus1, "OnClick")
-        Assert.Equal({"1", "475", "119"}, {album.zu1.Text, CStr(album.PictureBox1.Width), CStr(album.PictureBox1.Height)})
+        Assert.Equal({"1", "480", "120"}, {album.zu1.Text, CStr(album.PictureBox1.Width), CStr(album.PictureBox1.Height)})
         For i = 1 To 12
             Raise(album.bPlus1, "OnClick")
         Next
         Assert.Equal("2", album.zu1.Text)
+        ' In then out gives every frame its fitted size back, so the photo still covers it.
+        For n = 2 To 10
+            Dim control = Function(name As String) album.Controls.Find(name & n, True).Single()
+            Drop(control("Panel"), ImagePath("tall.png", 100, 403, Color.Green))
+            Dim fitted As Size = control("PictureBox").Size
+            Raise(control("bPlus"), "OnClick")
+            Raise(control("bMinus"), "OnClick")
+            Assert.Equal(fitted, control("PictureBox").Size)
+        Next
     End Sub
 
 End Class
