@@ -68,7 +68,8 @@ Public Class PhotoTests
         Assert.Equal("2", album.zu1.Text)
         ' In then out gives every frame its fitted size back, so the photo still covers it.
         For n = 2 To 10
-            Dim control = Function(name As String) album.Controls.Find(name & n, True).Single()
+            Dim frame = CStr(n)
+            Dim control = Function(name As String) album.Controls.Find(name & frame, True).Single()
             Drop(control("Panel"), ImagePath("tall.png", 100, 403, Color.Green))
             Dim fitted As Size = control("PictureBox").Size
             Raise(control("bPlus"), "OnClick")
