@@ -24,7 +24,8 @@ Partial Public Class Album
             printPage.Visible = True
             ' PrinterResolutions is the current printer's own list. This takes its third entry, or
             ' its last when it reports fewer.
-            If PrintDocument1.PrinterSettings.PrinterResolutions.Count > 0 Then PrintDocument1.DefaultPageSettings.PrinterResolution = PrintDocument1.PrinterSettings.PrinterResolutions(Math.Min(2, PrintDocument1.PrinterSettings.PrinterResolutions.Count - 1))
+            Dim resolutions As PrinterSettings.PrinterResolutionCollection = PrintDocument1.PrinterSettings.PrinterResolutions
+            If resolutions.Count > 0 Then PrintDocument1.DefaultPageSettings.PrinterResolution = resolutions(Math.Min(2, resolutions.Count - 1))
             Dim doc As Array
             ' Splitting on carriage return only leaves the line feed of a CRLF file at the start
             ' of every line after the first. The Substring(1) key checks below rely on that one
