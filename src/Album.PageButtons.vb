@@ -51,7 +51,7 @@ Partial Public Class Album
     Private Sub bPrintP_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bPrintP.Click
 
         PrintDocument1.PrintController = New Printing.StandardPrintController
-        With My.Forms.SplashScreen1
+        With My.Forms.PreviewWindow
             .PrintPreviewControl1.Document = PrintDocument1
             .ShowDialog()
             .Dispose()

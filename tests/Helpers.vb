@@ -23,7 +23,7 @@ Friend Module Helpers
     Friend Sub Reset()
         Global.MiteZo.My.MyProject.Forms.Album = Nothing
         Global.MiteZo.My.MyProject.Forms.AboutBox1 = Nothing
-        Global.MiteZo.My.MyProject.Forms.SplashScreen1 = Nothing
+        Global.MiteZo.My.MyProject.Forms.PreviewWindow = Nothing
         For Each folder In {"109templates", "109backgrounds", "109masks"}
             If Directory.Exists(Path.Combine(TempDir, folder)) Then Directory.Delete(Path.Combine(TempDir, folder), True)
             Directory.CreateDirectory(Path.Combine(TempDir, folder))

@@ -16,7 +16,7 @@ Public Class MainWindowTests
 
     <Fact>
     Public Sub PreviewAndTermsWindowsAndOverlaysLoadTheirResources()
-        Using preview As New SplashScreen1, terms As New AboutBox1
+        Using preview As New PreviewWindow, terms As New AboutBox1
             Assert.NotNull(preview.Icon)
             Assert.Contains("Terms", terms.TextBoxDescription.Text)
         End Using

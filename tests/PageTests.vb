@@ -74,9 +74,9 @@ Public Class PageTests
     ''' <summary>PREVIEW, as the user sees it: the preview control's picture once it has drawn.</summary>
     Private Shared Function Preview(album As Album) As Bitmap
         Dim shown As Bitmap = Nothing
-        Assert.Equal("SplashScreen1", Answer(Sub() Raise(album.bPrintP, "OnClick"), Sub(window)
+        Assert.Equal("PreviewWindow", Answer(Sub() Raise(album.bPrintP, "OnClick"), Sub(window)
                                                                                           Pump(1500)
-                                                                                          Dim control = CType(window, SplashScreen1).PrintPreviewControl1
+                                                                                          Dim control = CType(window, PreviewWindow).PrintPreviewControl1
                                                                                           shown = New Bitmap(control.Width, control.Height)
                                                                                           control.DrawToBitmap(shown, control.ClientRectangle)
                                                                                           window.Close()

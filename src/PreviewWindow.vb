@@ -1,6 +1,6 @@
 ''' <summary>
 ''' Designer part docks the print preview control over the form.
 ''' </summary>
-Public NotInheritable Class SplashScreen1
+Public NotInheritable Class PreviewWindow
 
 End Class
