@@ -1,5 +1,3 @@
-Imports Microsoft.Win32
-
 Public NotInheritable Class AboutBox1
 
     Private Sub AboutBox1_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load

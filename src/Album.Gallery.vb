@@ -1,13 +1,5 @@
 Imports System.IO
-Imports System.Security.Cryptography
-
-Imports System.IO.IsolatedStorage
-Imports Microsoft.Win32
-Imports System.Drawing.Printing
-
-Imports System.IO.Ports
 Imports System.Net
-Imports System.Drawing.Drawing2D
 
 Partial Public Class Album
     Inherits System.Windows.Forms.Form

@@ -1,7 +1,4 @@
-Imports System
-Imports System.Security.Permissions
 Imports System.Drawing.Drawing2D
-
 
 Partial Public Class Album
     Inherits System.Windows.Forms.Form

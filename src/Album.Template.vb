@@ -1,10 +1,5 @@
-Imports System.Runtime.InteropServices
-Imports Microsoft.Win32
-Imports System.Drawing
-Imports System.Drawing.Drawing2D
 Imports System.Drawing.Printing
-Imports System.Security
-Imports System.Windows.Forms
+
 Partial Public Class Album
     Inherits System.Windows.Forms.Form
 #Region "Templates"

@@ -1,5 +1,4 @@
 Imports System.Drawing.Drawing2D
-Imports System.Drawing.Text
 
 Partial Public Class Album
     Inherits System.Windows.Forms.Form

@@ -1,7 +1,3 @@
-Imports System.Drawing.Drawing2D
-Imports System.Drawing.Imaging
-Imports System.Windows.Forms
-
 Partial Public Class Album
     Inherits System.Windows.Forms.Form
 
