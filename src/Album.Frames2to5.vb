@@ -8,29 +8,29 @@ Partial Public Class Album
     Private Sub inf2_Click(sender As Object, e As EventArgs) Handles inf2.MouseClick
         ' This is set on every click, so each dialog opens on the desktop.
         OpenFileDialog1.InitialDirectory = My.Computer.FileSystem.SpecialDirectories.Desktop
-        Dim sursa As Graphics
-        Dim inalt As Integer
-        Dim lat As Integer
-        Dim prel As Decimal
-        Dim toti As Decimal
+        Dim copyGraphics As Graphics
+        Dim imageHeight As Integer
+        Dim imageWidth As Integer
+        Dim imageRatio As Decimal
+        Dim frameRatio As Decimal
         Dim img As Image
-        Dim imagine As Bitmap
+        Dim photo As Bitmap
 
         If OpenFileDialog1.ShowDialog() = DialogResult.OK Then
 
             img = Drawing.Image.FromFile(OpenFileDialog1.FileName)
-            lat = img.Width
-            inalt = img.Height
-            ' prel and toti are width/height ratios. Comparing them decides which side of the
-            ' picture must match the panel, so the panel is fully covered with no empty band.
-            prel = lat / inalt
-            toti = Panel2.Width / Panel2.Height
-            If prel > toti Then
+            imageWidth = img.Width
+            imageHeight = img.Height
+            ' imageRatio and frameRatio are width/height ratios. Comparing them decides which side
+            ' of the picture must match the panel, so the panel is fully covered with no empty band.
+            imageRatio = imageWidth / imageHeight
+            frameRatio = Panel2.Width / Panel2.Height
+            If imageRatio > frameRatio Then
                 ' The picture is wider than the frame, so the heights match and the width
                 ' overflows. Example: a 300x200 panel (ratio 1.5) and a 1600x900 photo (ratio
                 ' about 1.778) give a 355x200 box with Left = -Int(55 / 2) = -27, splitting the
                 ' overflow between both sides.
-                PictureBox2.Width = Int(Panel2.Height * prel)
+                PictureBox2.Width = Int(Panel2.Height * imageRatio)
                 PictureBox2.Height = Panel2.Height
                 PictureBox2.Left = -Int((PictureBox2.Width - Panel2.Width) / 2)
                 PictureBox2.Top = 0
@@ -38,7 +38,7 @@ Partial Public Class Album
                 ' The picture is as tall as the frame or taller, so the widths match and the
                 ' overflow is split above and below.
                 PictureBox2.Width = Panel2.Width
-                PictureBox2.Height = Int(Panel2.Width / prel)
+                PictureBox2.Height = Int(Panel2.Width / imageRatio)
                 PictureBox2.Left = 0
                 PictureBox2.Top = -Int((PictureBox2.Height - Panel2.Height) / 2)
             End If
@@ -47,12 +47,12 @@ Partial Public Class Album
             ' be disposed at once. An image from Image.FromFile keeps its file locked until it is
             ' disposed. The on-screen size comes from the PictureBox dimensions set above, not
             ' from this bitmap.
-            imagine = New Bitmap(lat, inalt)
-            sursa = Graphics.FromImage(imagine)
-            sursa.DrawImage(img, 0, 0, lat, inalt)
+            photo = New Bitmap(imageWidth, imageHeight)
+            copyGraphics = Graphics.FromImage(photo)
+            copyGraphics.DrawImage(img, 0, 0, imageWidth, imageHeight)
             img.Dispose()
-            sursa.Dispose()
-            PictureBox2.BackgroundImage = imagine
+            copyGraphics.Dispose()
+            PictureBox2.BackgroundImage = photo
             ' Stores the fitted size, which is the size at zoom 1.
             norimw.SetValue(PictureBox2.Width, 0)
             norimh.SetValue(PictureBox2.Height, 0)
@@ -136,13 +136,13 @@ Partial Public Class Album
     ''' Loads a picture dropped onto frame 3, using the same fit as the dialog handlers.
     ''' </summary>
     Private Sub Panel3_DragDrop(sender As Object, e As DragEventArgs) Handles Panel3.DragDrop
-        Dim i, inalt, lat As Integer
+        Dim i, imageHeight, imageWidth As Integer
         Dim files() As String
-        Dim sursa As Graphics
-        Dim prel As Decimal
-        Dim toti As Decimal
+        Dim copyGraphics As Graphics
+        Dim imageRatio As Decimal
+        Dim frameRatio As Decimal
         Dim img As Image
-        Dim imagine As Bitmap
+        Dim photo As Bitmap
         If (e.Data.GetDataPresent(DataFormats.FileDrop)) Then
             files = e.Data.GetData(DataFormats.FileDrop)
 
@@ -150,30 +150,30 @@ Partial Public Class Album
             ' case-insensitive and accepts only .png, .bmp and .jpg; any other file is ignored.
             If files(i).ToString.ToLower.EndsWith(".png") Or files(i).ToString.ToLower.EndsWith(".bmp") Or files(i).ToString.ToLower.EndsWith(".jpg") Then
                 img = Drawing.Image.FromFile(files(i))
-                lat = img.Width
-                inalt = img.Height
-                prel = lat / inalt
-                toti = Panel3.Width / Panel3.Height
-                If prel > toti Then
-                    PictureBox3.Width = Int(Panel3.Height * prel)
+                imageWidth = img.Width
+                imageHeight = img.Height
+                imageRatio = imageWidth / imageHeight
+                frameRatio = Panel3.Width / Panel3.Height
+                If imageRatio > frameRatio Then
+                    PictureBox3.Width = Int(Panel3.Height * imageRatio)
                     PictureBox3.Height = Panel3.Height
                     PictureBox3.Left = -Int((PictureBox3.Width - Panel3.Width) / 2)
                     PictureBox3.Top = 0
                 Else
                     PictureBox3.Width = Panel3.Width
-                    PictureBox3.Height = Int(Panel3.Width / prel)
+                    PictureBox3.Height = Int(Panel3.Width / imageRatio)
                     PictureBox3.Left = 0
                     PictureBox3.Top = -Int((PictureBox3.Height - Panel3.Height) / 2)
                 End If
 
                 ' The copy is made for the same reason as in the dialog handler: disposing the
                 ' loaded image releases the dropped file.
-                imagine = New Bitmap(lat, inalt)
-                sursa = Graphics.FromImage(imagine)
-                sursa.DrawImage(img, 0, 0, lat, inalt)
+                photo = New Bitmap(imageWidth, imageHeight)
+                copyGraphics = Graphics.FromImage(photo)
+                copyGraphics.DrawImage(img, 0, 0, imageWidth, imageHeight)
                 img.Dispose()
-                sursa.Dispose()
-                PictureBox3.BackgroundImage = imagine
+                copyGraphics.Dispose()
+                PictureBox3.BackgroundImage = photo
                 norimw.SetValue(PictureBox3.Width, 0)
                 norimh.SetValue(PictureBox3.Height, 0)
                 zu3.Text = 1
@@ -192,39 +192,39 @@ Partial Public Class Album
     ''' </summary>
     Private Sub inf3_Click(sender As Object, e As EventArgs) Handles inf3.MouseClick
         OpenFileDialog1.InitialDirectory = My.Computer.FileSystem.SpecialDirectories.Desktop
-        Dim sursa As Graphics
-        Dim inalt As Integer
-        Dim lat As Integer
-        Dim prel As Decimal
-        Dim toti As Decimal
+        Dim copyGraphics As Graphics
+        Dim imageHeight As Integer
+        Dim imageWidth As Integer
+        Dim imageRatio As Decimal
+        Dim frameRatio As Decimal
         Dim img As Image
-        Dim imagine As Bitmap
+        Dim photo As Bitmap
 
         If OpenFileDialog1.ShowDialog() = DialogResult.OK Then
 
             img = Drawing.Image.FromFile(OpenFileDialog1.FileName)
-            lat = img.Width
-            inalt = img.Height
-            prel = lat / inalt
-            toti = Panel3.Width / Panel3.Height
-            If prel > toti Then
-                PictureBox3.Width = Int(Panel3.Height * prel)
+            imageWidth = img.Width
+            imageHeight = img.Height
+            imageRatio = imageWidth / imageHeight
+            frameRatio = Panel3.Width / Panel3.Height
+            If imageRatio > frameRatio Then
+                PictureBox3.Width = Int(Panel3.Height * imageRatio)
                 PictureBox3.Height = Panel3.Height
                 PictureBox3.Left = -Int((PictureBox3.Width - Panel3.Width) / 2)
                 PictureBox3.Top = 0
             Else
                 PictureBox3.Width = Panel3.Width
-                PictureBox3.Height = Int(Panel3.Width / prel)
+                PictureBox3.Height = Int(Panel3.Width / imageRatio)
                 PictureBox3.Left = 0
                 PictureBox3.Top = -Int((PictureBox3.Height - Panel3.Height) / 2)
             End If
 
-            imagine = New Bitmap(lat, inalt)
-            sursa = Graphics.FromImage(imagine)
-            sursa.DrawImage(img, 0, 0, lat, inalt)
+            photo = New Bitmap(imageWidth, imageHeight)
+            copyGraphics = Graphics.FromImage(photo)
+            copyGraphics.DrawImage(img, 0, 0, imageWidth, imageHeight)
             img.Dispose()
-            sursa.Dispose()
-            PictureBox3.BackgroundImage = imagine
+            copyGraphics.Dispose()
+            PictureBox3.BackgroundImage = photo
             norimw.SetValue(PictureBox3.Width, 0)
             norimh.SetValue(PictureBox3.Height, 0)
             zu3.Text = 1
@@ -292,40 +292,40 @@ Partial Public Class Album
     ''' Handles a drop on frame 4; as in frame 3, only the first dropped file is considered.
     ''' </summary>
     Private Sub Panel4_DragDrop(sender As Object, e As DragEventArgs) Handles Panel4.DragDrop
-        Dim i, inalt, lat As Integer
+        Dim i, imageHeight, imageWidth As Integer
         Dim files() As String
-        Dim sursa As Graphics
-        Dim prel As Decimal
-        Dim toti As Decimal
+        Dim copyGraphics As Graphics
+        Dim imageRatio As Decimal
+        Dim frameRatio As Decimal
         Dim img As Image
-        Dim imagine As Bitmap
+        Dim photo As Bitmap
         If (e.Data.GetDataPresent(DataFormats.FileDrop)) Then
             files = e.Data.GetData(DataFormats.FileDrop)
 
             If files(i).ToString.ToLower.EndsWith(".png") Or files(i).ToString.ToLower.EndsWith(".bmp") Or files(i).ToString.ToLower.EndsWith(".jpg") Then
                 img = Drawing.Image.FromFile(files(i))
-                lat = img.Width
-                inalt = img.Height
-                prel = lat / inalt
-                toti = Panel4.Width / Panel4.Height
-                If prel > toti Then
-                    PictureBox4.Width = Int(Panel4.Height * prel)
+                imageWidth = img.Width
+                imageHeight = img.Height
+                imageRatio = imageWidth / imageHeight
+                frameRatio = Panel4.Width / Panel4.Height
+                If imageRatio > frameRatio Then
+                    PictureBox4.Width = Int(Panel4.Height * imageRatio)
                     PictureBox4.Height = Panel4.Height
                     PictureBox4.Left = -Int((PictureBox4.Width - Panel4.Width) / 2)
                     PictureBox4.Top = 0
                 Else
                     PictureBox4.Width = Panel4.Width
-                    PictureBox4.Height = Int(Panel4.Width / prel)
+                    PictureBox4.Height = Int(Panel4.Width / imageRatio)
                     PictureBox4.Left = 0
                     PictureBox4.Top = -Int((PictureBox4.Height - Panel4.Height) / 2)
                 End If
 
-                imagine = New Bitmap(lat, inalt)
-                sursa = Graphics.FromImage(imagine)
-                sursa.DrawImage(img, 0, 0, lat, inalt)
+                photo = New Bitmap(imageWidth, imageHeight)
+                copyGraphics = Graphics.FromImage(photo)
+                copyGraphics.DrawImage(img, 0, 0, imageWidth, imageHeight)
                 img.Dispose()
-                sursa.Dispose()
-                PictureBox4.BackgroundImage = imagine
+                copyGraphics.Dispose()
+                PictureBox4.BackgroundImage = photo
                 norimw.SetValue(PictureBox4.Width, 0)
                 norimh.SetValue(PictureBox4.Height, 0)
                 zu4.Text = 1
@@ -344,39 +344,39 @@ Partial Public Class Album
     ''' </summary>
     Private Sub inf4_Click(sender As Object, e As EventArgs) Handles inf4.MouseClick
         OpenFileDialog1.InitialDirectory = My.Computer.FileSystem.SpecialDirectories.Desktop
-        Dim sursa As Graphics
-        Dim inalt As Integer
-        Dim lat As Integer
-        Dim prel As Decimal
-        Dim toti As Decimal
+        Dim copyGraphics As Graphics
+        Dim imageHeight As Integer
+        Dim imageWidth As Integer
+        Dim imageRatio As Decimal
+        Dim frameRatio As Decimal
         Dim img As Image
-        Dim imagine As Bitmap
+        Dim photo As Bitmap
 
         If OpenFileDialog1.ShowDialog() = DialogResult.OK Then
 
             img = Drawing.Image.FromFile(OpenFileDialog1.FileName)
-            lat = img.Width
-            inalt = img.Height
-            prel = lat / inalt
-            toti = Panel4.Width / Panel4.Height
-            If prel > toti Then
-                PictureBox4.Width = Int(Panel4.Height * prel)
+            imageWidth = img.Width
+            imageHeight = img.Height
+            imageRatio = imageWidth / imageHeight
+            frameRatio = Panel4.Width / Panel4.Height
+            If imageRatio > frameRatio Then
+                PictureBox4.Width = Int(Panel4.Height * imageRatio)
                 PictureBox4.Height = Panel4.Height
                 PictureBox4.Left = -Int((PictureBox4.Width - Panel4.Width) / 2)
                 PictureBox4.Top = 0
             Else
                 PictureBox4.Width = Panel4.Width
-                PictureBox4.Height = Int(Panel4.Width / prel)
+                PictureBox4.Height = Int(Panel4.Width / imageRatio)
                 PictureBox4.Left = 0
                 PictureBox4.Top = -Int((PictureBox4.Height - Panel4.Height) / 2)
             End If
 
-            imagine = New Bitmap(lat, inalt)
-            sursa = Graphics.FromImage(imagine)
-            sursa.DrawImage(img, 0, 0, lat, inalt)
+            photo = New Bitmap(imageWidth, imageHeight)
+            copyGraphics = Graphics.FromImage(photo)
+            copyGraphics.DrawImage(img, 0, 0, imageWidth, imageHeight)
             img.Dispose()
-            sursa.Dispose()
-            PictureBox4.BackgroundImage = imagine
+            copyGraphics.Dispose()
+            PictureBox4.BackgroundImage = photo
             norimw.SetValue(PictureBox4.Width, 0)
             norimh.SetValue(PictureBox4.Height, 0)
             zu4.Text = 1
@@ -441,40 +441,40 @@ Partial Public Class Album
     ''' Handles a drop on frame 5; as in frame 3, only the first dropped file is considered.
     ''' </summary>
     Private Sub Panel5_DragDrop(sender As Object, e As DragEventArgs) Handles Panel5.DragDrop
-        Dim i, inalt, lat As Integer
+        Dim i, imageHeight, imageWidth As Integer
         Dim files() As String
-        Dim sursa As Graphics
-        Dim prel As Decimal
-        Dim toti As Decimal
+        Dim copyGraphics As Graphics
+        Dim imageRatio As Decimal
+        Dim frameRatio As Decimal
         Dim img As Image
-        Dim imagine As Bitmap
+        Dim photo As Bitmap
         If (e.Data.GetDataPresent(DataFormats.FileDrop)) Then
             files = e.Data.GetData(DataFormats.FileDrop)
 
             If files(i).ToString.ToLower.EndsWith(".png") Or files(i).ToString.ToLower.EndsWith(".bmp") Or files(i).ToString.ToLower.EndsWith(".jpg") Then
                 img = Drawing.Image.FromFile(files(i))
-                lat = img.Width
-                inalt = img.Height
-                prel = lat / inalt
-                toti = Panel5.Width / Panel5.Height
-                If prel > toti Then
-                    PictureBox5.Width = Int(Panel5.Height * prel)
+                imageWidth = img.Width
+                imageHeight = img.Height
+                imageRatio = imageWidth / imageHeight
+                frameRatio = Panel5.Width / Panel5.Height
+                If imageRatio > frameRatio Then
+                    PictureBox5.Width = Int(Panel5.Height * imageRatio)
                     PictureBox5.Height = Panel5.Height
                     PictureBox5.Left = -Int((PictureBox5.Width - Panel5.Width) / 2)
                     PictureBox5.Top = 0
                 Else
                     PictureBox5.Width = Panel5.Width
-                    PictureBox5.Height = Int(Panel5.Width / prel)
+                    PictureBox5.Height = Int(Panel5.Width / imageRatio)
                     PictureBox5.Left = 0
                     PictureBox5.Top = -Int((PictureBox5.Height - Panel5.Height) / 2)
                 End If
 
-                imagine = New Bitmap(lat, inalt)
-                sursa = Graphics.FromImage(imagine)
-                sursa.DrawImage(img, 0, 0, lat, inalt)
+                photo = New Bitmap(imageWidth, imageHeight)
+                copyGraphics = Graphics.FromImage(photo)
+                copyGraphics.DrawImage(img, 0, 0, imageWidth, imageHeight)
                 img.Dispose()
-                sursa.Dispose()
-                PictureBox5.BackgroundImage = imagine
+                copyGraphics.Dispose()
+                PictureBox5.BackgroundImage = photo
                 norimw.SetValue(PictureBox5.Width, 0)
                 norimh.SetValue(PictureBox5.Height, 0)
                 zu5.Text = 1
@@ -492,39 +492,39 @@ Partial Public Class Album
     ''' </summary>
     Private Sub inf5_Click(sender As Object, e As EventArgs) Handles inf5.MouseClick
         OpenFileDialog1.InitialDirectory = My.Computer.FileSystem.SpecialDirectories.Desktop
-        Dim sursa As Graphics
-        Dim inalt As Integer
-        Dim lat As Integer
-        Dim prel As Decimal
-        Dim toti As Decimal
+        Dim copyGraphics As Graphics
+        Dim imageHeight As Integer
+        Dim imageWidth As Integer
+        Dim imageRatio As Decimal
+        Dim frameRatio As Decimal
         Dim img As Image
-        Dim imagine As Bitmap
+        Dim photo As Bitmap
 
         If OpenFileDialog1.ShowDialog() = DialogResult.OK Then
 
             img = Drawing.Image.FromFile(OpenFileDialog1.FileName)
-            lat = img.Width
-            inalt = img.Height
-            prel = lat / inalt
-            toti = Panel5.Width / Panel5.Height
-            If prel > toti Then
-                PictureBox5.Width = Int(Panel5.Height * prel)
+            imageWidth = img.Width
+            imageHeight = img.Height
+            imageRatio = imageWidth / imageHeight
+            frameRatio = Panel5.Width / Panel5.Height
+            If imageRatio > frameRatio Then
+                PictureBox5.Width = Int(Panel5.Height * imageRatio)
                 PictureBox5.Height = Panel5.Height
                 PictureBox5.Left = -Int((PictureBox5.Width - Panel5.Width) / 2)
                 PictureBox5.Top = 0
             Else
                 PictureBox5.Width = Panel5.Width
-                PictureBox5.Height = Int(Panel5.Width / prel)
+                PictureBox5.Height = Int(Panel5.Width / imageRatio)
                 PictureBox5.Left = 0
                 PictureBox5.Top = -Int((PictureBox5.Height - Panel5.Height) / 2)
             End If
 
-            imagine = New Bitmap(lat, inalt)
-            sursa = Graphics.FromImage(imagine)
-            sursa.DrawImage(img, 0, 0, lat, inalt)
+            photo = New Bitmap(imageWidth, imageHeight)
+            copyGraphics = Graphics.FromImage(photo)
+            copyGraphics.DrawImage(img, 0, 0, imageWidth, imageHeight)
             img.Dispose()
-            sursa.Dispose()
-            PictureBox5.BackgroundImage = imagine
+            copyGraphics.Dispose()
+            PictureBox5.BackgroundImage = photo
             norimw.SetValue(PictureBox5.Width, 0)
             norimh.SetValue(PictureBox5.Height, 0)
             zu5.Text = 1

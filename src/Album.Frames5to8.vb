@@ -35,51 +35,51 @@ Partial Public Class Album
     ''' Zoom in for frame 5, following the same rules as frame 6.
     ''' </summary>
     Private Sub bPlus5_Click(sender As System.Object, e As System.EventArgs) Handles bPlus5.Click
-        Dim nrscal As Decimal
-        Dim redw As Decimal
-        Dim redh As Decimal
-        nrscal = CDec(zu5.Text)
-        redw = PictureBox5.Width / 10
-        redh = PictureBox5.Height / 10
-        If nrscal < 2 Then
-            zu5.Text = CDbl(nrscal) + 0.1
-            PictureBox5.Width = CInt(PictureBox5.Width + redw)
-            PictureBox5.Height = CInt(PictureBox5.Height + redh)
+        Dim zoom As Decimal
+        Dim dw As Decimal
+        Dim dh As Decimal
+        zoom = CDec(zu5.Text)
+        dw = PictureBox5.Width / 10
+        dh = PictureBox5.Height / 10
+        If zoom < 2 Then
+            zu5.Text = CDbl(zoom) + 0.1
+            PictureBox5.Width = CInt(PictureBox5.Width + dw)
+            PictureBox5.Height = CInt(PictureBox5.Height + dh)
         End If
     End Sub
     ''' <summary>
     ''' Zoom out for frame 5, following the same rules as frame 6.
     ''' </summary>
     Private Sub bMinus5_Click(sender As System.Object, e As System.EventArgs) Handles bMinus5.Click
-        Dim nrscal As Decimal
-        Dim redw As Decimal
-        Dim redh As Decimal
-        nrscal = CDec(zu5.Text)
-        redw = PictureBox5.Width / 11
-        redh = PictureBox5.Height / 11
-        If nrscal > 1 Then
-            zu5.Text = CDbl(nrscal) - 0.1
-            PictureBox5.Width = CInt(PictureBox5.Width - redw)
-            PictureBox5.Height = CInt(PictureBox5.Height - redh)
+        Dim zoom As Decimal
+        Dim dw As Decimal
+        Dim dh As Decimal
+        zoom = CDec(zu5.Text)
+        dw = PictureBox5.Width / 11
+        dh = PictureBox5.Height / 11
+        If zoom > 1 Then
+            zu5.Text = CDbl(zoom) - 0.1
+            PictureBox5.Width = CInt(PictureBox5.Width - dw)
+            PictureBox5.Height = CInt(PictureBox5.Height - dh)
         End If
     End Sub
     Private Sub Panel6_DragDrop(sender As System.Object, e As System.Windows.Forms.DragEventArgs) Handles Panel6.DragDrop
         ' Only file drops are handled; any other drag data is ignored.
         If e.Data.GetDataPresent(DataFormats.FileDrop) Then
-            Dim intro As String() = e.Data.GetData(DataFormats.FileDrop)
+            Dim files As String() = e.Data.GetData(DataFormats.FileDrop)
             ' Only the first dropped file counts, and only with a .png, .bmp or .jpg ending in any
             ' letter case. Other files are ignored without a message.
-            If intro(0).ToString.ToLower.EndsWith(".png") Or intro(0).ToString.ToLower.EndsWith(".bmp") Or intro(0).ToString.ToLower.EndsWith(".jpg") Then
-                Dim img1 As Image = Image.FromFile(intro(0))
-                Dim width As Integer = img1.Width
-                Dim height As Integer = img1.Height
-                Dim rap As Decimal = width / height
-                Dim rap1 As Decimal = Panel6.Width / Panel6.Height
+            If files(0).ToString.ToLower.EndsWith(".png") Or files(0).ToString.ToLower.EndsWith(".bmp") Or files(0).ToString.ToLower.EndsWith(".jpg") Then
+                Dim img As Image = Image.FromFile(files(0))
+                Dim width As Integer = img.Width
+                Dim height As Integer = img.Height
+                Dim imageRatio As Decimal = width / height
+                Dim frameRatio As Decimal = Panel6.Width / Panel6.Height
                 ' Cover fit: the side with the smaller ratio fills the panel and the other side
                 ' overflows, so no part of the frame is left empty. Example: a 200x100 panel
                 ' (ratio 2) and a 300x100 image (ratio 3) give a box of 300x100 with Left -50.
-                If rap > rap1 Then
-                    PictureBox6.Width = CInt(Int((Panel6.Height) * rap))
+                If imageRatio > frameRatio Then
+                    PictureBox6.Width = CInt(Int((Panel6.Height) * imageRatio))
                     PictureBox6.Height = Panel6.Height
                     ' Half of the overflow goes off each side. Int rounds down, so an odd overflow
                     ' of 101 puts the box at -50.
@@ -90,17 +90,17 @@ Partial Public Class Album
                     ' and its height overflows. Example: a 200x100 panel and a 100x100 image
                     ' (ratio 1) give a box of 200x200 with Top -50.
                     PictureBox6.Width = Panel6.Width
-                    PictureBox6.Height = CInt(Int(Panel6.Width / rap))
+                    PictureBox6.Height = CInt(Int(Panel6.Width / imageRatio))
                     PictureBox6.Left = 0
                     PictureBox6.Top = -Int((PictureBox6.Height - Panel6.Height) / 2)
                 End If
-                ' The pixels are copied into a new bitmap so that img1 can be disposed. An image
+                ' The pixels are copied into a new bitmap so that img can be disposed. An image
                 ' from Image.FromFile keeps its file locked until it is disposed, so the copy lets
                 ' the file be moved or replaced while it is on screen.
                 Dim bmp As New Bitmap(width, height)
                 Dim g As Graphics = Graphics.FromImage(bmp)
-                g.DrawImage(img1, 0, 0, width, height)
-                img1.Dispose()
+                g.DrawImage(img, 0, 0, width, height)
+                img.Dispose()
                 g.Dispose()
                 PictureBox6.BackgroundImage = bmp
                 norimw.SetValue(PictureBox6.Width, 0)
@@ -125,26 +125,26 @@ Partial Public Class Album
     Private Sub inf6_Click(sender As System.Object, e As System.EventArgs) Handles inf6.MouseClick
         OpenFileDialog1.InitialDirectory = My.Computer.FileSystem.SpecialDirectories.Desktop
         If OpenFileDialog1.ShowDialog() = DialogResult.OK Then
-            Dim img1 As Image = Image.FromFile(OpenFileDialog1.FileName)
-            Dim width As Integer = img1.Width
-            Dim height As Integer = img1.Height
-            Dim rap As Decimal = width / height
-            Dim rap1 As Decimal = Panel6.Width / Panel6.Height
-            If rap > rap1 Then
-                PictureBox6.Width = CInt(Int((Panel6.Height) * rap))
+            Dim img As Image = Image.FromFile(OpenFileDialog1.FileName)
+            Dim width As Integer = img.Width
+            Dim height As Integer = img.Height
+            Dim imageRatio As Decimal = width / height
+            Dim frameRatio As Decimal = Panel6.Width / Panel6.Height
+            If imageRatio > frameRatio Then
+                PictureBox6.Width = CInt(Int((Panel6.Height) * imageRatio))
                 PictureBox6.Height = Panel6.Height
                 PictureBox6.Left = -Int((PictureBox6.Width - Panel6.Width) / 2)
                 PictureBox6.Top = 0
             Else
                 PictureBox6.Width = Panel6.Width
-                PictureBox6.Height = CInt(Int(Panel6.Width / rap))
+                PictureBox6.Height = CInt(Int(Panel6.Width / imageRatio))
                 PictureBox6.Left = 0
                 PictureBox6.Top = -Int((PictureBox6.Height - Panel6.Height) / 2)
             End If
             Dim bmp As New Bitmap(width, height)
             Dim g As Graphics = Graphics.FromImage(bmp)
-            g.DrawImage(img1, 0, 0, width, height)
-            img1.Dispose()
+            g.DrawImage(img, 0, 0, width, height)
+            img.Dispose()
             g.Dispose()
             PictureBox6.BackgroundImage = bmp
             norimw.SetValue(PictureBox6.Width, 0)
@@ -201,22 +201,22 @@ Partial Public Class Album
         PictureBox6.Padding = New Padding(CInt(set_padding_left(PictureBox6)), CInt(set_padding_top(PictureBox6)), 0, 0)
     End Sub
     Private Sub bPlus6_Click(sender As System.Object, e As System.EventArgs) Handles bPlus6.Click
-        Dim nrscal As Decimal
-        Dim redw As Decimal
-        Dim redh As Decimal
+        Dim zoom As Decimal
+        Dim dw As Decimal
+        Dim dh As Decimal
         ' The label text holds the zoom state. It is written and read back using the current
         ' culture's number format.
-        nrscal = CDec(zu6.Text)
+        zoom = CDec(zu6.Text)
         ' A tenth of the present size, so the steps compound: 100 becomes 110, then 121.
-        redw = PictureBox6.Width / 10
-        redh = PictureBox6.Height / 10
+        dw = PictureBox6.Width / 10
+        dh = PictureBox6.Height / 10
         ' The factor goes from 1 to 2 in steps of 0.1, so there are at most ten steps up. Each
         ' step adds a tenth of the current size, so the top size is about 1.1^10, roughly 2.59
         ' times the fitted size.
-        If nrscal < 2 Then
-            zu6.Text = CDbl(nrscal) + 0.1
-            PictureBox6.Width = CInt(PictureBox6.Width + redw)
-            PictureBox6.Height = CInt(PictureBox6.Height + redh)
+        If zoom < 2 Then
+            zu6.Text = CDbl(zoom) + 0.1
+            PictureBox6.Width = CInt(PictureBox6.Width + dw)
+            PictureBox6.Height = CInt(PictureBox6.Height + dh)
         End If
     End Sub
     ''' <summary>
@@ -224,17 +224,17 @@ Partial Public Class Album
     ''' step in, with the same label rules as zooming in.
     ''' </summary>
     Private Sub bMinus6_Click(sender As System.Object, e As System.EventArgs) Handles bMinus6.Click
-        Dim nrscal As Decimal
-        Dim redw As Decimal
-        Dim redh As Decimal
-        nrscal = CDec(zu6.Text)
-        redw = PictureBox6.Width / 11
-        redh = PictureBox6.Height / 11
+        Dim zoom As Decimal
+        Dim dw As Decimal
+        Dim dh As Decimal
+        zoom = CDec(zu6.Text)
+        dw = PictureBox6.Width / 11
+        dh = PictureBox6.Height / 11
         ' Nothing shrinks while the label reads 1 or less.
-        If nrscal > 1 Then
-            zu6.Text = CDbl(nrscal) - 0.1
-            PictureBox6.Width = CInt(PictureBox6.Width - redw)
-            PictureBox6.Height = CInt(PictureBox6.Height - redh)
+        If zoom > 1 Then
+            zu6.Text = CDbl(zoom) - 0.1
+            PictureBox6.Width = CInt(PictureBox6.Width - dw)
+            PictureBox6.Height = CInt(PictureBox6.Height - dh)
         End If
     End Sub
     ''' <summary>
@@ -242,28 +242,28 @@ Partial Public Class Album
     ''' </summary>
     Private Sub Panel7_DragDrop(sender As System.Object, e As System.Windows.Forms.DragEventArgs) Handles Panel7.DragDrop
         If e.Data.GetDataPresent(DataFormats.FileDrop) Then
-            Dim intro As String() = e.Data.GetData(DataFormats.FileDrop)
-            If intro(0).ToString.ToLower.EndsWith(".png") Or intro(0).ToString.ToLower.EndsWith(".bmp") Or intro(0).ToString.ToLower.EndsWith(".jpg") Then
-                Dim img1 As Image = Image.FromFile(intro(0))
-                Dim width As Integer = img1.Width
-                Dim height As Integer = img1.Height
-                Dim rap As Decimal = width / height
-                Dim rap1 As Decimal = Panel7.Width / Panel7.Height
-                If rap > rap1 Then
-                    PictureBox7.Width = CInt(Int((Panel7.Height) * rap))
+            Dim files As String() = e.Data.GetData(DataFormats.FileDrop)
+            If files(0).ToString.ToLower.EndsWith(".png") Or files(0).ToString.ToLower.EndsWith(".bmp") Or files(0).ToString.ToLower.EndsWith(".jpg") Then
+                Dim img As Image = Image.FromFile(files(0))
+                Dim width As Integer = img.Width
+                Dim height As Integer = img.Height
+                Dim imageRatio As Decimal = width / height
+                Dim frameRatio As Decimal = Panel7.Width / Panel7.Height
+                If imageRatio > frameRatio Then
+                    PictureBox7.Width = CInt(Int((Panel7.Height) * imageRatio))
                     PictureBox7.Height = Panel7.Height
                     PictureBox7.Left = -Int((PictureBox7.Width - Panel7.Width) / 2)
                     PictureBox7.Top = 0
                 Else
                     PictureBox7.Width = Panel7.Width
-                    PictureBox7.Height = CInt(Int(Panel7.Width / rap))
+                    PictureBox7.Height = CInt(Int(Panel7.Width / imageRatio))
                     PictureBox7.Left = 0
                     PictureBox7.Top = -Int((PictureBox7.Height - Panel7.Height) / 2)
                 End If
                 Dim bmp As New Bitmap(width, height)
                 Dim g As Graphics = Graphics.FromImage(bmp)
-                g.DrawImage(img1, 0, 0, width, height)
-                img1.Dispose()
+                g.DrawImage(img, 0, 0, width, height)
+                img.Dispose()
                 g.Dispose()
                 PictureBox7.BackgroundImage = bmp
                 norimw.SetValue(PictureBox7.Width, 0)
@@ -283,26 +283,26 @@ Partial Public Class Album
     Private Sub inf7_Click(sender As System.Object, e As System.EventArgs) Handles inf7.MouseClick
         OpenFileDialog1.InitialDirectory = My.Computer.FileSystem.SpecialDirectories.Desktop
         If OpenFileDialog1.ShowDialog() = DialogResult.OK Then
-            Dim img1 As Image = Image.FromFile(OpenFileDialog1.FileName)
-            Dim width As Integer = img1.Width
-            Dim height As Integer = img1.Height
-            Dim rap As Decimal = width / height
-            Dim rap1 As Decimal = Panel7.Width / Panel7.Height
-            If rap > rap1 Then
-                PictureBox7.Width = CInt(Int((Panel7.Height) * rap))
+            Dim img As Image = Image.FromFile(OpenFileDialog1.FileName)
+            Dim width As Integer = img.Width
+            Dim height As Integer = img.Height
+            Dim imageRatio As Decimal = width / height
+            Dim frameRatio As Decimal = Panel7.Width / Panel7.Height
+            If imageRatio > frameRatio Then
+                PictureBox7.Width = CInt(Int((Panel7.Height) * imageRatio))
                 PictureBox7.Height = Panel7.Height
                 PictureBox7.Left = -Int((PictureBox7.Width - Panel7.Width) / 2)
                 PictureBox7.Top = 0
             Else
                 PictureBox7.Width = Panel7.Width
-                PictureBox7.Height = CInt(Int(Panel7.Width / rap))
+                PictureBox7.Height = CInt(Int(Panel7.Width / imageRatio))
                 PictureBox7.Left = 0
                 PictureBox7.Top = -Int((PictureBox7.Height - Panel7.Height) / 2)
             End If
             Dim bmp As New Bitmap(width, height)
             Dim g As Graphics = Graphics.FromImage(bmp)
-            g.DrawImage(img1, 0, 0, width, height)
-            img1.Dispose()
+            g.DrawImage(img, 0, 0, width, height)
+            img.Dispose()
             g.Dispose()
             PictureBox7.BackgroundImage = bmp
             norimw.SetValue(PictureBox7.Width, 0)
@@ -354,29 +354,29 @@ Partial Public Class Album
     ''' Zoom in for frame 7, with the same limits as frame 6.
     ''' </summary>
     Private Sub bPlus7_Click(sender As System.Object, e As System.EventArgs) Handles bPlus7.Click
-        Dim nrscal As Decimal
-        Dim redw As Decimal
-        Dim redh As Decimal
-        nrscal = CDec(zu7.Text)
-        redw = PictureBox7.Width / 10
-        redh = PictureBox7.Height / 10
-        If nrscal < 2 Then
-            zu7.Text = CDbl(nrscal) + 0.1
-            PictureBox7.Width = CInt(PictureBox7.Width + redw)
-            PictureBox7.Height = CInt(PictureBox7.Height + redh)
+        Dim zoom As Decimal
+        Dim dw As Decimal
+        Dim dh As Decimal
+        zoom = CDec(zu7.Text)
+        dw = PictureBox7.Width / 10
+        dh = PictureBox7.Height / 10
+        If zoom < 2 Then
+            zu7.Text = CDbl(zoom) + 0.1
+            PictureBox7.Width = CInt(PictureBox7.Width + dw)
+            PictureBox7.Height = CInt(PictureBox7.Height + dh)
         End If
     End Sub
     Private Sub bMinus7_Click(sender As System.Object, e As System.EventArgs) Handles bMinus7.Click
-        Dim nrscal As Decimal
-        Dim redw As Decimal
-        Dim redh As Decimal
-        nrscal = CDec(zu7.Text)
-        redw = PictureBox7.Width / 11
-        redh = PictureBox7.Height / 11
-        If nrscal > 1 Then
-            zu7.Text = CDbl(nrscal) - 0.1
-            PictureBox7.Width = CInt(PictureBox7.Width - redw)
-            PictureBox7.Height = CInt(PictureBox7.Height - redh)
+        Dim zoom As Decimal
+        Dim dw As Decimal
+        Dim dh As Decimal
+        zoom = CDec(zu7.Text)
+        dw = PictureBox7.Width / 11
+        dh = PictureBox7.Height / 11
+        If zoom > 1 Then
+            zu7.Text = CDbl(zoom) - 0.1
+            PictureBox7.Width = CInt(PictureBox7.Width - dw)
+            PictureBox7.Height = CInt(PictureBox7.Height - dh)
         End If
     End Sub
     ''' <summary>
@@ -384,28 +384,28 @@ Partial Public Class Album
     ''' </summary>
     Private Sub Panel8_DragDrop(sender As System.Object, e As System.Windows.Forms.DragEventArgs) Handles Panel8.DragDrop
         If e.Data.GetDataPresent(DataFormats.FileDrop) Then
-            Dim intro As String() = e.Data.GetData(DataFormats.FileDrop)
-            If intro(0).ToString.ToLower.EndsWith(".png") Or intro(0).ToString.ToLower.EndsWith(".bmp") Or intro(0).ToString.ToLower.EndsWith(".jpg") Then
-                Dim img1 As Image = Image.FromFile(intro(0))
-                Dim width As Integer = img1.Width
-                Dim height As Integer = img1.Height
-                Dim rap As Decimal = width / height
-                Dim rap1 As Decimal = Panel8.Width / Panel8.Height
-                If rap > rap1 Then
-                    PictureBox8.Width = CInt(Int((Panel8.Height) * rap))
+            Dim files As String() = e.Data.GetData(DataFormats.FileDrop)
+            If files(0).ToString.ToLower.EndsWith(".png") Or files(0).ToString.ToLower.EndsWith(".bmp") Or files(0).ToString.ToLower.EndsWith(".jpg") Then
+                Dim img As Image = Image.FromFile(files(0))
+                Dim width As Integer = img.Width
+                Dim height As Integer = img.Height
+                Dim imageRatio As Decimal = width / height
+                Dim frameRatio As Decimal = Panel8.Width / Panel8.Height
+                If imageRatio > frameRatio Then
+                    PictureBox8.Width = CInt(Int((Panel8.Height) * imageRatio))
                     PictureBox8.Height = Panel8.Height
                     PictureBox8.Left = -Int((PictureBox8.Width - Panel8.Width) / 2)
                     PictureBox8.Top = 0
                 Else
                     PictureBox8.Width = Panel8.Width
-                    PictureBox8.Height = CInt(Int(Panel8.Width / rap))
+                    PictureBox8.Height = CInt(Int(Panel8.Width / imageRatio))
                     PictureBox8.Left = 0
                     PictureBox8.Top = -Int((PictureBox8.Height - Panel8.Height) / 2)
                 End If
                 Dim bmp As New Bitmap(width, height)
                 Dim g As Graphics = Graphics.FromImage(bmp)
-                g.DrawImage(img1, 0, 0, width, height)
-                img1.Dispose()
+                g.DrawImage(img, 0, 0, width, height)
+                img.Dispose()
                 g.Dispose()
                 PictureBox8.BackgroundImage = bmp
                 norimw.SetValue(PictureBox8.Width, 0)
@@ -425,26 +425,26 @@ Partial Public Class Album
     Private Sub inf8_Click(sender As System.Object, e As System.EventArgs) Handles inf8.MouseClick
         OpenFileDialog1.InitialDirectory = My.Computer.FileSystem.SpecialDirectories.Desktop
         If OpenFileDialog1.ShowDialog() = DialogResult.OK Then
-            Dim img1 As Image = Image.FromFile(OpenFileDialog1.FileName)
-            Dim width As Integer = img1.Width
-            Dim height As Integer = img1.Height
-            Dim rap As Decimal = width / height
-            Dim rap1 As Decimal = Panel8.Width / Panel8.Height
-            If rap > rap1 Then
-                PictureBox8.Width = CInt(Int((Panel8.Height) * rap))
+            Dim img As Image = Image.FromFile(OpenFileDialog1.FileName)
+            Dim width As Integer = img.Width
+            Dim height As Integer = img.Height
+            Dim imageRatio As Decimal = width / height
+            Dim frameRatio As Decimal = Panel8.Width / Panel8.Height
+            If imageRatio > frameRatio Then
+                PictureBox8.Width = CInt(Int((Panel8.Height) * imageRatio))
                 PictureBox8.Height = Panel8.Height
                 PictureBox8.Left = -Int((PictureBox8.Width - Panel8.Width) / 2)
                 PictureBox8.Top = 0
             Else
                 PictureBox8.Width = Panel8.Width
-                PictureBox8.Height = CInt(Int(Panel8.Width / rap))
+                PictureBox8.Height = CInt(Int(Panel8.Width / imageRatio))
                 PictureBox8.Left = 0
                 PictureBox8.Top = -Int((PictureBox8.Height - Panel8.Height) / 2)
             End If
             Dim bmp As New Bitmap(width, height)
             Dim g As Graphics = Graphics.FromImage(bmp)
-            g.DrawImage(img1, 0, 0, width, height)
-            img1.Dispose()
+            g.DrawImage(img, 0, 0, width, height)
+            img.Dispose()
             g.Dispose()
             PictureBox8.BackgroundImage = bmp
             norimw.SetValue(PictureBox8.Width, 0)
@@ -496,29 +496,29 @@ Partial Public Class Album
     ''' Zoom in for frame 8, with the same limits as frame 6.
     ''' </summary>
     Private Sub bPlus8_Click(sender As System.Object, e As System.EventArgs) Handles bPlus8.Click
-        Dim nrscal As Decimal
-        Dim redw As Decimal
-        Dim redh As Decimal
-        nrscal = CDec(zu8.Text)
-        redw = PictureBox8.Width / 10
-        redh = PictureBox8.Height / 10
-        If nrscal < 2 Then
-            zu8.Text = CDbl(nrscal) + 0.1
-            PictureBox8.Width = CInt(PictureBox8.Width + redw)
-            PictureBox8.Height = CInt(PictureBox8.Height + redh)
+        Dim zoom As Decimal
+        Dim dw As Decimal
+        Dim dh As Decimal
+        zoom = CDec(zu8.Text)
+        dw = PictureBox8.Width / 10
+        dh = PictureBox8.Height / 10
+        If zoom < 2 Then
+            zu8.Text = CDbl(zoom) + 0.1
+            PictureBox8.Width = CInt(PictureBox8.Width + dw)
+            PictureBox8.Height = CInt(PictureBox8.Height + dh)
         End If
     End Sub
     Private Sub bMinus8_Click(sender As System.Object, e As System.EventArgs) Handles bMinus8.Click
-        Dim nrscal As Decimal
-        Dim redw As Decimal
-        Dim redh As Decimal
-        nrscal = CDec(zu8.Text)
-        redw = PictureBox8.Width / 11
-        redh = PictureBox8.Height / 11
-        If nrscal > 1 Then
-            zu8.Text = CDbl(nrscal) - 0.1
-            PictureBox8.Width = CInt(PictureBox8.Width - redw)
-            PictureBox8.Height = CInt(PictureBox8.Height - redh)
+        Dim zoom As Decimal
+        Dim dw As Decimal
+        Dim dh As Decimal
+        zoom = CDec(zu8.Text)
+        dw = PictureBox8.Width / 11
+        dh = PictureBox8.Height / 11
+        If zoom > 1 Then
+            zu8.Text = CDbl(zoom) - 0.1
+            PictureBox8.Width = CInt(PictureBox8.Width - dw)
+            PictureBox8.Height = CInt(PictureBox8.Height - dh)
         End If
     End Sub
 End Class

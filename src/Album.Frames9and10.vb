@@ -6,29 +6,29 @@ Partial Public Class Album
     ''' in .png, .bmp or .jpg in any letter case. Anything else is ignored.
     ''' </summary>
     Private Sub Panel9_DragDrop(sender As Object, e As System.Windows.Forms.DragEventArgs) Handles Panel9.DragDrop
-        Dim fisier As Integer
-        Dim droopey As Boolean = e.Data.GetDataPresent(DataFormats.FileDrop)
+        Dim i As Integer
+        Dim accepted As Boolean = e.Data.GetDataPresent(DataFormats.FileDrop)
 
-        If droopey = True Then
-            Dim tara As String() = CType(e.Data.GetData(DataFormats.FileDrop), String())
-            ' fisier is never assigned, so it stays 0 and picks the first dropped file.
-            droopey = tara(fisier).ToString.ToLower.EndsWith(".png") Or tara(fisier).ToString.ToLower.EndsWith(".bmp") Or tara(fisier).ToString.ToLower.EndsWith(".jpg")
+        If accepted = True Then
+            Dim files As String() = CType(e.Data.GetData(DataFormats.FileDrop), String())
+            ' i is never assigned, so it stays 0 and picks the first dropped file.
+            accepted = files(i).ToString.ToLower.EndsWith(".png") Or files(i).ToString.ToLower.EndsWith(".bmp") Or files(i).ToString.ToLower.EndsWith(".jpg")
 
-            If droopey = True Then
+            If accepted = True Then
 
-                Dim fara As Drawing.Image
-                fara = Drawing.Bitmap.FromFile(tara(fisier))
-                Dim latimea As Integer = fara.Width
-                Dim lungimea As Integer = fara.Height
+                Dim img As Drawing.Image
+                img = Drawing.Bitmap.FromFile(files(i))
+                Dim imageWidth As Integer = img.Width
+                Dim imageHeight As Integer = img.Height
                 ' Integer / Integer gives a Double in VB, so the ratio keeps its fraction.
-                Dim ratia As Decimal = latimea / lungimea
-                Dim ratiapanel As Decimal = Panel9.Width / Panel9.Height
+                Dim imageRatio As Decimal = imageWidth / imageHeight
+                Dim frameRatio As Decimal = Panel9.Width / Panel9.Height
 
                 ' Scales the picture to cover the panel, matching the panel on one side and
                 ' overflowing on the other. For a 200x100 panel (ratio 2) and a 400x100 image
                 ' (ratio 4), the box becomes 400x100.
-                If ratia > ratiapanel Then
-                    PictureBox9.Width = Int(Panel9.Height * ratia)
+                If imageRatio > frameRatio Then
+                    PictureBox9.Width = Int(Panel9.Height * imageRatio)
                     PictureBox9.Height = Panel9.Height
                     ' The overflow is split evenly to centre the picture. In the example, Left =
                     ' -Int(200 / 2) = -100. An odd overflow of 201 gives -100.
@@ -36,20 +36,20 @@ Partial Public Class Album
                     PictureBox9.Top = 0
                 Else
                     PictureBox9.Width = Panel9.Width
-                    PictureBox9.Height = Int(Panel9.Width / ratia)
+                    PictureBox9.Height = Int(Panel9.Width / imageRatio)
                     PictureBox9.Left = 0
                     PictureBox9.Top = -Int((PictureBox9.Height - Panel9.Height) / 2)
                 End If
 
                 ' The image is drawn into a fresh bitmap, and the one read from disk is disposed.
                 ' A bitmap loaded with FromFile keeps its file locked until it is disposed.
-                Dim targ As New Bitmap(latimea, lungimea)
-                Dim niufara As Graphics = Graphics.FromImage(targ)
-                niufara.DrawImage(fara, 0, 0, latimea, lungimea)
-                fara.Dispose()
-                niufara.Dispose()
+                Dim photo As New Bitmap(imageWidth, imageHeight)
+                Dim copyGraphics As Graphics = Graphics.FromImage(photo)
+                copyGraphics.DrawImage(img, 0, 0, imageWidth, imageHeight)
+                img.Dispose()
+                copyGraphics.Dispose()
 
-                PictureBox9.BackgroundImage = targ
+                PictureBox9.BackgroundImage = photo
                 norimw.SetValue(PictureBox9.Width, 0)
                 norimh.SetValue(PictureBox9.Height, 0)
 
@@ -62,9 +62,6 @@ Partial Public Class Album
                 bPlus9.Enabled = True
                 bMinus9.Enabled = True
                 PictureBox9.Padding = New Padding(PictureBox9.padding.left, PictureBox9.padding.top, 0, 0)
-
-            Else
-                ' nu
             End If
         End If
     End Sub
@@ -77,32 +74,32 @@ Partial Public Class Album
         OpenFileDialog1.InitialDirectory = My.Computer.FileSystem.SpecialDirectories.Desktop
         If OpenFileDialog1.ShowDialog = Windows.Forms.DialogResult.OK Then
 
-            Dim fara As Drawing.Image
-            fara = Drawing.Bitmap.FromFile(OpenFileDialog1.FileName)
-            Dim latimea As Integer = fara.Width
-            Dim lungimea As Integer = fara.Height
-            Dim ratia As Decimal = latimea / lungimea
-            Dim ratiapanel As Decimal = Panel9.Width / Panel9.Height
+            Dim img As Drawing.Image
+            img = Drawing.Bitmap.FromFile(OpenFileDialog1.FileName)
+            Dim imageWidth As Integer = img.Width
+            Dim imageHeight As Integer = img.Height
+            Dim imageRatio As Decimal = imageWidth / imageHeight
+            Dim frameRatio As Decimal = Panel9.Width / Panel9.Height
 
-            If ratia > ratiapanel Then
-                PictureBox9.Width = Int(Panel9.Height * ratia)
+            If imageRatio > frameRatio Then
+                PictureBox9.Width = Int(Panel9.Height * imageRatio)
                 PictureBox9.Height = Panel9.Height
                 PictureBox9.Left = -Int((PictureBox9.Width - Panel9.Width) / 2)
                 PictureBox9.Top = 0
             Else
                 PictureBox9.Width = Panel9.Width
-                PictureBox9.Height = Int(Panel9.Width / ratia)
+                PictureBox9.Height = Int(Panel9.Width / imageRatio)
                 PictureBox9.Left = 0
                 PictureBox9.Top = -Int((PictureBox9.Height - Panel9.Height) / 2)
             End If
 
-            Dim targ As New Bitmap(latimea, lungimea)
-            Dim niufara As Graphics = Graphics.FromImage(targ)
-            niufara.DrawImage(fara, 0, 0, latimea, lungimea)
-            fara.Dispose()
-            niufara.Dispose()
+            Dim photo As New Bitmap(imageWidth, imageHeight)
+            Dim copyGraphics As Graphics = Graphics.FromImage(photo)
+            copyGraphics.DrawImage(img, 0, 0, imageWidth, imageHeight)
+            img.Dispose()
+            copyGraphics.Dispose()
 
-            PictureBox9.BackgroundImage = targ
+            PictureBox9.BackgroundImage = photo
             norimw.SetValue(PictureBox9.Width, 0)
             norimh.SetValue(PictureBox9.Height, 0)
 
@@ -153,16 +150,16 @@ Partial Public Class Album
     ''' 220, then 242. It only acts while the factor reads below 2.
     ''' </summary>
     Private Sub bPlus9_Click(sender As Object, e As System.EventArgs) Handles bPlus9.Click
-        Dim chestie As Decimal = zu9.Text
-        Dim chestie_w As Decimal = PictureBox9.Width / 10
-        Dim chestie_h As Decimal = PictureBox9.Height / 10
+        Dim zoom As Decimal = zu9.Text
+        Dim dw As Decimal = PictureBox9.Width / 10
+        Dim dh As Decimal = PictureBox9.Height / 10
 
-        If chestie < 2 Then
-            zu9.Text = chestie + 0.1
+        If zoom < 2 Then
+            zu9.Text = zoom + 0.1
 
             ' The Decimal result is rounded when it is assigned to the Integer Width and Height.
-            PictureBox9.Width = PictureBox9.Width + chestie_w
-            PictureBox9.Height = PictureBox9.Height + chestie_h
+            PictureBox9.Width = PictureBox9.Width + dw
+            PictureBox9.Height = PictureBox9.Height + dh
 
         End If
     End Sub
@@ -173,15 +170,15 @@ Partial Public Class Album
     ''' next MouseUp.
     ''' </summary>
     Private Sub bMinus9_Click(sender As Object, e As System.EventArgs) Handles bMinus9.Click
-        Dim chestie As Decimal = zu9.Text
-        Dim chestie_w As Decimal = PictureBox9.Width / 11
-        Dim chestie_h As Decimal = PictureBox9.Height / 11
+        Dim zoom As Decimal = zu9.Text
+        Dim dw As Decimal = PictureBox9.Width / 11
+        Dim dh As Decimal = PictureBox9.Height / 11
 
-        If chestie > 1 Then
-            zu9.Text = chestie - 0.1
+        If zoom > 1 Then
+            zu9.Text = zoom - 0.1
 
-            PictureBox9.Width = PictureBox9.Width - chestie_w
-            PictureBox9.Height = PictureBox9.Height - chestie_h
+            PictureBox9.Width = PictureBox9.Width - dw
+            PictureBox9.Height = PictureBox9.Height - dh
 
         End If
     End Sub
@@ -191,44 +188,44 @@ Partial Public Class Album
     ''' fields and norimw/norimh index 0.
     ''' </summary>
     Private Sub Panel10_DragDrop(sender As Object, e As System.Windows.Forms.DragEventArgs) Handles Panel10.DragDrop
-        Dim juan As Integer
-        Dim dropey As Boolean = e.Data.GetDataPresent(DataFormats.FileDrop)
+        Dim i As Integer
+        Dim accepted As Boolean = e.Data.GetDataPresent(DataFormats.FileDrop)
 
-        If dropey = True Then
-            Dim tari As String() = CType(e.Data.GetData(DataFormats.FileDrop), String())
-            ' juan is never assigned, so only the first dropped file is checked.
-            dropey = tari(juan).ToString.ToLower.EndsWith(".png") Or tari(juan).ToString.ToLower.EndsWith(".bmp") Or tari(juan).ToString.ToLower.EndsWith(".jpg")
+        If accepted = True Then
+            Dim files As String() = CType(e.Data.GetData(DataFormats.FileDrop), String())
+            ' i is never assigned, so only the first dropped file is checked.
+            accepted = files(i).ToString.ToLower.EndsWith(".png") Or files(i).ToString.ToLower.EndsWith(".bmp") Or files(i).ToString.ToLower.EndsWith(".jpg")
 
-            If dropey = True Then
+            If accepted = True Then
 
-                Dim fari As Drawing.Image
-                fari = Drawing.Bitmap.FromFile(tari(juan))
-                Dim latimea As Integer = fari.Width
-                Dim lungimea As Integer = fari.Height
-                Dim ratia As Decimal = latimea / lungimea
-                Dim ratiapanel As Decimal = Panel10.Width / Panel10.Height
+                Dim img As Drawing.Image
+                img = Drawing.Bitmap.FromFile(files(i))
+                Dim imageWidth As Integer = img.Width
+                Dim imageHeight As Integer = img.Height
+                Dim imageRatio As Decimal = imageWidth / imageHeight
+                Dim frameRatio As Decimal = Panel10.Width / Panel10.Height
 
-                If ratia > ratiapanel Then
-                    PictureBox10.Width = Int(Panel10.Height * ratia)
+                If imageRatio > frameRatio Then
+                    PictureBox10.Width = Int(Panel10.Height * imageRatio)
                     PictureBox10.Height = Panel10.Height
                     PictureBox10.Left = -Int((PictureBox10.Width - Panel10.Width) / 2)
                     PictureBox10.Top = 0
                 Else
                     PictureBox10.Width = Panel10.Width
-                    PictureBox10.Height = Int(Panel10.Width / ratia)
+                    PictureBox10.Height = Int(Panel10.Width / imageRatio)
                     PictureBox10.Left = 0
                     PictureBox10.Top = -Int((PictureBox10.Height - Panel10.Height) / 2)
                 End If
 
                 ' The bitmap is copied here for the same reason as in frame 9: disposing the
                 ' loaded image releases the file.
-                Dim targi As New Bitmap(latimea, lungimea)
-                Dim niufari As Graphics = Graphics.FromImage(targi)
-                niufari.DrawImage(fari, 0, 0, latimea, lungimea)
-                fari.Dispose()
-                niufari.Dispose()
+                Dim photo As New Bitmap(imageWidth, imageHeight)
+                Dim copyGraphics As Graphics = Graphics.FromImage(photo)
+                copyGraphics.DrawImage(img, 0, 0, imageWidth, imageHeight)
+                img.Dispose()
+                copyGraphics.Dispose()
 
-                PictureBox10.BackgroundImage = targi
+                PictureBox10.BackgroundImage = photo
                 norimw.SetValue(PictureBox10.Width, 0)
                 norimh.SetValue(PictureBox10.Height, 0)
 
@@ -239,9 +236,6 @@ Partial Public Class Album
                 bPlus10.Enabled = True
                 bMinus10.Enabled = True
                 PictureBox10.Padding = New Padding(PictureBox10.padding.left, PictureBox10.padding.top, 0, 0)
-
-            Else
-                ' nu
             End If
         End If
     End Sub
@@ -250,32 +244,32 @@ Partial Public Class Album
         OpenFileDialog1.InitialDirectory = My.Computer.FileSystem.SpecialDirectories.Desktop
         If OpenFileDialog1.ShowDialog = Windows.Forms.DialogResult.OK Then
 
-            Dim Fari As Drawing.Image
-            Fari = Drawing.Bitmap.FromFile(OpenFileDialog1.FileName)
-            Dim latimea As Integer = Fari.Width
-            Dim lungimea As Integer = Fari.Height
-            Dim ratia As Decimal = latimea / lungimea
-            Dim ratiapanel As Decimal = Panel10.Width / Panel10.Height
+            Dim img As Drawing.Image
+            img = Drawing.Bitmap.FromFile(OpenFileDialog1.FileName)
+            Dim imageWidth As Integer = img.Width
+            Dim imageHeight As Integer = img.Height
+            Dim imageRatio As Decimal = imageWidth / imageHeight
+            Dim frameRatio As Decimal = Panel10.Width / Panel10.Height
 
-            If ratia > ratiapanel Then
-                PictureBox10.Width = Int(Panel10.Height * ratia)
+            If imageRatio > frameRatio Then
+                PictureBox10.Width = Int(Panel10.Height * imageRatio)
                 PictureBox10.Height = Panel10.Height
                 PictureBox10.Left = -Int((PictureBox10.Width - Panel10.Width) / 2)
                 PictureBox10.Top = 0
             Else
                 PictureBox10.Width = Panel10.Width
-                PictureBox10.Height = Int(Panel10.Width / ratia)
+                PictureBox10.Height = Int(Panel10.Width / imageRatio)
                 PictureBox10.Left = 0
                 PictureBox10.Top = -Int((PictureBox10.Height - Panel10.Height) / 2)
             End If
 
-            Dim targi As New Bitmap(latimea, lungimea)
-            Dim niufari As Graphics = Graphics.FromImage(targi)
-            niufari.DrawImage(Fari, 0, 0, latimea, lungimea)
-            Fari.Dispose()
-            niufari.Dispose()
+            Dim photo As New Bitmap(imageWidth, imageHeight)
+            Dim copyGraphics As Graphics = Graphics.FromImage(photo)
+            copyGraphics.DrawImage(img, 0, 0, imageWidth, imageHeight)
+            img.Dispose()
+            copyGraphics.Dispose()
 
-            PictureBox10.BackgroundImage = targi
+            PictureBox10.BackgroundImage = photo
             norimw.SetValue(PictureBox10.Width, 0)
             norimh.SetValue(PictureBox10.Height, 0)
 
@@ -317,31 +311,31 @@ Partial Public Class Album
     End Sub
 
     Private Sub bPlus10_Click(sender As Object, e As System.EventArgs) Handles bPlus10.Click
-        Dim chestie As Decimal = zu10.Text
-        Dim chestie_w As Decimal = PictureBox10.Width / 10
-        Dim chestie_h As Decimal = PictureBox10.Height / 10
+        Dim zoom As Decimal = zu10.Text
+        Dim dw As Decimal = PictureBox10.Width / 10
+        Dim dh As Decimal = PictureBox10.Height / 10
 
         ' The factor in zu10 only rises while it reads below 2. Each step adds a tenth of the
         ' current size.
-        If chestie < 2 Then
-            zu10.Text = chestie + 0.1
+        If zoom < 2 Then
+            zu10.Text = zoom + 0.1
 
-            PictureBox10.Width = PictureBox10.Width + chestie_w
-            PictureBox10.Height = PictureBox10.Height + chestie_h
+            PictureBox10.Width = PictureBox10.Width + dw
+            PictureBox10.Height = PictureBox10.Height + dh
 
         End If
     End Sub
 
     Private Sub bMinus10_Click(sender As Object, e As System.EventArgs) Handles bMinus10.Click
-        Dim chestie As Decimal = zu10.Text
-        Dim chestie_w As Decimal = PictureBox10.Width / 11
-        Dim chestie_h As Decimal = PictureBox10.Height / 11
+        Dim zoom As Decimal = zu10.Text
+        Dim dw As Decimal = PictureBox10.Width / 11
+        Dim dh As Decimal = PictureBox10.Height / 11
 
-        If chestie > 1 Then
-            zu10.Text = chestie - 0.1
+        If zoom > 1 Then
+            zu10.Text = zoom - 0.1
 
-            PictureBox10.Width = PictureBox10.Width - chestie_w
-            PictureBox10.Height = PictureBox10.Height - chestie_h
+            PictureBox10.Width = PictureBox10.Width - dw
+            PictureBox10.Height = PictureBox10.Height - dh
 
         End If
     End Sub

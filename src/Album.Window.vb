@@ -207,39 +207,39 @@ Partial Public Class Album
 
 
     ''' <summary>
-    ''' Only the first dropped file is used, since n is never assigned and stays 0. The extension
+    ''' Only the first dropped file is used, since i is never assigned and stays 0. The extension
     ''' check ignores case. Other file types are ignored without any message.
     ''' </summary>
     Private Sub Panel1_DragDrop(sender As Object, e As System.Windows.Forms.DragEventArgs) Handles Panel1.DragDrop
-        Dim n As Integer
+        Dim i As Integer
         If e.Data.GetDataPresent(DataFormats.FileDrop) Then
-            Dim myfiles() As String
-            Dim mygraph As Graphics
-            Dim myimage, myimage2 As Drawing.Image
-            Dim myim As Bitmap
-            Dim imw, imh As Integer
-            Dim imrap, pmrap As Decimal
+            Dim files() As String
+            Dim copyGraphics As Graphics
+            Dim img As Drawing.Image
+            Dim photo As Bitmap
+            Dim imageWidth, imageHeight As Integer
+            Dim imageRatio, frameRatio As Decimal
 
-            myfiles = e.Data.GetData(DataFormats.FileDrop)
-            If myfiles(n).ToString.ToLower.EndsWith(".png") Or myfiles(n).ToString.ToLower.EndsWith(".bmp") Or myfiles(n).ToString.ToLower.EndsWith(".jpg") Then
+            files = e.Data.GetData(DataFormats.FileDrop)
+            If files(i).ToString.ToLower.EndsWith(".png") Or files(i).ToString.ToLower.EndsWith(".bmp") Or files(i).ToString.ToLower.EndsWith(".jpg") Then
 
-                myimage2 = Drawing.Image.FromFile(myfiles(n))
-                imw = myimage2.Width
-                imh = myimage2.Height
+                img = Drawing.Image.FromFile(files(i))
+                imageWidth = img.Width
+                imageHeight = img.Height
                 ' The photo is scaled to cover the whole frame and centred, so one axis overflows
                 ' and is cropped. For example, a 3000x1000 photo (ratio 3) in a 300x200 frame
                 ' (ratio 1.5) becomes 600x200 with Left = -150.
-                imrap = CType(imw / imh, Decimal)
-                pmrap = CType(Panel1.Width / Panel1.Height, Decimal)
+                imageRatio = CType(imageWidth / imageHeight, Decimal)
+                frameRatio = CType(Panel1.Width / Panel1.Height, Decimal)
 
-                If imrap > pmrap Then
-                    PictureBox1.Width = CType(Int(Panel1.Height * imrap), Integer)
+                If imageRatio > frameRatio Then
+                    PictureBox1.Width = CType(Int(Panel1.Height * imageRatio), Integer)
                     PictureBox1.Height = Panel1.Height
                     PictureBox1.Left = -CType(Int((PictureBox1.Width - Panel1.Width) / 2), Double)
                     PictureBox1.Top = 0
                 Else
                     PictureBox1.Width = Panel1.Width
-                    PictureBox1.Height = CType(Int(Panel1.Width / imrap), Integer)
+                    PictureBox1.Height = CType(Int(Panel1.Width / imageRatio), Integer)
                     PictureBox1.Left = 0
                     PictureBox1.Top = -CType(Int((PictureBox1.Height - Panel1.Height) / 2), Double)
                 End If
@@ -247,13 +247,13 @@ Partial Public Class Album
                 ' Image.FromFile keeps the file locked until the image is disposed. Copying the
                 ' pixels into a new Bitmap and disposing the source lets the user move or delete
                 ' the photo while it stays in the frame.
-                myim = New Bitmap(imw, imh)
-                mygraph = Graphics.FromImage(myim)
-                mygraph.DrawImage(myimage2, 0, 0, imw, imh)
-                myimage2.Dispose()
-                mygraph.Dispose()
+                photo = New Bitmap(imageWidth, imageHeight)
+                copyGraphics = Graphics.FromImage(photo)
+                copyGraphics.DrawImage(img, 0, 0, imageWidth, imageHeight)
+                img.Dispose()
+                copyGraphics.Dispose()
 
-                PictureBox1.BackgroundImage = myim
+                PictureBox1.BackgroundImage = photo
                 ' Index 0 records the picture size at zoom 1.
                 norimw.SetValue(PictureBox1.Width, 0)
                 norimh.SetValue(PictureBox1.Height, 0)
@@ -274,40 +274,40 @@ Partial Public Class Album
     ''' dialog that starts on the desktop.
     ''' </summary>
     Private Sub inf1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles inf1.MouseClick
-        Dim myimage, myimage2 As Drawing.Image
-        Dim myim As Bitmap
-        Dim mygraph As Graphics
-        Dim imw, imh As Integer
-        Dim imrap, pmrap As Decimal
+        Dim img As Drawing.Image
+        Dim photo As Bitmap
+        Dim copyGraphics As Graphics
+        Dim imageWidth, imageHeight As Integer
+        Dim imageRatio, frameRatio As Decimal
 
         OpenFileDialog1.InitialDirectory = My.Computer.FileSystem.SpecialDirectories.Desktop
         If OpenFileDialog1.ShowDialog = Windows.Forms.DialogResult.OK Then
 
-            myimage2 = Drawing.Image.FromFile(OpenFileDialog1.FileName)
-            imw = myimage2.Width
-            imh = myimage2.Height
-            imrap = CType(imw / imh, Decimal)
-            pmrap = CType(Panel1.Width / Panel1.Height, Decimal)
+            img = Drawing.Image.FromFile(OpenFileDialog1.FileName)
+            imageWidth = img.Width
+            imageHeight = img.Height
+            imageRatio = CType(imageWidth / imageHeight, Decimal)
+            frameRatio = CType(Panel1.Width / Panel1.Height, Decimal)
 
-            If imrap > pmrap Then
-                PictureBox1.Width = CType(Int(Panel1.Height * imrap), Integer)
+            If imageRatio > frameRatio Then
+                PictureBox1.Width = CType(Int(Panel1.Height * imageRatio), Integer)
                 PictureBox1.Height = Panel1.Height
                 PictureBox1.Left = -CType(Int((PictureBox1.Width - Panel1.Width) / 2), Double)
                 PictureBox1.Top = 0
             Else
                 PictureBox1.Width = Panel1.Width
-                PictureBox1.Height = CType(Int(Panel1.Width / imrap), Integer)
+                PictureBox1.Height = CType(Int(Panel1.Width / imageRatio), Integer)
                 PictureBox1.Left = 0
                 PictureBox1.Top = -CType(Int((PictureBox1.Height - Panel1.Height) / 2), Double)
             End If
 
-            myim = New Bitmap(imw, imh)
-            mygraph = Graphics.FromImage(myim)
-            mygraph.DrawImage(myimage2, 0, 0, imw, imh)
-            myimage2.Dispose()
-            mygraph.Dispose()
+            photo = New Bitmap(imageWidth, imageHeight)
+            copyGraphics = Graphics.FromImage(photo)
+            copyGraphics.DrawImage(img, 0, 0, imageWidth, imageHeight)
+            img.Dispose()
+            copyGraphics.Dispose()
 
-            PictureBox1.BackgroundImage = myim
+            PictureBox1.BackgroundImage = photo
             norimw.SetValue(PictureBox1.Width, 0)
             norimh.SetValue(PictureBox1.Height, 0)
             zu1.Text = 1
@@ -366,15 +366,15 @@ Partial Public Class Album
     ''' which undoes one step in: plus then minus takes 100 to 110 and back to 100.
     ''' </summary>
     Private Sub bPlus1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bPlus1.Click
-        Dim co As Decimal = CType(zu1.Text, Decimal)
-        Dim imw, imh As Decimal
-        imw = PictureBox1.Width / 10
-        imh = PictureBox1.Height / 10
+        Dim zoom As Decimal = CType(zu1.Text, Decimal)
+        Dim dw, dh As Decimal
+        dw = PictureBox1.Width / 10
+        dh = PictureBox1.Height / 10
 
-        If co < 2 Then
-            zu1.Text = co + 0.1
-            PictureBox1.Width = CType(PictureBox1.Width + imw, Integer)
-            PictureBox1.Height = CType(PictureBox1.Height + imh, Integer)
+        If zoom < 2 Then
+            zu1.Text = zoom + 0.1
+            PictureBox1.Width = CType(PictureBox1.Width + dw, Integer)
+            PictureBox1.Height = CType(PictureBox1.Height + dh, Integer)
         End If
     End Sub
     ''' <summary>
@@ -382,15 +382,15 @@ Partial Public Class Album
     ''' to the frame.
     ''' </summary>
     Private Sub bMinus1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bMinus1.Click
-        Dim co As Decimal = CType(zu1.Text, Decimal)
-        Dim imw, imh As Decimal
-        imw = PictureBox1.Width / 11
-        imh = PictureBox1.Height / 11
+        Dim zoom As Decimal = CType(zu1.Text, Decimal)
+        Dim dw, dh As Decimal
+        dw = PictureBox1.Width / 11
+        dh = PictureBox1.Height / 11
 
-        If co > 1 Then
-            zu1.Text = co - 0.1
-            PictureBox1.Width = CType(PictureBox1.Width - imw, Integer)
-            PictureBox1.Height = CType(PictureBox1.Height - imh, Integer)
+        If zoom > 1 Then
+            zu1.Text = zoom - 0.1
+            PictureBox1.Width = CType(PictureBox1.Width - dw, Integer)
+            PictureBox1.Height = CType(PictureBox1.Height - dh, Integer)
         End If
     End Sub
 
@@ -399,44 +399,44 @@ Partial Public Class Album
     ''' its controls.
     ''' </summary>
     Private Sub Panel2_DragDrop(sender As Object, e As System.Windows.Forms.DragEventArgs) Handles Panel2.DragDrop
-        Dim n As Integer
+        Dim i As Integer
         If e.Data.GetDataPresent(DataFormats.FileDrop) Then
-            Dim myfiles() As String
-            Dim mygraph As Graphics
-            Dim myimage, myimage2 As Drawing.Image
-            Dim myim As Bitmap
-            Dim imw, imh As Integer
-            Dim imrap, pmrap As Decimal
+            Dim files() As String
+            Dim copyGraphics As Graphics
+            Dim img As Drawing.Image
+            Dim photo As Bitmap
+            Dim imageWidth, imageHeight As Integer
+            Dim imageRatio, frameRatio As Decimal
 
-            myfiles = e.Data.GetData(DataFormats.FileDrop)
+            files = e.Data.GetData(DataFormats.FileDrop)
 
-            If myfiles(n).ToString.ToLower.EndsWith(".png") Or myfiles(n).ToString.ToLower.EndsWith(".bmp") Or myfiles(n).ToString.ToLower.EndsWith(".jpg") Then
+            If files(i).ToString.ToLower.EndsWith(".png") Or files(i).ToString.ToLower.EndsWith(".bmp") Or files(i).ToString.ToLower.EndsWith(".jpg") Then
 
-                myimage2 = Drawing.Image.FromFile(myfiles(n))
-                imw = myimage2.Width
-                imh = myimage2.Height
-                imrap = CType(imw / imh, Decimal)
-                pmrap = CType(Panel2.Width / Panel2.Height, Decimal)
+                img = Drawing.Image.FromFile(files(i))
+                imageWidth = img.Width
+                imageHeight = img.Height
+                imageRatio = CType(imageWidth / imageHeight, Decimal)
+                frameRatio = CType(Panel2.Width / Panel2.Height, Decimal)
 
-                If imrap > pmrap Then
-                    PictureBox2.Width = CType(Int(Panel2.Height * imrap), Integer)
+                If imageRatio > frameRatio Then
+                    PictureBox2.Width = CType(Int(Panel2.Height * imageRatio), Integer)
                     PictureBox2.Height = Panel2.Height
                     PictureBox2.Left = -CType(Int((PictureBox2.Width - Panel2.Width) / 2), Double)
                     PictureBox2.Top = 0
                 Else
                     PictureBox2.Width = Panel2.Width
-                    PictureBox2.Height = CType(Int(Panel2.Width / imrap), Integer)
+                    PictureBox2.Height = CType(Int(Panel2.Width / imageRatio), Integer)
                     PictureBox2.Left = 0
                     PictureBox2.Top = -CType(Int((PictureBox2.Height - Panel2.Height) / 2), Double)
                 End If
 
-                myim = New Bitmap(imw, imh)
-                mygraph = Graphics.FromImage(myim)
-                mygraph.DrawImage(myimage2, 0, 0, imw, imh)
-                myimage2.Dispose()
-                mygraph.Dispose()
+                photo = New Bitmap(imageWidth, imageHeight)
+                copyGraphics = Graphics.FromImage(photo)
+                copyGraphics.DrawImage(img, 0, 0, imageWidth, imageHeight)
+                img.Dispose()
+                copyGraphics.Dispose()
 
-                PictureBox2.BackgroundImage = myim
+                PictureBox2.BackgroundImage = photo
                 norimw.SetValue(PictureBox2.Width, 0)
                 norimh.SetValue(PictureBox2.Height, 0)
                 zu2.Text = 1
