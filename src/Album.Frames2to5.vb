@@ -54,8 +54,8 @@ Partial Public Class Album
             copyGraphics.Dispose()
             PictureBox2.BackgroundImage = photo
             ' Stores the fitted size, which is the size at zoom 1.
-            norimw.SetValue(PictureBox2.Width, 0)
-            norimh.SetValue(PictureBox2.Height, 0)
+            fittedWidths.SetValue(PictureBox2.Width, 0)
+            fittedHeights.SetValue(PictureBox2.Height, 0)
             ' The label text is the zoom level itself. The plus and minus handlers read it back,
             ' so a new picture must restart it at 1.
             zu2.Text = 1
@@ -74,18 +74,18 @@ Partial Public Class Album
         ' Moves the box by how far the mouse has travelled since the press. Screen coordinates are
         ' used because the box moves under the cursor, which would shift any position measured
         ' relative to it.
-        PictureBox2.Left = coefimx + (MousePosition.X - sox)
-        PictureBox2.Top = coefimy + (MousePosition.Y - soy)
+        PictureBox2.Left = dragStartLeft + (MousePosition.X - dragStartX)
+        PictureBox2.Top = dragStartTop + (MousePosition.Y - dragStartY)
         PictureBox2.Padding = New Padding(set_padding_left(PictureBox2), set_padding_top(PictureBox2), 0, 0)
     End Sub
 
     Private Sub PictureBox2_MouseDown(sender As Object, e As MouseEventArgs) Handles PictureBox2.MouseDown
-        ' sox, soy, coefimx and coefimy are shared by all frames. Each press overwrites them
-        ' before its own timer starts.
-        sox = MousePosition.X
-        soy = MousePosition.Y
-        coefimx = PictureBox2.Left
-        coefimy = PictureBox2.Top
+        ' dragStartX, dragStartY, dragStartLeft and dragStartTop are shared by all frames. Each
+        ' press overwrites them before its own timer starts.
+        dragStartX = MousePosition.X
+        dragStartY = MousePosition.Y
+        dragStartLeft = PictureBox2.Left
+        dragStartTop = PictureBox2.Top
         Timer2.Start()
     End Sub
     Private Sub PictureBox2_MouseUp(sender As Object, e As MouseEventArgs) Handles PictureBox2.MouseUp
@@ -174,8 +174,8 @@ Partial Public Class Album
                 img.Dispose()
                 copyGraphics.Dispose()
                 PictureBox3.BackgroundImage = photo
-                norimw.SetValue(PictureBox3.Width, 0)
-                norimh.SetValue(PictureBox3.Height, 0)
+                fittedWidths.SetValue(PictureBox3.Width, 0)
+                fittedHeights.SetValue(PictureBox3.Height, 0)
                 zu3.Text = 1
                 zu3.Visible = True
                 Label3.Visible = True
@@ -225,8 +225,8 @@ Partial Public Class Album
             img.Dispose()
             copyGraphics.Dispose()
             PictureBox3.BackgroundImage = photo
-            norimw.SetValue(PictureBox3.Width, 0)
-            norimh.SetValue(PictureBox3.Height, 0)
+            fittedWidths.SetValue(PictureBox3.Width, 0)
+            fittedHeights.SetValue(PictureBox3.Height, 0)
             zu3.Text = 1
             zu3.Visible = True
             Label3.Visible = True
@@ -239,16 +239,16 @@ Partial Public Class Album
 
     Private Sub Timer3_Tick(sender As Object, e As EventArgs) Handles Timer3.Tick
         ' Drags frame 3 using the start values recorded in PictureBox3_MouseDown.
-        PictureBox3.Left = coefimx + (MousePosition.X - sox)
-        PictureBox3.Top = coefimy + (MousePosition.Y - soy)
+        PictureBox3.Left = dragStartLeft + (MousePosition.X - dragStartX)
+        PictureBox3.Top = dragStartTop + (MousePosition.Y - dragStartY)
         PictureBox3.Padding = New Padding(set_padding_left(PictureBox3), set_padding_top(PictureBox3), 0, 0)
     End Sub
 
     Private Sub PictureBox3_MouseDown(sender As Object, e As MouseEventArgs) Handles PictureBox3.MouseDown
-        sox = MousePosition.X
-        soy = MousePosition.Y
-        coefimx = PictureBox3.Left
-        coefimy = PictureBox3.Top
+        dragStartX = MousePosition.X
+        dragStartY = MousePosition.Y
+        dragStartLeft = PictureBox3.Left
+        dragStartTop = PictureBox3.Top
         Timer3.Start()
     End Sub
 
@@ -326,8 +326,8 @@ Partial Public Class Album
                 img.Dispose()
                 copyGraphics.Dispose()
                 PictureBox4.BackgroundImage = photo
-                norimw.SetValue(PictureBox4.Width, 0)
-                norimh.SetValue(PictureBox4.Height, 0)
+                fittedWidths.SetValue(PictureBox4.Width, 0)
+                fittedHeights.SetValue(PictureBox4.Height, 0)
                 zu4.Text = 1
                 zu4.Visible = True
                 Label4.Visible = True
@@ -377,8 +377,8 @@ Partial Public Class Album
             img.Dispose()
             copyGraphics.Dispose()
             PictureBox4.BackgroundImage = photo
-            norimw.SetValue(PictureBox4.Width, 0)
-            norimh.SetValue(PictureBox4.Height, 0)
+            fittedWidths.SetValue(PictureBox4.Width, 0)
+            fittedHeights.SetValue(PictureBox4.Height, 0)
             zu4.Text = 1
             zu4.Visible = True
             Label4.Visible = True
@@ -390,16 +390,16 @@ Partial Public Class Album
     End Sub
 
     Private Sub Timer4_Tick(sender As Object, e As EventArgs) Handles Timer4.Tick
-        PictureBox4.Left = coefimx + (MousePosition.X - sox)
-        PictureBox4.Top = coefimy + (MousePosition.Y - soy)
+        PictureBox4.Left = dragStartLeft + (MousePosition.X - dragStartX)
+        PictureBox4.Top = dragStartTop + (MousePosition.Y - dragStartY)
         PictureBox4.Padding = New Padding(set_padding_left(PictureBox4), set_padding_top(PictureBox4), 0, 0)
     End Sub
 
     Private Sub PictureBox4_MouseDown(sender As Object, e As MouseEventArgs) Handles PictureBox4.MouseDown
-        sox = MousePosition.X
-        soy = MousePosition.Y
-        coefimx = PictureBox4.Left
-        coefimy = PictureBox4.Top
+        dragStartX = MousePosition.X
+        dragStartY = MousePosition.Y
+        dragStartLeft = PictureBox4.Left
+        dragStartTop = PictureBox4.Top
         Timer4.Start()
     End Sub
 
@@ -475,8 +475,8 @@ Partial Public Class Album
                 img.Dispose()
                 copyGraphics.Dispose()
                 PictureBox5.BackgroundImage = photo
-                norimw.SetValue(PictureBox5.Width, 0)
-                norimh.SetValue(PictureBox5.Height, 0)
+                fittedWidths.SetValue(PictureBox5.Width, 0)
+                fittedHeights.SetValue(PictureBox5.Height, 0)
                 zu5.Text = 1
                 zu5.Visible = True
                 Label5.Visible = True
@@ -525,8 +525,8 @@ Partial Public Class Album
             img.Dispose()
             copyGraphics.Dispose()
             PictureBox5.BackgroundImage = photo
-            norimw.SetValue(PictureBox5.Width, 0)
-            norimh.SetValue(PictureBox5.Height, 0)
+            fittedWidths.SetValue(PictureBox5.Width, 0)
+            fittedHeights.SetValue(PictureBox5.Height, 0)
             zu5.Text = 1
             zu5.Visible = True
             Label5.Visible = True
@@ -539,8 +539,8 @@ Partial Public Class Album
 
     Private Sub Timer5_Tick(sender As Object, e As EventArgs) Handles Timer5.Tick
         ' Moves frame 5 by the mouse travel since the last recorded press.
-        PictureBox5.Left = coefimx + (MousePosition.X - sox)
-        PictureBox5.Top = coefimy + (MousePosition.Y - soy)
+        PictureBox5.Left = dragStartLeft + (MousePosition.X - dragStartX)
+        PictureBox5.Top = dragStartTop + (MousePosition.Y - dragStartY)
         PictureBox5.Padding = New Padding(set_padding_left(PictureBox5), set_padding_top(PictureBox5), 0, 0)
     End Sub
 

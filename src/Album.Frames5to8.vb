@@ -5,10 +5,10 @@ Partial Public Class Album
     ''' Drag start for frame 5, following the same rules as frame 6.
     ''' </summary>
     Private Sub PictureBox5_MouseDown(sender As System.Object, e As System.Windows.Forms.MouseEventArgs) Handles PictureBox5.MouseDown
-        sox = MousePosition.X
-        soy = MousePosition.Y
-        coefimx = PictureBox5.Left
-        coefimy = PictureBox5.Top
+        dragStartX = MousePosition.X
+        dragStartY = MousePosition.Y
+        dragStartLeft = PictureBox5.Left
+        dragStartTop = PictureBox5.Top
         Timer5.Start()
 
     End Sub
@@ -103,8 +103,8 @@ Partial Public Class Album
                 img.Dispose()
                 g.Dispose()
                 PictureBox6.BackgroundImage = bmp
-                norimw.SetValue(PictureBox6.Width, 0)
-                norimh.SetValue(PictureBox6.Height, 0)
+                fittedWidths.SetValue(PictureBox6.Width, 0)
+                fittedHeights.SetValue(PictureBox6.Height, 0)
                 ' A new image always restarts at factor 1 and the fitted size, and the zoom steps
                 ' of the previous image are dropped.
                 zu6.Text = 1
@@ -147,8 +147,8 @@ Partial Public Class Album
             img.Dispose()
             g.Dispose()
             PictureBox6.BackgroundImage = bmp
-            norimw.SetValue(PictureBox6.Width, 0)
-            norimh.SetValue(PictureBox6.Height, 0)
+            fittedWidths.SetValue(PictureBox6.Width, 0)
+            fittedHeights.SetValue(PictureBox6.Height, 0)
             zu6.Text = 1
             zu6.Visible = True
             Label6.Visible = True
@@ -160,8 +160,8 @@ Partial Public Class Album
     Private Sub Timer6_Tick(sender As System.Object, e As System.EventArgs) Handles Timer6.Tick
         ' MousePosition is in screen coordinates, so only its change since the press is added to
         ' the start position. This way the box follows the cursor without the grab point jumping.
-        PictureBox6.Left = coefimx + (MousePosition.X - sox)
-        PictureBox6.Top = coefimy + (MousePosition.Y - soy)
+        PictureBox6.Left = dragStartLeft + (MousePosition.X - dragStartX)
+        PictureBox6.Top = dragStartTop + (MousePosition.Y - dragStartY)
         PictureBox6.Padding = New Padding(CInt(set_padding_left(PictureBox6)), CInt(set_padding_top(PictureBox6)), 0, 0)
     End Sub
     ''' <summary>
@@ -169,10 +169,10 @@ Partial Public Class Album
     ''' measure from.
     ''' </summary>
     Private Sub PictureBox6_MouseDown(sender As System.Object, e As System.Windows.Forms.MouseEventArgs) Handles PictureBox6.MouseDown
-        sox = MousePosition.X
-        soy = MousePosition.Y
-        coefimx = PictureBox6.Left
-        coefimy = PictureBox6.Top
+        dragStartX = MousePosition.X
+        dragStartY = MousePosition.Y
+        dragStartLeft = PictureBox6.Left
+        dragStartTop = PictureBox6.Top
         Timer6.Start()
 
     End Sub
@@ -266,8 +266,8 @@ Partial Public Class Album
                 img.Dispose()
                 g.Dispose()
                 PictureBox7.BackgroundImage = bmp
-                norimw.SetValue(PictureBox7.Width, 0)
-                norimh.SetValue(PictureBox7.Height, 0)
+                fittedWidths.SetValue(PictureBox7.Width, 0)
+                fittedHeights.SetValue(PictureBox7.Height, 0)
                 zu7.Text = 1
                 zu7.Visible = True
                 Label7.Visible = True
@@ -305,8 +305,8 @@ Partial Public Class Album
             img.Dispose()
             g.Dispose()
             PictureBox7.BackgroundImage = bmp
-            norimw.SetValue(PictureBox7.Width, 0)
-            norimh.SetValue(PictureBox7.Height, 0)
+            fittedWidths.SetValue(PictureBox7.Width, 0)
+            fittedHeights.SetValue(PictureBox7.Height, 0)
             zu7.Text = 1
             zu7.Visible = True
             Label7.Visible = True
@@ -319,15 +319,15 @@ Partial Public Class Album
     ''' Follows the cursor for frame 7, using the shared drag fields.
     ''' </summary>
     Private Sub Timer7_Tick(sender As System.Object, e As System.EventArgs) Handles Timer7.Tick
-        PictureBox7.Left = coefimx + (MousePosition.X - sox)
-        PictureBox7.Top = coefimy + (MousePosition.Y - soy)
+        PictureBox7.Left = dragStartLeft + (MousePosition.X - dragStartX)
+        PictureBox7.Top = dragStartTop + (MousePosition.Y - dragStartY)
         PictureBox7.Padding = New Padding(CInt(set_padding_left(PictureBox7)), CInt(set_padding_top(PictureBox7)), 0, 0)
     End Sub
     Private Sub PictureBox7_MouseDown(sender As System.Object, e As System.Windows.Forms.MouseEventArgs) Handles PictureBox7.MouseDown
-        sox = MousePosition.X
-        soy = MousePosition.Y
-        coefimx = PictureBox7.Left
-        coefimy = PictureBox7.Top
+        dragStartX = MousePosition.X
+        dragStartY = MousePosition.Y
+        dragStartLeft = PictureBox7.Left
+        dragStartTop = PictureBox7.Top
         Timer7.Start()
 
     End Sub
@@ -408,8 +408,8 @@ Partial Public Class Album
                 img.Dispose()
                 g.Dispose()
                 PictureBox8.BackgroundImage = bmp
-                norimw.SetValue(PictureBox8.Width, 0)
-                norimh.SetValue(PictureBox8.Height, 0)
+                fittedWidths.SetValue(PictureBox8.Width, 0)
+                fittedHeights.SetValue(PictureBox8.Height, 0)
                 zu8.Text = 1
                 zu8.Visible = True
                 Label8.Visible = True
@@ -447,8 +447,8 @@ Partial Public Class Album
             img.Dispose()
             g.Dispose()
             PictureBox8.BackgroundImage = bmp
-            norimw.SetValue(PictureBox8.Width, 0)
-            norimh.SetValue(PictureBox8.Height, 0)
+            fittedWidths.SetValue(PictureBox8.Width, 0)
+            fittedHeights.SetValue(PictureBox8.Height, 0)
             zu8.Text = 1
             zu8.Visible = True
             Label8.Visible = True
@@ -461,15 +461,15 @@ Partial Public Class Album
     ''' Follows the cursor for frame 8, using the shared drag fields.
     ''' </summary>
     Private Sub Timer8_Tick(sender As System.Object, e As System.EventArgs) Handles Timer8.Tick
-        PictureBox8.Left = coefimx + (MousePosition.X - sox)
-        PictureBox8.Top = coefimy + (MousePosition.Y - soy)
+        PictureBox8.Left = dragStartLeft + (MousePosition.X - dragStartX)
+        PictureBox8.Top = dragStartTop + (MousePosition.Y - dragStartY)
         PictureBox8.Padding = New Padding(CInt(set_padding_left(PictureBox8)), CInt(set_padding_top(PictureBox8)), 0, 0)
     End Sub
     Private Sub PictureBox8_MouseDown(sender As System.Object, e As System.Windows.Forms.MouseEventArgs) Handles PictureBox8.MouseDown
-        sox = MousePosition.X
-        soy = MousePosition.Y
-        coefimx = PictureBox8.Left
-        coefimy = PictureBox8.Top
+        dragStartX = MousePosition.X
+        dragStartY = MousePosition.Y
+        dragStartLeft = PictureBox8.Left
+        dragStartTop = PictureBox8.Top
         Timer8.Start()
 
     End Sub

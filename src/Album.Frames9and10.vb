@@ -50,8 +50,8 @@ Partial Public Class Album
                 copyGraphics.Dispose()
 
                 PictureBox9.BackgroundImage = photo
-                norimw.SetValue(PictureBox9.Width, 0)
-                norimh.SetValue(PictureBox9.Height, 0)
+                fittedWidths.SetValue(PictureBox9.Width, 0)
+                fittedHeights.SetValue(PictureBox9.Height, 0)
 
                 ' zu9 holds the zoom factor as text, and the zoom handlers parse it back into a
                 ' number. It must stay numeric, and it restarts at 1 for each new image.
@@ -100,8 +100,8 @@ Partial Public Class Album
             copyGraphics.Dispose()
 
             PictureBox9.BackgroundImage = photo
-            norimw.SetValue(PictureBox9.Width, 0)
-            norimh.SetValue(PictureBox9.Height, 0)
+            fittedWidths.SetValue(PictureBox9.Width, 0)
+            fittedHeights.SetValue(PictureBox9.Height, 0)
 
             zu9.Text = 1
             zu9.Visible = True
@@ -116,18 +116,18 @@ Partial Public Class Album
     Private Sub Timer9_Tick(sender As Object, e As System.EventArgs) Handles Timer9.Tick
         ' MousePosition is in screen coordinates, so moving the box under the cursor does not
         ' change the delta. A move of 30 px right from a Left of -100 gives -70.
-        PictureBox9.Left = coefimx + (MousePosition.X - sox)
-        PictureBox9.Top = coefimy + (MousePosition.Y - soy)
+        PictureBox9.Left = dragStartLeft + (MousePosition.X - dragStartX)
+        PictureBox9.Top = dragStartTop + (MousePosition.Y - dragStartY)
     End Sub
 
     ''' <summary>
     ''' The drag starts here. The timer keeps following the mouse until MouseUp stops it.
     ''' </summary>
     Private Sub PictureBox9_MouseDown(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles PictureBox9.MouseDown
-        sox = MousePosition.X
-        soy = MousePosition.Y
-        coefimx = PictureBox9.Left
-        coefimy = PictureBox9.Top
+        dragStartX = MousePosition.X
+        dragStartY = MousePosition.Y
+        dragStartLeft = PictureBox9.Left
+        dragStartTop = PictureBox9.Top
         Timer9.Start()
     End Sub
 
@@ -185,7 +185,7 @@ Partial Public Class Album
 
     ''' <summary>
     ''' Frame 10 handlers repeat frame 9's logic with their own controls. They still share the drag
-    ''' fields and norimw/norimh index 0.
+    ''' fields and fittedWidths/fittedHeights index 0.
     ''' </summary>
     Private Sub Panel10_DragDrop(sender As Object, e As System.Windows.Forms.DragEventArgs) Handles Panel10.DragDrop
         Dim i As Integer
@@ -226,8 +226,8 @@ Partial Public Class Album
                 copyGraphics.Dispose()
 
                 PictureBox10.BackgroundImage = photo
-                norimw.SetValue(PictureBox10.Width, 0)
-                norimh.SetValue(PictureBox10.Height, 0)
+                fittedWidths.SetValue(PictureBox10.Width, 0)
+                fittedHeights.SetValue(PictureBox10.Height, 0)
 
                 zu10.Text = 1
                 zu10.Visible = True
@@ -270,8 +270,8 @@ Partial Public Class Album
             copyGraphics.Dispose()
 
             PictureBox10.BackgroundImage = photo
-            norimw.SetValue(PictureBox10.Width, 0)
-            norimh.SetValue(PictureBox10.Height, 0)
+            fittedWidths.SetValue(PictureBox10.Width, 0)
+            fittedHeights.SetValue(PictureBox10.Height, 0)
 
             zu10.Text = 1
             zu10.Visible = True
@@ -286,16 +286,16 @@ Partial Public Class Album
     Private Sub Timer10_Tick(sender As Object, e As System.EventArgs) Handles Timer10.Tick
         ' Same screen-space drag as Timer9, using the shared start values set by
         ' PictureBox10_MouseDown.
-        PictureBox10.Left = coefimx + (MousePosition.X - sox)
-        PictureBox10.Top = coefimy + (MousePosition.Y - soy)
+        PictureBox10.Left = dragStartLeft + (MousePosition.X - dragStartX)
+        PictureBox10.Top = dragStartTop + (MousePosition.Y - dragStartY)
         PictureBox10.Padding = New Padding(PictureBox10.padding.left, PictureBox10.padding.top, 0, 0)
     End Sub
 
     Private Sub PictureBox10_MouseDown(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles PictureBox10.MouseDown
-        sox = MousePosition.X
-        soy = MousePosition.Y
-        coefimx = PictureBox10.Left
-        coefimy = PictureBox10.Top
+        dragStartX = MousePosition.X
+        dragStartY = MousePosition.Y
+        dragStartLeft = PictureBox10.Left
+        dragStartTop = PictureBox10.Top
         Timer10.Start()
     End Sub
 

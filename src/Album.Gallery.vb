@@ -4,7 +4,7 @@ Imports System.Net
 Partial Public Class Album
     Inherits System.Windows.Forms.Form
 
-    Private files_list, bkg_list, tagn As Object
+    Private files_list, bkg_list, selectedTile As Object
 
     ''' <summary>
     ''' Only an exception from GetResponse yields False, including an HTTP error status. A malformed
@@ -499,7 +499,7 @@ err2:
         Dim c As Object
         ' 9999 matches no tile tag, so after this every tile reacts to hover. Only the overlay
         ' Image is cleared; the thumbnail stays in BackgroundImage.
-        tagn = 9999
+        selectedTile = 9999
         For Each c In bkgPanel.Controls
             If c.GetType Is GetType(PictureBox) Then c.image = Nothing
         Next
@@ -512,17 +512,18 @@ err2:
         Dim ypos As Integer
         Dim bmp As Bitmap
         Dim tGraph As Graphics
-        ' clbackpanel resets tagn, so it has to run before tagn takes the new tag below.
+        ' clbackpanel resets selectedTile, so it has to run before selectedTile takes the new tag
+        ' below.
         clbackpanel()
         sender.image = My.Resources.sel
-        tagn = sender.tag
-        ' The image is shrunk by milim / panscan. Width 1000 with milim 10 and panscan 2 gives
-        ' 200. That ratio must be nonzero, and the result at least 1 pixel, or the division or the
-        ' Bitmap constructor throws.
-        ' The file is loaded once; LabelBackIma keeps it below.
-        Dim bkgImage As Image = Image.FromFile(bkg_list.item(tagn))
-        xpos = Convert.ToInt32(Int(bkgImage.Width / (milim / panscan)))
-        ypos = Convert.ToInt32(Int(bkgImage.Height / (milim / panscan)))
+        selectedTile = sender.tag
+        ' The image is shrunk by printUnitsPerMm / pixelsPerMm. Width 1000 with printUnitsPerMm 10
+        ' and pixelsPerMm 2 gives 200. That ratio must be nonzero, and the result at least 1 pixel,
+        ' or the division or the Bitmap constructor throws. The file is loaded once; LabelBackIma
+        ' keeps it below.
+        Dim bkgImage As Image = Image.FromFile(bkg_list.item(selectedTile))
+        xpos = Convert.ToInt32(Int(bkgImage.Width / (printUnitsPerMm / pixelsPerMm)))
+        ypos = Convert.ToInt32(Int(bkgImage.Height / (printUnitsPerMm / pixelsPerMm)))
         bmp = New Bitmap(xpos, ypos)
         tGraph = Graphics.FromImage(bmp)
         tGraph.DrawImage(bkgImage, 0, 0, bmp.Width, bmp.Height)
@@ -537,25 +538,25 @@ err2:
     Private Sub Bkg_mouseEnter(ByVal sender As Object, ByVal e As System.EventArgs)
         ' The selected tile keeps its selection overlay. Hover and leave only change the other
         ' tiles.
-        If Not sender.tag = tagn Then
+        If Not sender.tag = selectedTile Then
             sender.image = My.Resources.hover
         End If
     End Sub
 
     Private Sub Bkg_mouseLeave(ByVal sender As Object, ByVal e As System.EventArgs)
-        If Not sender.tag = tagn Then
+        If Not sender.tag = selectedTile Then
             sender.image = Nothing
         End If
     End Sub
 
     ''' <summary>
-    ''' Spaces are stripped first, so "1 2" reads as 12, and with panscan 2 the result is 24.
+    ''' Spaces are stripped first, so "1 2" reads as 12, and with pixelsPerMm 2 the result is 24.
     ''' Non-numeric text gives -1, which is not scaled.
     ''' </summary>
     Private Function get_no(ByVal x As String)
         Dim ret As Decimal = 0.0
         If IsNumeric(x.Replace(" ", "")) Then
-            ret = panscan * CDbl(x.Replace(" ", ""))
+            ret = pixelsPerMm * CDbl(x.Replace(" ", ""))
         Else : ret = -1
         End If
         Return ret

@@ -6,7 +6,7 @@ Partial Public Class Album
     Private Sub draw_thumb2(ByVal x As String)
 
         Dim Proceed2 As Integer
-        ' If the file is missing or fails chc_Validity, no thumbnail is added and x_pic_height is
+        ' If the file is missing or fails chc_Validity, no thumbnail is added and next_thumb_top is
         ' left unchanged.
         If My.Computer.FileSystem.FileExists(x) = True AndAlso chc_Validity(x) = True Then
             Proceed2 = 1
@@ -95,10 +95,10 @@ Partial Public Class Album
                             x_paper = "SQ"
                         End If
 
-                        ' thubk is a transparent layer the size of pic. It holds only the page
+                        ' thumbMask is a transparent layer the size of pic. It holds only the page
                         ' mask and is painted under each slot later.
-                        thubk = New Bitmap(pic.Width, pic.Height, Imaging.PixelFormat.Format32bppArgb)
-                        Dim gpx As Graphics = Graphics.FromImage(thubk)
+                        thumbMask = New Bitmap(pic.Width, pic.Height, Imaging.PixelFormat.Format32bppArgb)
+                        Dim gpx As Graphics = Graphics.FromImage(thumbMask)
                         ' The fourth page field is the page mask number. A .png is used before a
                         ' .gif of the same number.
                         If segs_size.Length > 3 Then
@@ -120,8 +120,8 @@ Partial Public Class Album
                     ' Image
                     '---------------------------
                     If segs.GetValue(0).ToString.ToLower.Substring(1) = "image" Then
-                        ' Image lines draw onto pic and thubk, so they only work after a page line
-                        ' has created them.
+                        ' Image lines draw onto pic and thumbMask, so they only work after a page
+                        ' line has created them.
                         segs_size = segs.GetValue(1).split(",")
 
                         Dim g As Graphics = Graphics.FromImage(pic)
@@ -129,7 +129,7 @@ Partial Public Class Album
                         g.SmoothingMode = SmoothingMode.HighQuality
                         ' Repainting the page mask before each slot covers earlier slots with the
                         ' mask. Each new slot is then drawn on top.
-                        g.DrawImage(thubk, 0, 0, pic.Width, pic.Height)
+                        g.DrawImage(thumbMask, 0, 0, pic.Width, pic.Height)
 
                         g.FillRectangle(odabra.GetValue(XY), New RectangleF(get_half_no(segs_size.GetValue(0)), get_half_no(segs_size.GetValue(1)), get_half_no(segs_size.GetValue(2)), get_half_no(segs_size.GetValue(3))))
                         ' The fifth field is the slot mask number. The mask is drawn one pixel
@@ -177,7 +177,7 @@ Partial Public Class Album
             'Just Thumbnail
             Dim tikn As New PictureBox
             tikn.BackgroundImageLayout = ImageLayout.Stretch
-            tikn.Location = New Point(CInt(4 + Random32), x_pic_height)
+            tikn.Location = New Point(CInt(4 + Random32), next_thumb_top)
             tikn.Name = "Thumb" & CStr(tempind)
             tikn.Size = New Size(pic.Width, pic.Height)
             tikn.SizeMode = System.Windows.Forms.PictureBoxSizeMode.StretchImage
@@ -192,7 +192,7 @@ Partial Public Class Album
 
             ' Thumbnails stack downward with a 3 pixel gap. For example, after a 91-pixel-tall A4
             ' portrait, the next one starts 94 pixels lower.
-            x_pic_height = x_pic_height + 3 + pic.Height
+            next_thumb_top = next_thumb_top + 3 + pic.Height
         End If
     End Sub
 

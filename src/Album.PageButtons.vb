@@ -24,13 +24,12 @@ Partial Public Class Album
             ' While "clear" (index 5) is selected, a chosen file is ignored.
             If ComboBox1.SelectedIndex <> 5 Then
                 Call clbackpanel()
-                ' Pixels are divided by milim/panscan; with a ratio of 2, 1000 pixels become 500,
-                ' floored by Int. A zero milim throws, and a zero result makes the Bitmap
-                ' constructor fail.
-                ' The file is loaded once; LabelBackIma keeps it below.
+                ' Pixels are divided by printUnitsPerMm/pixelsPerMm; with a ratio of 2, 1000 pixels
+                ' become 500, floored by Int. A zero printUnitsPerMm throws, and a zero result makes
+                ' the Bitmap constructor fail. The file is loaded once; LabelBackIma keeps it below.
                 Dim chosen As Image = Image.FromFile(OpenFileDialog1.FileName)
-                Dim wq As Integer = CInt(Int(Decimal.Divide(chosen.Width, Decimal.Divide(milim, panscan))))
-                Dim hq As Integer = CInt(Int(Decimal.Divide(chosen.Height, Decimal.Divide(milim, panscan))))
+                Dim wq As Integer = CInt(Int(Decimal.Divide(chosen.Width, Decimal.Divide(printUnitsPerMm, pixelsPerMm))))
+                Dim hq As Integer = CInt(Int(Decimal.Divide(chosen.Height, Decimal.Divide(printUnitsPerMm, pixelsPerMm))))
                 Dim manbp As New Bitmap(wq, hq)
                 Dim manhl As Graphics = Graphics.FromImage(manbp)
                 manhl.DrawImage(chosen, 0, 0, manbp.Width, manbp.Height)

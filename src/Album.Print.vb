@@ -3,8 +3,8 @@ Partial Public Class Album
 
     ''' <summary>
     ''' Draws a single page in three layers: the background, then up to ten framed photos, then up
-    ''' to ten captions. Screen pixel positions become page units by multiplying by milim / panscan.
-    ''' HasMorePages is never set, so printing stops after this page.
+    ''' to ten captions. Screen pixel positions become page units by multiplying by printUnitsPerMm
+    ''' / pixelsPerMm. HasMorePages is never set, so printing stops after this page.
     ''' </summary>
     Private Sub PrintDocument1_PrintPage(ByVal sender As System.Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs) Handles PrintDocument1.PrintPage
         Dim MyBrush As SolidBrush, MyFont As Font, g As Graphics
@@ -12,11 +12,11 @@ Partial Public Class Album
         Dim b As Bitmap, ampl As Integer
 
 
-        ' ampl is an Integer, so the quotient is rounded to a whole number: panscan 3 gives 28 / 3
-        ' = 9.33, stored as 9. Each frame is rebuilt at ampl times its on-screen pixel size before
-        ' it is scaled onto the page. If panscan is above 56, ampl becomes 0, the first frame's
+        ' ampl is an Integer, so the quotient is rounded to a whole number: pixelsPerMm 3 gives 28 /
+        ' 3 = 9.33, stored as 9. Each frame is rebuilt at ampl times its on-screen pixel size before
+        ' it is scaled onto the page. If pixelsPerMm is above 56, ampl becomes 0, the first frame's
         ' Bitmap cannot be created, and the error jump ends the page.
-        ampl = 28 / panscan
+        ampl = 28 / pixelsPerMm
 
         ' HighQuality antialiases shapes and fill edges. It does not change how images or text are
         ' rendered.
@@ -28,17 +28,17 @@ Partial Public Class Album
             If printPage.BackgroundImageLayout = ImageLayout.None Then
                 ' The check is on printPage.BackgroundImage, but the picture drawn is
                 ' LabelBackIma.Image, so both must be set together. Unlike the other layouts, this
-                ' one uses the image's own pixel width and height without multiplying by milim /
-                ' panscan.
+                ' one uses the image's own pixel width and height without multiplying by
+                ' printUnitsPerMm / pixelsPerMm.
                 e.Graphics.DrawImage(LabelBackIma.Image, 0, 0, LabelBackIma.Image.Width, LabelBackIma.Image.Height)
             End If
-            ' Stretch fills the whole page area, milim / panscan times printPage's size, and
-            ' ignores the image's aspect ratio.
-            If printPage.BackgroundImageLayout = ImageLayout.Stretch Then e.Graphics.DrawImage(LabelBackIma.Image, 0, 0, milim / panscan * printPage.Width, milim / panscan * printPage.Height)
+            ' Stretch fills the whole page area, printUnitsPerMm / pixelsPerMm times printPage's
+            ' size, and ignores the image's aspect ratio.
+            If printPage.BackgroundImageLayout = ImageLayout.Stretch Then e.Graphics.DrawImage(LabelBackIma.Image, 0, 0, printUnitsPerMm / pixelsPerMm * printPage.Width, printUnitsPerMm / pixelsPerMm * printPage.Height)
             If printPage.BackgroundImageLayout = ImageLayout.Tile Then
                 ' The texture brush repeats the image from the page origin across that same area.
                 Dim textureBrush As Brush = New TextureBrush(LabelBackIma.Image)
-                e.Graphics.FillRectangle(textureBrush, 0, 0, milim / panscan * printPage.Width, milim / panscan * printPage.Height)
+                e.Graphics.FillRectangle(textureBrush, 0, 0, printUnitsPerMm / pixelsPerMm * printPage.Width, printUnitsPerMm / pixelsPerMm * printPage.Height)
                 textureBrush.Dispose()
             End If
 
@@ -47,8 +47,8 @@ Partial Public Class Album
                 Dim mheight As Decimal
                 Dim desl_vert As Integer, desl_ori As Integer
                 Dim ratio As Decimal
-                mwidth = (printPage.Width / panscan) * milim
-                mheight = (printPage.Height / panscan) * milim
+                mwidth = (printPage.Width / pixelsPerMm) * printUnitsPerMm
+                mheight = (printPage.Height / pixelsPerMm) * printUnitsPerMm
                 ' Zoom fits the whole image inside the page area, keeps its aspect ratio, and
                 ' centres it along the axis that has room to spare.
                 ratio = LabelBackIma.Image.Width / LabelBackIma.Image.Height
@@ -95,8 +95,8 @@ Partial Public Class Album
                 b.MakeTransparent(Color.White)
             End If
             ' The finished frame is drawn into the panel's place on the page, with each coordinate
-            ' multiplied by milim / panscan and truncated by Int.
-            e.Graphics.DrawImage(b, Int(milim / panscan * Panel1.Left), Int(milim / panscan * Panel1.Top), Int(milim / panscan * Panel1.Width), Int(milim / panscan * Panel1.Height))
+            ' multiplied by printUnitsPerMm / pixelsPerMm and truncated by Int.
+            e.Graphics.DrawImage(b, Int(printUnitsPerMm / pixelsPerMm * Panel1.Left), Int(printUnitsPerMm / pixelsPerMm * Panel1.Top), Int(printUnitsPerMm / pixelsPerMm * Panel1.Width), Int(printUnitsPerMm / pixelsPerMm * Panel1.Height))
             g.Dispose() : b.Dispose()
 
         End If
@@ -115,7 +115,7 @@ Partial Public Class Album
                 mask.Dispose()
                 b.MakeTransparent(Color.White)
             End If
-            e.Graphics.DrawImage(b, Int(milim / panscan * Panel2.Left), Int(milim / panscan * Panel2.Top), Int(milim / panscan * Panel2.Width), Int(milim / panscan * Panel2.Height))
+            e.Graphics.DrawImage(b, Int(printUnitsPerMm / pixelsPerMm * Panel2.Left), Int(printUnitsPerMm / pixelsPerMm * Panel2.Top), Int(printUnitsPerMm / pixelsPerMm * Panel2.Width), Int(printUnitsPerMm / pixelsPerMm * Panel2.Height))
             g.Dispose() : b.Dispose()
 
         End If
@@ -133,7 +133,7 @@ Partial Public Class Album
                 mask.Dispose()
                 b.MakeTransparent(Color.White)
             End If
-            e.Graphics.DrawImage(b, Int(milim / panscan * Panel3.Left), Int(milim / panscan * Panel3.Top), Int(milim / panscan * Panel3.Width), Int(milim / panscan * Panel3.Height))
+            e.Graphics.DrawImage(b, Int(printUnitsPerMm / pixelsPerMm * Panel3.Left), Int(printUnitsPerMm / pixelsPerMm * Panel3.Top), Int(printUnitsPerMm / pixelsPerMm * Panel3.Width), Int(printUnitsPerMm / pixelsPerMm * Panel3.Height))
             g.Dispose() : b.Dispose()
 
         End If
@@ -151,7 +151,7 @@ Partial Public Class Album
                 mask.Dispose()
                 b.MakeTransparent(Color.White)
             End If
-            e.Graphics.DrawImage(b, Int(milim / panscan * Panel4.Left), Int(milim / panscan * Panel4.Top), Int(milim / panscan * Panel4.Width), Int(milim / panscan * Panel4.Height))
+            e.Graphics.DrawImage(b, Int(printUnitsPerMm / pixelsPerMm * Panel4.Left), Int(printUnitsPerMm / pixelsPerMm * Panel4.Top), Int(printUnitsPerMm / pixelsPerMm * Panel4.Width), Int(printUnitsPerMm / pixelsPerMm * Panel4.Height))
             g.Dispose() : b.Dispose()
 
         End If
@@ -169,7 +169,7 @@ Partial Public Class Album
                 mask.Dispose()
                 b.MakeTransparent(Color.White)
             End If
-            e.Graphics.DrawImage(b, Int(milim / panscan * Panel5.Left), Int(milim / panscan * Panel5.Top), Int(milim / panscan * Panel5.Width), Int(milim / panscan * Panel5.Height))
+            e.Graphics.DrawImage(b, Int(printUnitsPerMm / pixelsPerMm * Panel5.Left), Int(printUnitsPerMm / pixelsPerMm * Panel5.Top), Int(printUnitsPerMm / pixelsPerMm * Panel5.Width), Int(printUnitsPerMm / pixelsPerMm * Panel5.Height))
             g.Dispose() : b.Dispose()
 
         End If
@@ -187,7 +187,7 @@ Partial Public Class Album
                 mask.Dispose()
                 b.MakeTransparent(Color.White)
             End If
-            e.Graphics.DrawImage(b, Int(milim / panscan * Panel6.Left), Int(milim / panscan * Panel6.Top), Int(milim / panscan * Panel6.Width), Int(milim / panscan * Panel6.Height))
+            e.Graphics.DrawImage(b, Int(printUnitsPerMm / pixelsPerMm * Panel6.Left), Int(printUnitsPerMm / pixelsPerMm * Panel6.Top), Int(printUnitsPerMm / pixelsPerMm * Panel6.Width), Int(printUnitsPerMm / pixelsPerMm * Panel6.Height))
             g.Dispose() : b.Dispose()
 
         End If
@@ -205,7 +205,7 @@ Partial Public Class Album
                 mask.Dispose()
                 b.MakeTransparent(Color.White)
             End If
-            e.Graphics.DrawImage(b, Int(milim / panscan * Panel7.Left), Int(milim / panscan * Panel7.Top), Int(milim / panscan * Panel7.Width), Int(milim / panscan * Panel7.Height))
+            e.Graphics.DrawImage(b, Int(printUnitsPerMm / pixelsPerMm * Panel7.Left), Int(printUnitsPerMm / pixelsPerMm * Panel7.Top), Int(printUnitsPerMm / pixelsPerMm * Panel7.Width), Int(printUnitsPerMm / pixelsPerMm * Panel7.Height))
             g.Dispose() : b.Dispose()
 
         End If
@@ -223,7 +223,7 @@ Partial Public Class Album
                 mask.Dispose()
                 b.MakeTransparent(Color.White)
             End If
-            e.Graphics.DrawImage(b, Int(milim / panscan * Panel8.Left), Int(milim / panscan * Panel8.Top), Int(milim / panscan * Panel8.Width), Int(milim / panscan * Panel8.Height))
+            e.Graphics.DrawImage(b, Int(printUnitsPerMm / pixelsPerMm * Panel8.Left), Int(printUnitsPerMm / pixelsPerMm * Panel8.Top), Int(printUnitsPerMm / pixelsPerMm * Panel8.Width), Int(printUnitsPerMm / pixelsPerMm * Panel8.Height))
             g.Dispose() : b.Dispose()
 
         End If
@@ -242,7 +242,7 @@ Partial Public Class Album
                 mask.Dispose()
                 b.MakeTransparent(Color.White)
             End If
-            e.Graphics.DrawImage(b, Int(milim / panscan * Panel9.Left), Int(milim / panscan * Panel9.Top), Int(milim / panscan * Panel9.Width), Int(milim / panscan * Panel9.Height))
+            e.Graphics.DrawImage(b, Int(printUnitsPerMm / pixelsPerMm * Panel9.Left), Int(printUnitsPerMm / pixelsPerMm * Panel9.Top), Int(printUnitsPerMm / pixelsPerMm * Panel9.Width), Int(printUnitsPerMm / pixelsPerMm * Panel9.Height))
             g.Dispose() : b.Dispose()
 
         End If
@@ -260,7 +260,7 @@ Partial Public Class Album
                 mask.Dispose()
                 b.MakeTransparent(Color.White)
             End If
-            e.Graphics.DrawImage(b, Int(milim / panscan * Panel10.Left), Int(milim / panscan * Panel10.Top), Int(milim / panscan * Panel10.Width), Int(milim / panscan * Panel10.Height))
+            e.Graphics.DrawImage(b, Int(printUnitsPerMm / pixelsPerMm * Panel10.Left), Int(printUnitsPerMm / pixelsPerMm * Panel10.Top), Int(printUnitsPerMm / pixelsPerMm * Panel10.Width), Int(printUnitsPerMm / pixelsPerMm * Panel10.Height))
             g.Dispose() : b.Dispose()
 
         End If
@@ -274,13 +274,14 @@ Partial Public Class Album
             If TextBox1.TextAlign = HorizontalAlignment.Left Then sf.Alignment = System.Drawing.StringAlignment.Near
             If TextBox1.TextAlign = HorizontalAlignment.Center Then sf.Alignment = System.Drawing.StringAlignment.Center
             If TextBox1.TextAlign = HorizontalAlignment.Right Then sf.Alignment = System.Drawing.StringAlignment.Far
-            ' The size is in points, scaled by milim / panscan and truncated. With milim / panscan
-            ' = 2.5, a 12 pt font prints at 30 pt, and 10.5 pt gives Int(26.25) = 26 pt. A result
-            ' below 1 truncates to 0, which Font rejects, and the error jump ends the page.
-            MyFont = New Font(TextBox1.Font.FontFamily, Int(TextBox1.Font.SizeInPoints / panscan * milim), TextBox1.Font.Style, GraphicsUnit.Point)
+            ' The size is in points, scaled by printUnitsPerMm / pixelsPerMm and truncated. With
+            ' printUnitsPerMm / pixelsPerMm = 2.5, a 12 pt font prints at 30 pt, and 10.5 pt gives
+            ' Int(26.25) = 26 pt. A result below 1 truncates to 0, which Font rejects, and the error
+            ' jump ends the page.
+            MyFont = New Font(TextBox1.Font.FontFamily, Int(TextBox1.Font.SizeInPoints / pixelsPerMm * printUnitsPerMm), TextBox1.Font.Style, GraphicsUnit.Point)
             ' The box's rectangle uses the same scale as the frames. DrawString wraps the text
             ' inside it and clips what does not fit.
-            e.Graphics.DrawString(TextBox1.Text, MyFont, MyBrush, New RectangleF(Int(milim * (TextBox1.Left / panscan)), Int(milim * (TextBox1.Top / panscan)), Int(milim * (TextBox1.Width / panscan)), Int(milim * (TextBox1.Height / panscan))), sf)
+            e.Graphics.DrawString(TextBox1.Text, MyFont, MyBrush, New RectangleF(Int(printUnitsPerMm * (TextBox1.Left / pixelsPerMm)), Int(printUnitsPerMm * (TextBox1.Top / pixelsPerMm)), Int(printUnitsPerMm * (TextBox1.Width / pixelsPerMm)), Int(printUnitsPerMm * (TextBox1.Height / pixelsPerMm))), sf)
             MyFont.Dispose() : MyBrush.Dispose()
 
         End If
@@ -291,8 +292,8 @@ Partial Public Class Album
             If TextBox2.TextAlign = HorizontalAlignment.Left Then sf.Alignment = System.Drawing.StringAlignment.Near
             If TextBox2.TextAlign = HorizontalAlignment.Center Then sf.Alignment = System.Drawing.StringAlignment.Center
             If TextBox2.TextAlign = HorizontalAlignment.Right Then sf.Alignment = System.Drawing.StringAlignment.Far
-            MyFont = New Font(TextBox2.Font.FontFamily, Int(TextBox2.Font.SizeInPoints / panscan * milim), TextBox2.Font.Style, GraphicsUnit.Point)
-            e.Graphics.DrawString(TextBox2.Text, MyFont, MyBrush, New RectangleF(Int(milim * (TextBox2.Left / panscan)), Int(milim * (TextBox2.Top / panscan)), Int(milim * (TextBox2.Width / panscan)), Int(milim * (TextBox2.Height / panscan))), sf)
+            MyFont = New Font(TextBox2.Font.FontFamily, Int(TextBox2.Font.SizeInPoints / pixelsPerMm * printUnitsPerMm), TextBox2.Font.Style, GraphicsUnit.Point)
+            e.Graphics.DrawString(TextBox2.Text, MyFont, MyBrush, New RectangleF(Int(printUnitsPerMm * (TextBox2.Left / pixelsPerMm)), Int(printUnitsPerMm * (TextBox2.Top / pixelsPerMm)), Int(printUnitsPerMm * (TextBox2.Width / pixelsPerMm)), Int(printUnitsPerMm * (TextBox2.Height / pixelsPerMm))), sf)
             MyFont.Dispose() : MyBrush.Dispose()
 
         End If
@@ -302,8 +303,8 @@ Partial Public Class Album
             If TextBox3.TextAlign = HorizontalAlignment.Left Then sf.Alignment = System.Drawing.StringAlignment.Near
             If TextBox3.TextAlign = HorizontalAlignment.Center Then sf.Alignment = System.Drawing.StringAlignment.Center
             If TextBox3.TextAlign = HorizontalAlignment.Right Then sf.Alignment = System.Drawing.StringAlignment.Far
-            MyFont = New Font(TextBox3.Font.FontFamily, Int(TextBox3.Font.SizeInPoints / panscan * milim), TextBox3.Font.Style, GraphicsUnit.Point)
-            e.Graphics.DrawString(TextBox3.Text, MyFont, MyBrush, New RectangleF(Int(milim * (TextBox3.Left / panscan)), Int(milim * (TextBox3.Top / panscan)), Int(milim * (TextBox3.Width / panscan)), Int(milim * (TextBox3.Height / panscan))), sf)
+            MyFont = New Font(TextBox3.Font.FontFamily, Int(TextBox3.Font.SizeInPoints / pixelsPerMm * printUnitsPerMm), TextBox3.Font.Style, GraphicsUnit.Point)
+            e.Graphics.DrawString(TextBox3.Text, MyFont, MyBrush, New RectangleF(Int(printUnitsPerMm * (TextBox3.Left / pixelsPerMm)), Int(printUnitsPerMm * (TextBox3.Top / pixelsPerMm)), Int(printUnitsPerMm * (TextBox3.Width / pixelsPerMm)), Int(printUnitsPerMm * (TextBox3.Height / pixelsPerMm))), sf)
             MyFont.Dispose() : MyBrush.Dispose()
 
         End If
@@ -313,8 +314,8 @@ Partial Public Class Album
             If TextBox4.TextAlign = HorizontalAlignment.Left Then sf.Alignment = System.Drawing.StringAlignment.Near
             If TextBox4.TextAlign = HorizontalAlignment.Center Then sf.Alignment = System.Drawing.StringAlignment.Center
             If TextBox4.TextAlign = HorizontalAlignment.Right Then sf.Alignment = System.Drawing.StringAlignment.Far
-            MyFont = New Font(TextBox4.Font.FontFamily, Int(TextBox4.Font.SizeInPoints / panscan * milim), TextBox4.Font.Style, GraphicsUnit.Point)
-            e.Graphics.DrawString(TextBox4.Text, MyFont, MyBrush, New RectangleF(Int(milim * (TextBox4.Left / panscan)), Int(milim * (TextBox4.Top / panscan)), Int(milim * (TextBox4.Width / panscan)), Int(milim * (TextBox4.Height / panscan))), sf)
+            MyFont = New Font(TextBox4.Font.FontFamily, Int(TextBox4.Font.SizeInPoints / pixelsPerMm * printUnitsPerMm), TextBox4.Font.Style, GraphicsUnit.Point)
+            e.Graphics.DrawString(TextBox4.Text, MyFont, MyBrush, New RectangleF(Int(printUnitsPerMm * (TextBox4.Left / pixelsPerMm)), Int(printUnitsPerMm * (TextBox4.Top / pixelsPerMm)), Int(printUnitsPerMm * (TextBox4.Width / pixelsPerMm)), Int(printUnitsPerMm * (TextBox4.Height / pixelsPerMm))), sf)
             MyFont.Dispose() : MyBrush.Dispose()
 
         End If
@@ -324,8 +325,8 @@ Partial Public Class Album
             If TextBox5.TextAlign = HorizontalAlignment.Left Then sf.Alignment = System.Drawing.StringAlignment.Near
             If TextBox5.TextAlign = HorizontalAlignment.Center Then sf.Alignment = System.Drawing.StringAlignment.Center
             If TextBox5.TextAlign = HorizontalAlignment.Right Then sf.Alignment = System.Drawing.StringAlignment.Far
-            MyFont = New Font(TextBox5.Font.FontFamily, Int(TextBox5.Font.SizeInPoints / panscan * milim), TextBox5.Font.Style, GraphicsUnit.Point)
-            e.Graphics.DrawString(TextBox5.Text, MyFont, MyBrush, New RectangleF(Int(milim * (TextBox5.Left / panscan)), Int(milim * (TextBox5.Top / panscan)), Int(milim * (TextBox5.Width / panscan)), Int(milim * (TextBox5.Height / panscan))), sf)
+            MyFont = New Font(TextBox5.Font.FontFamily, Int(TextBox5.Font.SizeInPoints / pixelsPerMm * printUnitsPerMm), TextBox5.Font.Style, GraphicsUnit.Point)
+            e.Graphics.DrawString(TextBox5.Text, MyFont, MyBrush, New RectangleF(Int(printUnitsPerMm * (TextBox5.Left / pixelsPerMm)), Int(printUnitsPerMm * (TextBox5.Top / pixelsPerMm)), Int(printUnitsPerMm * (TextBox5.Width / pixelsPerMm)), Int(printUnitsPerMm * (TextBox5.Height / pixelsPerMm))), sf)
             MyFont.Dispose() : MyBrush.Dispose()
 
         End If
@@ -335,8 +336,8 @@ Partial Public Class Album
             If TextBox6.TextAlign = HorizontalAlignment.Left Then sf.Alignment = System.Drawing.StringAlignment.Near
             If TextBox6.TextAlign = HorizontalAlignment.Center Then sf.Alignment = System.Drawing.StringAlignment.Center
             If TextBox6.TextAlign = HorizontalAlignment.Right Then sf.Alignment = System.Drawing.StringAlignment.Far
-            MyFont = New Font(TextBox6.Font.FontFamily, Int(TextBox6.Font.SizeInPoints / panscan * milim), TextBox6.Font.Style, GraphicsUnit.Point)
-            e.Graphics.DrawString(TextBox6.Text, MyFont, MyBrush, New RectangleF(Int(milim * (TextBox6.Left / panscan)), Int(milim * (TextBox6.Top / panscan)), Int(milim * (TextBox6.Width / panscan)), Int(milim * (TextBox6.Height / panscan))), sf)
+            MyFont = New Font(TextBox6.Font.FontFamily, Int(TextBox6.Font.SizeInPoints / pixelsPerMm * printUnitsPerMm), TextBox6.Font.Style, GraphicsUnit.Point)
+            e.Graphics.DrawString(TextBox6.Text, MyFont, MyBrush, New RectangleF(Int(printUnitsPerMm * (TextBox6.Left / pixelsPerMm)), Int(printUnitsPerMm * (TextBox6.Top / pixelsPerMm)), Int(printUnitsPerMm * (TextBox6.Width / pixelsPerMm)), Int(printUnitsPerMm * (TextBox6.Height / pixelsPerMm))), sf)
             MyFont.Dispose() : MyBrush.Dispose()
 
         End If
@@ -346,8 +347,8 @@ Partial Public Class Album
             If TextBox7.TextAlign = HorizontalAlignment.Left Then sf.Alignment = System.Drawing.StringAlignment.Near
             If TextBox7.TextAlign = HorizontalAlignment.Center Then sf.Alignment = System.Drawing.StringAlignment.Center
             If TextBox7.TextAlign = HorizontalAlignment.Right Then sf.Alignment = System.Drawing.StringAlignment.Far
-            MyFont = New Font(TextBox7.Font.FontFamily, Int(TextBox7.Font.SizeInPoints / panscan * milim), TextBox7.Font.Style, GraphicsUnit.Point)
-            e.Graphics.DrawString(TextBox7.Text, MyFont, MyBrush, New RectangleF(Int(milim * (TextBox7.Left / panscan)), Int(milim * (TextBox7.Top / panscan)), Int(milim * (TextBox7.Width / panscan)), Int(milim * (TextBox7.Height / panscan))), sf)
+            MyFont = New Font(TextBox7.Font.FontFamily, Int(TextBox7.Font.SizeInPoints / pixelsPerMm * printUnitsPerMm), TextBox7.Font.Style, GraphicsUnit.Point)
+            e.Graphics.DrawString(TextBox7.Text, MyFont, MyBrush, New RectangleF(Int(printUnitsPerMm * (TextBox7.Left / pixelsPerMm)), Int(printUnitsPerMm * (TextBox7.Top / pixelsPerMm)), Int(printUnitsPerMm * (TextBox7.Width / pixelsPerMm)), Int(printUnitsPerMm * (TextBox7.Height / pixelsPerMm))), sf)
             MyFont.Dispose() : MyBrush.Dispose()
 
         End If
@@ -357,8 +358,8 @@ Partial Public Class Album
             If TextBox8.TextAlign = HorizontalAlignment.Left Then sf.Alignment = System.Drawing.StringAlignment.Near
             If TextBox8.TextAlign = HorizontalAlignment.Center Then sf.Alignment = System.Drawing.StringAlignment.Center
             If TextBox8.TextAlign = HorizontalAlignment.Right Then sf.Alignment = System.Drawing.StringAlignment.Far
-            MyFont = New Font(TextBox8.Font.FontFamily, Int(TextBox8.Font.SizeInPoints / panscan * milim), TextBox8.Font.Style, GraphicsUnit.Point)
-            e.Graphics.DrawString(TextBox8.Text, MyFont, MyBrush, New RectangleF(Int(milim * (TextBox8.Left / panscan)), Int(milim * (TextBox8.Top / panscan)), Int(milim * (TextBox8.Width / panscan)), Int(milim * (TextBox8.Height / panscan))), sf)
+            MyFont = New Font(TextBox8.Font.FontFamily, Int(TextBox8.Font.SizeInPoints / pixelsPerMm * printUnitsPerMm), TextBox8.Font.Style, GraphicsUnit.Point)
+            e.Graphics.DrawString(TextBox8.Text, MyFont, MyBrush, New RectangleF(Int(printUnitsPerMm * (TextBox8.Left / pixelsPerMm)), Int(printUnitsPerMm * (TextBox8.Top / pixelsPerMm)), Int(printUnitsPerMm * (TextBox8.Width / pixelsPerMm)), Int(printUnitsPerMm * (TextBox8.Height / pixelsPerMm))), sf)
             MyFont.Dispose() : MyBrush.Dispose()
 
         End If
@@ -368,8 +369,8 @@ Partial Public Class Album
             If TextBox9.TextAlign = HorizontalAlignment.Left Then sf.Alignment = System.Drawing.StringAlignment.Near
             If TextBox9.TextAlign = HorizontalAlignment.Center Then sf.Alignment = System.Drawing.StringAlignment.Center
             If TextBox9.TextAlign = HorizontalAlignment.Right Then sf.Alignment = System.Drawing.StringAlignment.Far
-            MyFont = New Font(TextBox9.Font.FontFamily, Int(TextBox9.Font.SizeInPoints / panscan * milim), TextBox9.Font.Style, GraphicsUnit.Point)
-            e.Graphics.DrawString(TextBox9.Text, MyFont, MyBrush, New RectangleF(Int(milim * (TextBox9.Left / panscan)), Int(milim * (TextBox9.Top / panscan)), Int(milim * (TextBox9.Width / panscan)), Int(milim * (TextBox9.Height / panscan))), sf)
+            MyFont = New Font(TextBox9.Font.FontFamily, Int(TextBox9.Font.SizeInPoints / pixelsPerMm * printUnitsPerMm), TextBox9.Font.Style, GraphicsUnit.Point)
+            e.Graphics.DrawString(TextBox9.Text, MyFont, MyBrush, New RectangleF(Int(printUnitsPerMm * (TextBox9.Left / pixelsPerMm)), Int(printUnitsPerMm * (TextBox9.Top / pixelsPerMm)), Int(printUnitsPerMm * (TextBox9.Width / pixelsPerMm)), Int(printUnitsPerMm * (TextBox9.Height / pixelsPerMm))), sf)
             MyFont.Dispose() : MyBrush.Dispose()
 
         End If
@@ -379,8 +380,8 @@ Partial Public Class Album
             If TextBox10.TextAlign = HorizontalAlignment.Left Then sf.Alignment = System.Drawing.StringAlignment.Near
             If TextBox10.TextAlign = HorizontalAlignment.Center Then sf.Alignment = System.Drawing.StringAlignment.Center
             If TextBox10.TextAlign = HorizontalAlignment.Right Then sf.Alignment = System.Drawing.StringAlignment.Far
-            MyFont = New Font(TextBox10.Font.FontFamily, Int(TextBox10.Font.SizeInPoints / panscan * milim), TextBox10.Font.Style, GraphicsUnit.Point)
-            e.Graphics.DrawString(TextBox10.Text, MyFont, MyBrush, New RectangleF(Int(milim * (TextBox10.Left / panscan)), Int(milim * (TextBox10.Top / panscan)), Int(milim * (TextBox10.Width / panscan)), Int(milim * (TextBox10.Height / panscan))), sf)
+            MyFont = New Font(TextBox10.Font.FontFamily, Int(TextBox10.Font.SizeInPoints / pixelsPerMm * printUnitsPerMm), TextBox10.Font.Style, GraphicsUnit.Point)
+            e.Graphics.DrawString(TextBox10.Text, MyFont, MyBrush, New RectangleF(Int(printUnitsPerMm * (TextBox10.Left / pixelsPerMm)), Int(printUnitsPerMm * (TextBox10.Top / pixelsPerMm)), Int(printUnitsPerMm * (TextBox10.Width / pixelsPerMm)), Int(printUnitsPerMm * (TextBox10.Height / pixelsPerMm))), sf)
             MyFont.Dispose() : MyBrush.Dispose()
 
         End If

@@ -19,18 +19,18 @@ Partial Public Class Album
         Dim sf As StringFormat = New StringFormat
 
         ' scf is the oversampling factor for masked photos. Convert.ToInt32 rounds halves to even,
-        ' so 28/4 gives 7 and 28/8 (3.5) gives 4. Above a panscan of 56 it rounds to 0, and
-        ' creating a zero-sized panel bitmap then goes to the error handler. A zero panscan gives
-        ' infinity, which cannot convert to an integer.
-        scf = Convert.ToInt32(28 / panscan)
+        ' so 28/4 gives 7 and 28/8 (3.5) gives 4. Above a pixelsPerMm of 56 it rounds to 0, and
+        ' creating a zero-sized panel bitmap then goes to the error handler. A zero pixelsPerMm
+        ' gives infinity, which cannot convert to an integer.
+        scf = Convert.ToInt32(28 / pixelsPerMm)
 
-        ' The output is the on-screen page scaled by panscan. A 600x400 page with panscan 4 gives
-        ' 2400x1600.
-        bm = New Bitmap(CInt(printPage.Width * panscan), CInt(printPage.Height * panscan), Imaging.PixelFormat.Format32bppArgb)
+        ' The output is the on-screen page scaled by pixelsPerMm. A 600x400 page with pixelsPerMm 4
+        ' gives 2400x1600.
+        bm = New Bitmap(CInt(printPage.Width * pixelsPerMm), CInt(printPage.Height * pixelsPerMm), Imaging.PixelFormat.Format32bppArgb)
         gr = Graphics.FromImage(bm)
         ' A 32bpp ARGB bitmap starts fully transparent. Without this fill, any area no layer
         ' covers would be transparent in the PNG.
-        gr.FillRectangle(Brushes.White, 0, 0, CSng(panscan * printPage.Width), CSng(panscan * printPage.Height))
+        gr.FillRectangle(Brushes.White, 0, 0, CSng(pixelsPerMm * printPage.Width), CSng(pixelsPerMm * printPage.Height))
         ' Only failures from here on reach the message at the end. The scale, the bitmap and the
         ' white fill above run before this handler is set.
         On Error GoTo errorr
@@ -38,19 +38,19 @@ Partial Public Class Album
         ' together.
         If Not printPage.BackgroundImage Is Nothing Then
             ' With no layout, the image is drawn at its own pixel size and is not scaled by
-            ' panscan.
+            ' pixelsPerMm.
             If printPage.BackgroundImageLayout = ImageLayout.None Then gr.DrawImage(LabelBackIma.Image, 0, 0, LabelBackIma.Image.Width, LabelBackIma.Image.Height)
-            If printPage.BackgroundImageLayout = ImageLayout.Stretch Then gr.DrawImage(LabelBackIma.Image, 0, 0, CSng(panscan * printPage.Width), CSng(panscan * printPage.Height))
+            If printPage.BackgroundImageLayout = ImageLayout.Stretch Then gr.DrawImage(LabelBackIma.Image, 0, 0, CSng(pixelsPerMm * printPage.Width), CSng(pixelsPerMm * printPage.Height))
             If printPage.BackgroundImageLayout = ImageLayout.Tile Then
                 Dim TileWidth, TileHeight As Integer
                 Dim TileBitmap As Bitmap
                 Dim TileGraphic As Graphics
                 Dim TileBrush As Brush
-                ' This works out to image width times panscan squared over milim. For example,
-                ' width 300, panscan 4 and milim 8 give 300 / 2 * 4 = 600. A result of 0 makes the
-                ' tile bitmap fail and jumps to the error handler.
-                TileWidth = CInt((LabelBackIma.Image.Width / (milim / panscan)) * panscan)
-                TileHeight = CInt((LabelBackIma.Image.Height / (milim / panscan)) * panscan)
+                ' This works out to image width times pixelsPerMm squared over printUnitsPerMm. For
+                ' example, width 300, pixelsPerMm 4 and printUnitsPerMm 8 give 300 / 2 * 4 = 600. A
+                ' result of 0 makes the tile bitmap fail and jumps to the error handler.
+                TileWidth = CInt((LabelBackIma.Image.Width / (printUnitsPerMm / pixelsPerMm)) * pixelsPerMm)
+                TileHeight = CInt((LabelBackIma.Image.Height / (printUnitsPerMm / pixelsPerMm)) * pixelsPerMm)
                 TileBitmap = New Bitmap(TileWidth, TileHeight)
                 TileGraphic = Graphics.FromImage(TileBitmap)
                 TileGraphic.DrawImage(LabelBackIma.Image, 0, 0, TileWidth, TileHeight)
@@ -58,7 +58,7 @@ Partial Public Class Album
                 ' The brush repeats the tile from the bitmap origin, so tiles line up with the
                 ' top-left corner.
                 TileBrush = New TextureBrush(TileBitmap)
-                gr.FillRectangle(TileBrush, 0, 0, CSng(panscan * printPage.Width), CSng(panscan * printPage.Height))
+                gr.FillRectangle(TileBrush, 0, 0, CSng(pixelsPerMm * printPage.Width), CSng(pixelsPerMm * printPage.Height))
                 TileBrush.Dispose() : TileBitmap.Dispose()
             End If
             If printPage.BackgroundImageLayout = ImageLayout.Center Then
@@ -67,13 +67,13 @@ Partial Public Class Album
                 imhei = LabelBackIma.Image.Height
                 ' When the image is larger than the page the offset goes negative, cropping
                 ' equally on both sides. A 3000-wide image on a 2400-wide page starts at x = -300.
-                gr.DrawImage(LabelBackIma.Image, Int(((panscan * printPage.Width) - imwid) / 2), Int(((panscan * printPage.Height) - imhei) / 2), imwid, imhei)
+                gr.DrawImage(LabelBackIma.Image, Int(((pixelsPerMm * printPage.Width) - imwid) / 2), Int(((pixelsPerMm * printPage.Height) - imhei) / 2), imwid, imhei)
             End If
             If printPage.BackgroundImageLayout = ImageLayout.Zoom Then
                 Dim prvw, prvh, ratio As Decimal
                 Dim displ, top As Integer
-                prvw = printPage.Width * panscan
-                prvh = printPage.Height * panscan
+                prvw = printPage.Width * pixelsPerMm
+                prvh = printPage.Height * pixelsPerMm
                 ' This is the width-to-height ratio, for example 1600x1200 gives 1.3333.
                 ratio = CDec(LabelBackIma.Image.Width / LabelBackIma.Image.Height)
                 ' displ and top are both computed, but only the one the branch below uses matters;
@@ -107,9 +107,9 @@ Partial Public Class Album
                 ' the photo itself, so the background shows through there.
                 bmValid.MakeTransparent(Color.White)
             End If
-            ' The panel-sized bitmap built at scf is resampled to panscan size here. For example,
-            ' a panel 100 wide with scf 7 and panscan 4 goes from 700 to 400 pixels.
-            gr.DrawImage(bmValid, Int(panscan * Panel1.Left), Int(panscan * Panel1.Top), Int(panscan * Panel1.Width), Int(panscan * Panel1.Height))
+            ' The panel-sized bitmap built at scf is resampled to pixelsPerMm size here. For
+            ' example, a panel 100 wide with scf 7 and pixelsPerMm 4 goes from 700 to 400 pixels.
+            gr.DrawImage(bmValid, Int(pixelsPerMm * Panel1.Left), Int(pixelsPerMm * Panel1.Top), Int(pixelsPerMm * Panel1.Width), Int(pixelsPerMm * Panel1.Height))
             gspecial.Dispose() : bmValid.Dispose()
         End If
         If Not PictureBox2.BackgroundImage Is Nothing Then
@@ -122,7 +122,7 @@ Partial Public Class Album
                 mask.Dispose()
                 bmValid.MakeTransparent(Color.White)
             End If
-            gr.DrawImage(bmValid, Int(panscan * Panel2.Left), Int(panscan * Panel2.Top), Int(panscan * Panel2.Width), Int(panscan * Panel2.Height))
+            gr.DrawImage(bmValid, Int(pixelsPerMm * Panel2.Left), Int(pixelsPerMm * Panel2.Top), Int(pixelsPerMm * Panel2.Width), Int(pixelsPerMm * Panel2.Height))
             gspecial.Dispose() : bmValid.Dispose()
         End If
         If Not PictureBox3.BackgroundImage Is Nothing Then
@@ -135,7 +135,7 @@ Partial Public Class Album
                 mask.Dispose()
                 bmValid.MakeTransparent(Color.White)
             End If
-            gr.DrawImage(bmValid, Int(panscan * Panel3.Left), Int(panscan * Panel3.Top), Int(panscan * Panel3.Width), Int(panscan * Panel3.Height))
+            gr.DrawImage(bmValid, Int(pixelsPerMm * Panel3.Left), Int(pixelsPerMm * Panel3.Top), Int(pixelsPerMm * Panel3.Width), Int(pixelsPerMm * Panel3.Height))
             gspecial.Dispose() : bmValid.Dispose()
         End If
         If Not PictureBox4.BackgroundImage Is Nothing Then
@@ -148,7 +148,7 @@ Partial Public Class Album
                 mask.Dispose()
                 bmValid.MakeTransparent(Color.White)
             End If
-            gr.DrawImage(bmValid, Int(panscan * Panel4.Left), Int(panscan * Panel4.Top), Int(panscan * Panel4.Width), Int(panscan * Panel4.Height))
+            gr.DrawImage(bmValid, Int(pixelsPerMm * Panel4.Left), Int(pixelsPerMm * Panel4.Top), Int(pixelsPerMm * Panel4.Width), Int(pixelsPerMm * Panel4.Height))
             gspecial.Dispose() : bmValid.Dispose()
         End If
         If Not PictureBox5.BackgroundImage Is Nothing Then
@@ -161,7 +161,7 @@ Partial Public Class Album
                 mask.Dispose()
                 bmValid.MakeTransparent(Color.White)
             End If
-            gr.DrawImage(bmValid, Int(panscan * Panel5.Left), Int(panscan * Panel5.Top), Int(panscan * Panel5.Width), Int(panscan * Panel5.Height))
+            gr.DrawImage(bmValid, Int(pixelsPerMm * Panel5.Left), Int(pixelsPerMm * Panel5.Top), Int(pixelsPerMm * Panel5.Width), Int(pixelsPerMm * Panel5.Height))
             gspecial.Dispose() : bmValid.Dispose()
         End If
         If Not PictureBox6.BackgroundImage Is Nothing Then
@@ -174,7 +174,7 @@ Partial Public Class Album
                 mask.Dispose()
                 bmValid.MakeTransparent(Color.White)
             End If
-            gr.DrawImage(bmValid, Int(panscan * Panel6.Left), Int(panscan * Panel6.Top), Int(panscan * Panel6.Width), Int(panscan * Panel6.Height))
+            gr.DrawImage(bmValid, Int(pixelsPerMm * Panel6.Left), Int(pixelsPerMm * Panel6.Top), Int(pixelsPerMm * Panel6.Width), Int(pixelsPerMm * Panel6.Height))
             gspecial.Dispose() : bmValid.Dispose()
         End If
         If Not PictureBox7.BackgroundImage Is Nothing Then
@@ -187,7 +187,7 @@ Partial Public Class Album
                 mask.Dispose()
                 bmValid.MakeTransparent(Color.White)
             End If
-            gr.DrawImage(bmValid, Int(panscan * Panel7.Left), Int(panscan * Panel7.Top), Int(panscan * Panel7.Width), Int(panscan * Panel7.Height))
+            gr.DrawImage(bmValid, Int(pixelsPerMm * Panel7.Left), Int(pixelsPerMm * Panel7.Top), Int(pixelsPerMm * Panel7.Width), Int(pixelsPerMm * Panel7.Height))
             gspecial.Dispose() : bmValid.Dispose()
         End If
 
@@ -201,7 +201,7 @@ Partial Public Class Album
                 mask.Dispose()
                 bmValid.MakeTransparent(Color.White)
             End If
-            gr.DrawImage(bmValid, Int(panscan * Panel8.Left), Int(panscan * Panel8.Top), Int(panscan * Panel8.Width), Int(panscan * Panel8.Height))
+            gr.DrawImage(bmValid, Int(pixelsPerMm * Panel8.Left), Int(pixelsPerMm * Panel8.Top), Int(pixelsPerMm * Panel8.Width), Int(pixelsPerMm * Panel8.Height))
             gspecial.Dispose() : bmValid.Dispose()
         End If
         If Not PictureBox9.BackgroundImage Is Nothing Then
@@ -214,7 +214,7 @@ Partial Public Class Album
                 mask.Dispose()
                 bmValid.MakeTransparent(Color.White)
             End If
-            gr.DrawImage(bmValid, Int(panscan * Panel9.Left), Int(panscan * Panel9.Top), Int(panscan * Panel9.Width), Int(panscan * Panel9.Height))
+            gr.DrawImage(bmValid, Int(pixelsPerMm * Panel9.Left), Int(pixelsPerMm * Panel9.Top), Int(pixelsPerMm * Panel9.Width), Int(pixelsPerMm * Panel9.Height))
             gspecial.Dispose() : bmValid.Dispose()
         End If
         If Not PictureBox10.BackgroundImage Is Nothing Then
@@ -227,7 +227,7 @@ Partial Public Class Album
                 mask.Dispose()
                 bmValid.MakeTransparent(Color.White)
             End If
-            gr.DrawImage(bmValid, Int(panscan * Panel10.Left), Int(panscan * Panel10.Top), Int(panscan * Panel10.Width), Int(panscan * Panel10.Height))
+            gr.DrawImage(bmValid, Int(pixelsPerMm * Panel10.Left), Int(pixelsPerMm * Panel10.Top), Int(pixelsPerMm * Panel10.Width), Int(pixelsPerMm * Panel10.Height))
             gspecial.Dispose() : bmValid.Dispose()
         End If
         ' Captions are drawn after all photos, so text always lies above them. Blank captions are
@@ -239,13 +239,13 @@ Partial Public Class Album
             If TextBox1.TextAlign = HorizontalAlignment.Left Then sf.Alignment = StringAlignment.Near
             If TextBox1.TextAlign = HorizontalAlignment.Center Then sf.Alignment = StringAlignment.Center
             If TextBox1.TextAlign = HorizontalAlignment.Right Then sf.Alignment = StringAlignment.Far
-            ' Int truncates the scaled size, so 8.25 pt at panscan 3 gives 24, not 24.75. A
+            ' Int truncates the scaled size, so 8.25 pt at pixelsPerMm 3 gives 24, not 24.75. A
             ' product below 1 gives size 0, and the Font constructor then fails into the error
             ' handler.
-            newFont = New Font(TextBox1.Font.FontFamily, Int(TextBox1.Font.SizeInPoints * Convert.ToSingle(panscan)), TextBox1.Font.Style, GraphicsUnit.Point)
-            ' The text is laid out inside the caption box scaled by panscan and wraps within that
-            ' width.
-            gr.DrawString(TextBox1.Text, newFont, newBrush, New RectangleF(Int(TextBox1.Left * panscan), Int(TextBox1.Top * panscan), Int(TextBox1.Width * panscan), Int(TextBox1.Height * panscan)), sf)
+            newFont = New Font(TextBox1.Font.FontFamily, Int(TextBox1.Font.SizeInPoints * Convert.ToSingle(pixelsPerMm)), TextBox1.Font.Style, GraphicsUnit.Point)
+            ' The text is laid out inside the caption box scaled by pixelsPerMm and wraps within
+            ' that width.
+            gr.DrawString(TextBox1.Text, newFont, newBrush, New RectangleF(Int(TextBox1.Left * pixelsPerMm), Int(TextBox1.Top * pixelsPerMm), Int(TextBox1.Width * pixelsPerMm), Int(TextBox1.Height * pixelsPerMm)), sf)
             newFont.Dispose() : newBrush.Dispose()
         End If
         If TextBox2.Text <> "" Then
@@ -253,8 +253,8 @@ Partial Public Class Album
             If TextBox2.TextAlign = HorizontalAlignment.Left Then sf.Alignment = StringAlignment.Near
             If TextBox2.TextAlign = HorizontalAlignment.Center Then sf.Alignment = StringAlignment.Center
             If TextBox2.TextAlign = HorizontalAlignment.Right Then sf.Alignment = StringAlignment.Far
-            newFont = New Font(TextBox2.Font.FontFamily, Int(TextBox2.Font.SizeInPoints * Convert.ToSingle(panscan)), TextBox2.Font.Style, GraphicsUnit.Point)
-            gr.DrawString(TextBox2.Text, newFont, newBrush, New RectangleF(Int(TextBox2.Left * panscan), Int(TextBox2.Top * panscan), Int(TextBox2.Width * panscan), Int(TextBox2.Height * panscan)), sf)
+            newFont = New Font(TextBox2.Font.FontFamily, Int(TextBox2.Font.SizeInPoints * Convert.ToSingle(pixelsPerMm)), TextBox2.Font.Style, GraphicsUnit.Point)
+            gr.DrawString(TextBox2.Text, newFont, newBrush, New RectangleF(Int(TextBox2.Left * pixelsPerMm), Int(TextBox2.Top * pixelsPerMm), Int(TextBox2.Width * pixelsPerMm), Int(TextBox2.Height * pixelsPerMm)), sf)
             newFont.Dispose() : newBrush.Dispose()
         End If
         If TextBox3.Text <> "" Then
@@ -262,8 +262,8 @@ Partial Public Class Album
             If TextBox3.TextAlign = HorizontalAlignment.Left Then sf.Alignment = StringAlignment.Near
             If TextBox3.TextAlign = HorizontalAlignment.Center Then sf.Alignment = StringAlignment.Center
             If TextBox3.TextAlign = HorizontalAlignment.Right Then sf.Alignment = StringAlignment.Far
-            newFont = New Font(TextBox3.Font.FontFamily, Int(TextBox3.Font.SizeInPoints * Convert.ToSingle(panscan)), TextBox3.Font.Style, GraphicsUnit.Point)
-            gr.DrawString(TextBox3.Text, newFont, newBrush, New RectangleF(Int(TextBox3.Left * panscan), Int(TextBox3.Top * panscan), Int(TextBox3.Width * panscan), Int(TextBox3.Height * panscan)), sf)
+            newFont = New Font(TextBox3.Font.FontFamily, Int(TextBox3.Font.SizeInPoints * Convert.ToSingle(pixelsPerMm)), TextBox3.Font.Style, GraphicsUnit.Point)
+            gr.DrawString(TextBox3.Text, newFont, newBrush, New RectangleF(Int(TextBox3.Left * pixelsPerMm), Int(TextBox3.Top * pixelsPerMm), Int(TextBox3.Width * pixelsPerMm), Int(TextBox3.Height * pixelsPerMm)), sf)
             newFont.Dispose() : newBrush.Dispose()
         End If
         If TextBox4.Text <> "" Then
@@ -271,8 +271,8 @@ Partial Public Class Album
             If TextBox4.TextAlign = HorizontalAlignment.Left Then sf.Alignment = StringAlignment.Near
             If TextBox4.TextAlign = HorizontalAlignment.Center Then sf.Alignment = StringAlignment.Center
             If TextBox4.TextAlign = HorizontalAlignment.Right Then sf.Alignment = StringAlignment.Far
-            newFont = New Font(TextBox4.Font.FontFamily, Int(TextBox4.Font.SizeInPoints * Convert.ToSingle(panscan)), TextBox4.Font.Style, GraphicsUnit.Point)
-            gr.DrawString(TextBox4.Text, newFont, newBrush, New RectangleF(Int(TextBox4.Left * panscan), Int(TextBox4.Top * panscan), Int(TextBox4.Width * panscan), Int(TextBox4.Height * panscan)), sf)
+            newFont = New Font(TextBox4.Font.FontFamily, Int(TextBox4.Font.SizeInPoints * Convert.ToSingle(pixelsPerMm)), TextBox4.Font.Style, GraphicsUnit.Point)
+            gr.DrawString(TextBox4.Text, newFont, newBrush, New RectangleF(Int(TextBox4.Left * pixelsPerMm), Int(TextBox4.Top * pixelsPerMm), Int(TextBox4.Width * pixelsPerMm), Int(TextBox4.Height * pixelsPerMm)), sf)
             newFont.Dispose() : newBrush.Dispose()
         End If
         If TextBox5.Text <> "" Then
@@ -280,8 +280,8 @@ Partial Public Class Album
             If TextBox5.TextAlign = HorizontalAlignment.Left Then sf.Alignment = StringAlignment.Near
             If TextBox5.TextAlign = HorizontalAlignment.Center Then sf.Alignment = StringAlignment.Center
             If TextBox5.TextAlign = HorizontalAlignment.Right Then sf.Alignment = StringAlignment.Far
-            newFont = New Font(TextBox5.Font.FontFamily, Int(TextBox5.Font.SizeInPoints * Convert.ToSingle(panscan)), TextBox5.Font.Style, GraphicsUnit.Point)
-            gr.DrawString(TextBox5.Text, newFont, newBrush, New RectangleF(Int(TextBox5.Left * panscan), Int(TextBox5.Top * panscan), Int(TextBox5.Width * panscan), Int(TextBox5.Height * panscan)), sf)
+            newFont = New Font(TextBox5.Font.FontFamily, Int(TextBox5.Font.SizeInPoints * Convert.ToSingle(pixelsPerMm)), TextBox5.Font.Style, GraphicsUnit.Point)
+            gr.DrawString(TextBox5.Text, newFont, newBrush, New RectangleF(Int(TextBox5.Left * pixelsPerMm), Int(TextBox5.Top * pixelsPerMm), Int(TextBox5.Width * pixelsPerMm), Int(TextBox5.Height * pixelsPerMm)), sf)
             newFont.Dispose() : newBrush.Dispose()
         End If
         If TextBox6.Text <> "" Then
@@ -289,8 +289,8 @@ Partial Public Class Album
             If TextBox6.TextAlign = HorizontalAlignment.Left Then sf.Alignment = StringAlignment.Near
             If TextBox6.TextAlign = HorizontalAlignment.Center Then sf.Alignment = StringAlignment.Center
             If TextBox6.TextAlign = HorizontalAlignment.Right Then sf.Alignment = StringAlignment.Far
-            newFont = New Font(TextBox6.Font.FontFamily, Int(TextBox6.Font.SizeInPoints * Convert.ToSingle(panscan)), TextBox6.Font.Style, GraphicsUnit.Point)
-            gr.DrawString(TextBox6.Text, newFont, newBrush, New RectangleF(Int(TextBox6.Left * panscan), Int(TextBox6.Top * panscan), Int(TextBox6.Width * panscan), Int(TextBox6.Height * panscan)), sf)
+            newFont = New Font(TextBox6.Font.FontFamily, Int(TextBox6.Font.SizeInPoints * Convert.ToSingle(pixelsPerMm)), TextBox6.Font.Style, GraphicsUnit.Point)
+            gr.DrawString(TextBox6.Text, newFont, newBrush, New RectangleF(Int(TextBox6.Left * pixelsPerMm), Int(TextBox6.Top * pixelsPerMm), Int(TextBox6.Width * pixelsPerMm), Int(TextBox6.Height * pixelsPerMm)), sf)
             newFont.Dispose() : newBrush.Dispose()
         End If
         If TextBox7.Text <> "" Then
@@ -298,8 +298,8 @@ Partial Public Class Album
             If TextBox7.TextAlign = HorizontalAlignment.Left Then sf.Alignment = StringAlignment.Near
             If TextBox7.TextAlign = HorizontalAlignment.Center Then sf.Alignment = StringAlignment.Center
             If TextBox7.TextAlign = HorizontalAlignment.Right Then sf.Alignment = StringAlignment.Far
-            newFont = New Font(TextBox7.Font.FontFamily, Int(TextBox7.Font.SizeInPoints * Convert.ToSingle(panscan)), TextBox7.Font.Style, GraphicsUnit.Point)
-            gr.DrawString(TextBox7.Text, newFont, newBrush, New RectangleF(Int(TextBox7.Left * panscan), Int(TextBox7.Top * panscan), Int(TextBox7.Width * panscan), Int(TextBox7.Height * panscan)), sf)
+            newFont = New Font(TextBox7.Font.FontFamily, Int(TextBox7.Font.SizeInPoints * Convert.ToSingle(pixelsPerMm)), TextBox7.Font.Style, GraphicsUnit.Point)
+            gr.DrawString(TextBox7.Text, newFont, newBrush, New RectangleF(Int(TextBox7.Left * pixelsPerMm), Int(TextBox7.Top * pixelsPerMm), Int(TextBox7.Width * pixelsPerMm), Int(TextBox7.Height * pixelsPerMm)), sf)
             newFont.Dispose() : newBrush.Dispose()
         End If
         If TextBox8.Text <> "" Then
@@ -307,8 +307,8 @@ Partial Public Class Album
             If TextBox8.TextAlign = HorizontalAlignment.Left Then sf.Alignment = StringAlignment.Near
             If TextBox8.TextAlign = HorizontalAlignment.Center Then sf.Alignment = StringAlignment.Center
             If TextBox8.TextAlign = HorizontalAlignment.Right Then sf.Alignment = StringAlignment.Far
-            newFont = New Font(TextBox8.Font.FontFamily, Int(TextBox8.Font.SizeInPoints * Convert.ToSingle(panscan)), TextBox8.Font.Style, GraphicsUnit.Point)
-            gr.DrawString(TextBox8.Text, newFont, newBrush, New RectangleF(Int(TextBox8.Left * panscan), Int(TextBox8.Top * panscan), Int(TextBox8.Width * panscan), Int(TextBox8.Height * panscan)), sf)
+            newFont = New Font(TextBox8.Font.FontFamily, Int(TextBox8.Font.SizeInPoints * Convert.ToSingle(pixelsPerMm)), TextBox8.Font.Style, GraphicsUnit.Point)
+            gr.DrawString(TextBox8.Text, newFont, newBrush, New RectangleF(Int(TextBox8.Left * pixelsPerMm), Int(TextBox8.Top * pixelsPerMm), Int(TextBox8.Width * pixelsPerMm), Int(TextBox8.Height * pixelsPerMm)), sf)
             newFont.Dispose() : newBrush.Dispose()
         End If
 
@@ -317,8 +317,8 @@ Partial Public Class Album
             If TextBox9.TextAlign = HorizontalAlignment.Left Then sf.Alignment = StringAlignment.Near
             If TextBox9.TextAlign = HorizontalAlignment.Center Then sf.Alignment = StringAlignment.Center
             If TextBox9.TextAlign = HorizontalAlignment.Right Then sf.Alignment = StringAlignment.Far
-            newFont = New Font(TextBox9.Font.FontFamily, Int(TextBox9.Font.SizeInPoints * Convert.ToSingle(panscan)), TextBox9.Font.Style, GraphicsUnit.Point)
-            gr.DrawString(TextBox9.Text, newFont, newBrush, New RectangleF(Int(TextBox9.Left * panscan), Int(TextBox9.Top * panscan), Int(TextBox9.Width * panscan), Int(TextBox9.Height * panscan)), sf)
+            newFont = New Font(TextBox9.Font.FontFamily, Int(TextBox9.Font.SizeInPoints * Convert.ToSingle(pixelsPerMm)), TextBox9.Font.Style, GraphicsUnit.Point)
+            gr.DrawString(TextBox9.Text, newFont, newBrush, New RectangleF(Int(TextBox9.Left * pixelsPerMm), Int(TextBox9.Top * pixelsPerMm), Int(TextBox9.Width * pixelsPerMm), Int(TextBox9.Height * pixelsPerMm)), sf)
             newFont.Dispose() : newBrush.Dispose()
         End If
 
@@ -327,8 +327,8 @@ Partial Public Class Album
             If TextBox10.TextAlign = HorizontalAlignment.Left Then sf.Alignment = StringAlignment.Near
             If TextBox10.TextAlign = HorizontalAlignment.Center Then sf.Alignment = StringAlignment.Center
             If TextBox10.TextAlign = HorizontalAlignment.Right Then sf.Alignment = StringAlignment.Far
-            newFont = New Font(TextBox10.Font.FontFamily, Int(TextBox10.Font.SizeInPoints * Convert.ToSingle(panscan)), TextBox10.Font.Style, GraphicsUnit.Point)
-            gr.DrawString(TextBox10.Text, newFont, newBrush, New RectangleF(Int(TextBox10.Left * panscan), Int(TextBox10.Top * panscan), Int(TextBox10.Width * panscan), Int(TextBox10.Height * panscan)), sf)
+            newFont = New Font(TextBox10.Font.FontFamily, Int(TextBox10.Font.SizeInPoints * Convert.ToSingle(pixelsPerMm)), TextBox10.Font.Style, GraphicsUnit.Point)
+            gr.DrawString(TextBox10.Text, newFont, newBrush, New RectangleF(Int(TextBox10.Left * pixelsPerMm), Int(TextBox10.Top * pixelsPerMm), Int(TextBox10.Width * pixelsPerMm), Int(TextBox10.Height * pixelsPerMm)), sf)
             newFont.Dispose() : newBrush.Dispose()
         End If
 

@@ -48,16 +48,16 @@ Partial Public Class Album
                         ' background mask number. At least two fields are needed, and the mask
                         ' step only runs with four or more.
                         prop = co.GetValue(1).split(",")
-                        ' panscan turns millimetres into on-screen pixels at half of field 1. If
-                        ' get_no1 returns 4, panscan is 2 and Letter shows as 432 x 558 pixels.
-                        panscan = CDec(get_no1(prop.GetValue(1)) / 2)
+                        ' pixelsPerMm turns millimetres into on-screen pixels at half of field 1. If
+                        ' get_no1 returns 4, pixelsPerMm is 2 and Letter shows as 432 x 558 pixels.
+                        pixelsPerMm = CDec(get_no1(prop.GetValue(1)) / 2)
                         ' Codes 0 to 6 pick the paper. Any other code leaves the page size,
                         ' printer paper and titles as they were. The tests are separate Ifs, but
                         ' at most one code can match.
                         If get_no1(prop.GetValue(0)) = 0 Then
-                            ' CInt rounds the pixel size. At panscan 1.25, 279 mm becomes 348.75
+                            ' CInt rounds the pixel size. At pixelsPerMm 1.25, 279 mm becomes 348.75
                             ' and then 349 pixels.
-                            printPage.Width = CInt(216 * panscan) : printPage.Height = CInt(279 * panscan)
+                            printPage.Width = CInt(216 * pixelsPerMm) : printPage.Height = CInt(279 * pixelsPerMm)
                             ' paper_of finds Letter, A4 or A5 in the current printer's own list,
                             ' wherever its driver puts it.
                             PrintDocument1.DefaultPageSettings.PaperSize = paper_of(PaperKind.Letter)
@@ -67,7 +67,7 @@ Partial Public Class Album
                             status1.Text = "Paper size: Letter (216 x 279 mm); TIP: Drag & drop photo(s) into rectangle(s)!"
                         End If
                         If get_no1(prop.GetValue(0)) = 1 Then
-                            printPage.Width = CInt(279 * panscan) : printPage.Height = CInt(216 * panscan)
+                            printPage.Width = CInt(279 * pixelsPerMm) : printPage.Height = CInt(216 * pixelsPerMm)
                             PrintDocument1.DefaultPageSettings.PaperSize = paper_of(PaperKind.Letter)
                             ' The printer paper stays the same as for portrait and the Landscape
                             ' flag turns the print. The on-screen page swaps width and height by
@@ -79,7 +79,7 @@ Partial Public Class Album
                             status1.Text = "Paper size: Letter (Landscape - 279 x 216 mm); TIP: Drag & drop photo(s) into rectangle(s)!"
                         End If
                         If get_no1(prop.GetValue(0)) = 2 Then
-                            printPage.Width = CInt(210 * panscan) : printPage.Height = CInt(297 * panscan)
+                            printPage.Width = CInt(210 * pixelsPerMm) : printPage.Height = CInt(297 * pixelsPerMm)
                             PrintDocument1.DefaultPageSettings.PaperSize = paper_of(PaperKind.A4)
                             PrintDocument1.DefaultPageSettings.Landscape = False
                             Me.Text = "MiteZo - A4"
@@ -87,7 +87,7 @@ Partial Public Class Album
                             status1.Text = "Paper size: A4 (210 x 297 mm); TIP: Drag & drop photo(s) into rectangle(s)!"
                         End If
                         If get_no1(prop.GetValue(0)) = 3 Then
-                            printPage.Width = CInt(297 * panscan) : printPage.Height = CInt(210 * panscan)
+                            printPage.Width = CInt(297 * pixelsPerMm) : printPage.Height = CInt(210 * pixelsPerMm)
                             PrintDocument1.DefaultPageSettings.PaperSize = paper_of(PaperKind.A4)
                             PrintDocument1.DefaultPageSettings.Landscape = True
 
@@ -96,7 +96,7 @@ Partial Public Class Album
                             status1.Text = "Paper size: A4 (Landscape 297 x 210 mm); TIP: Drag & drop photo(s) into rectangle(s)!"
                         End If
                         If get_no1(prop.GetValue(0)) = 4 Then
-                            printPage.Width = CInt(148 * panscan) : printPage.Height = CInt(210 * panscan)
+                            printPage.Width = CInt(148 * pixelsPerMm) : printPage.Height = CInt(210 * pixelsPerMm)
                             PrintDocument1.DefaultPageSettings.PaperSize = paper_of(PaperKind.A5)
                             PrintDocument1.DefaultPageSettings.Landscape = False
                             Me.Text = "MiteZo - A5"
@@ -104,7 +104,7 @@ Partial Public Class Album
                             status1.Text = "Paper size: A5 (148 x 210 mm); TIP: Drag & drop photo(s) into rectangle(s)!"
                         End If
                         If get_no1(prop.GetValue(0)) = 5 Then
-                            printPage.Width = CInt(210 * panscan) : printPage.Height = CInt(148 * panscan)
+                            printPage.Width = CInt(210 * pixelsPerMm) : printPage.Height = CInt(148 * pixelsPerMm)
                             PrintDocument1.DefaultPageSettings.PaperSize = paper_of(PaperKind.A5)
                             PrintDocument1.DefaultPageSettings.Landscape = True
 
@@ -115,7 +115,7 @@ Partial Public Class Album
                         If get_no1(prop.GetValue(0)) = 6 Then
                             ' Square prints on the same printer paper as A4 portrait. Only the
                             ' on-screen page is cut to 210 x 210.
-                            printPage.Width = CInt(210 * panscan) : printPage.Height = CInt(210 * panscan)
+                            printPage.Width = CInt(210 * pixelsPerMm) : printPage.Height = CInt(210 * pixelsPerMm)
                             PrintDocument1.DefaultPageSettings.PaperSize = paper_of(PaperKind.A4)
                             PrintDocument1.DefaultPageSettings.Landscape = False
                             Me.Text = "MiteZo - Square"
@@ -129,13 +129,13 @@ Partial Public Class Album
                             ' 109masks folder under the temp directory. PNG wins when both exist,
                             ' and when neither exists nothing here changes.
                             If My.Computer.FileSystem.FileExists(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & get_no1(prop.GetValue(3)) & ".png") = True Then
-                                ' The mask is scaled by milim / panscan and truncated by Int. With
-                                ' that ratio at 2, a 1000 x 1400 image becomes 500 x 700. A ratio
-                                ' larger than a side gives 0, and the Bitmap constructor then
-                                ' throws.
+                                ' The mask is scaled by printUnitsPerMm / pixelsPerMm and truncated
+                                ' by Int. With that ratio at 2, a 1000 x 1400 image becomes 500 x
+                                ' 700. A ratio larger than a side gives 0, and the Bitmap
+                                ' constructor then throws.
                                 Dim pageMask As Image = Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & get_no1(prop.GetValue(3)) & ".png")
-                                Dim w As Integer = Int(pageMask.Width / (milim / panscan))
-                                Dim h As Integer = Int(pageMask.Height / (milim / panscan))
+                                Dim w As Integer = Int(pageMask.Width / (printUnitsPerMm / pixelsPerMm))
+                                Dim h As Integer = Int(pageMask.Height / (printUnitsPerMm / pixelsPerMm))
                                 Dim bm As New Bitmap(w, h) : Dim g As Graphics = Graphics.FromImage(bm)
                                 g.DrawImage(pageMask, 0, 0, bm.Width, bm.Height) : g.Dispose()
                                 ' ComboBox1 is only set when a mask file is found, and an index
@@ -144,8 +144,8 @@ Partial Public Class Album
                                 ComboBox1.SelectedIndex = CInt(get_no1(prop.GetValue(2))) : printPage.BackgroundImage = bm : LabelBackIma.Image = pageMask
                             ElseIf My.Computer.FileSystem.FileExists(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & get_no1(prop.GetValue(3)) & ".gif") = True Then
                                 Dim pageMask As Image = Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & get_no1(prop.GetValue(3)) & ".gif")
-                                Dim w As Integer = Int(pageMask.Width / (milim / panscan))
-                                Dim h As Integer = Int(pageMask.Height / (milim / panscan))
+                                Dim w As Integer = Int(pageMask.Width / (printUnitsPerMm / pixelsPerMm))
+                                Dim h As Integer = Int(pageMask.Height / (printUnitsPerMm / pixelsPerMm))
                                 Dim bm As New Bitmap(w, h) : Dim g As Graphics = Graphics.FromImage(bm)
                                 g.DrawImage(pageMask, 0, 0, bm.Width, bm.Height) : g.Dispose()
                                 ComboBox1.SelectedIndex = CInt(get_no1(prop.GetValue(2))) : printPage.BackgroundImage = bm : LabelBackIma.Image = pageMask
@@ -475,58 +475,59 @@ Partial Public Class Album
                             ' written after ", " gives a clean name. For example, "  Arial"
                             ' becomes " Arial" and then "Arial".
                             Dim strTextBox1 As String = prop.GetValue(4).ToString.Replace("  ", " ") : If strTextBox1.StartsWith(" ") Then strTextBox1 = strTextBox1.Substring(1)
-                            ' Size is get_no of field 5 divided by milim, in millimetres, so 40
-                            ' with milim at 4 gives a 10 mm font. Field 6 is cast to FontStyle
-                            ' bits (1 bold, 2 italic, 4 underline, 8 strikeout, added together).
-                            ' Field 7 is cast to HorizontalAlignment (0 left, 1 right, 2 center).
-                            TextBox1.Font = New Font(strTextBox1, CSng(get_no(prop.GetValue(5)) / milim), CInt(get_no1(prop.GetValue(6))), GraphicsUnit.Millimeter, CType(0, Byte)) : TextBox1.TextAlign = CInt(get_no1(prop.GetValue(7))) : TextBox1.MaxLength = CInt(get_no1(prop.GetValue(8))) : TextBox1.ForeColor = CType(mycolors.GetValue(get_no1(prop.GetValue(9))), Color) : TextBox1.BringToFront()
+                            ' Size is get_no of field 5 divided by printUnitsPerMm, in millimetres,
+                            ' so 40 with printUnitsPerMm at 4 gives a 10 mm font. Field 6 is cast to
+                            ' FontStyle bits (1 bold, 2 italic, 4 underline, 8 strikeout, added
+                            ' together). Field 7 is cast to HorizontalAlignment (0 left, 1 right, 2
+                            ' center).
+                            TextBox1.Font = New Font(strTextBox1, CSng(get_no(prop.GetValue(5)) / printUnitsPerMm), CInt(get_no1(prop.GetValue(6))), GraphicsUnit.Millimeter, CType(0, Byte)) : TextBox1.TextAlign = CInt(get_no1(prop.GetValue(7))) : TextBox1.MaxLength = CInt(get_no1(prop.GetValue(8))) : TextBox1.ForeColor = CType(mycolors.GetValue(get_no1(prop.GetValue(9))), Color) : TextBox1.BringToFront()
                         End If
                         ' Text boxes 2 to 10 repeat text box 1's steps on their own control.
                         If panel_no = 2 Then
                             TextBox2.Enabled = True : TextBox2.Visible = True : TextBox2.Left = get_no(prop.GetValue(0)) : TextBox2.Top = get_no(prop.GetValue(1)) : TextBox2.Width = get_no(prop.GetValue(2)) : TextBox2.Height = get_no(prop.GetValue(3))
                             Dim strTextBox2 As String = prop.GetValue(4).ToString.Replace("  ", " ") : If strTextBox2.StartsWith(" ") Then strTextBox2 = strTextBox2.Substring(1)
-                            TextBox2.Font = New Font(strTextBox2, CSng(get_no(prop.GetValue(5)) / milim), CInt(get_no1(prop.GetValue(6))), GraphicsUnit.Millimeter, CType(0, Byte)) : TextBox2.TextAlign = CInt(get_no1(prop.GetValue(7))) : TextBox2.MaxLength = CInt(get_no1(prop.GetValue(8))) : TextBox2.ForeColor = CType(mycolors.GetValue(get_no1(prop.GetValue(9))), Color) : TextBox2.BringToFront()
+                            TextBox2.Font = New Font(strTextBox2, CSng(get_no(prop.GetValue(5)) / printUnitsPerMm), CInt(get_no1(prop.GetValue(6))), GraphicsUnit.Millimeter, CType(0, Byte)) : TextBox2.TextAlign = CInt(get_no1(prop.GetValue(7))) : TextBox2.MaxLength = CInt(get_no1(prop.GetValue(8))) : TextBox2.ForeColor = CType(mycolors.GetValue(get_no1(prop.GetValue(9))), Color) : TextBox2.BringToFront()
                         End If
                         If panel_no = 3 Then
                             TextBox3.Enabled = True : TextBox3.Visible = True : TextBox3.Left = get_no(prop.GetValue(0)) : TextBox3.Top = get_no(prop.GetValue(1)) : TextBox3.Width = get_no(prop.GetValue(2)) : TextBox3.Height = get_no(prop.GetValue(3))
                             Dim strTextBox3 As String = prop.GetValue(4).ToString.Replace("  ", " ") : If strTextBox3.StartsWith(" ") Then strTextBox3 = strTextBox3.Substring(1)
-                            TextBox3.Font = New Font(strTextBox3, CSng(get_no(prop.GetValue(5)) / milim), CInt(get_no1(prop.GetValue(6))), GraphicsUnit.Millimeter, CType(0, Byte)) : TextBox3.TextAlign = CInt(get_no1(prop.GetValue(7))) : TextBox3.MaxLength = CInt(get_no1(prop.GetValue(8))) : TextBox3.ForeColor = CType(mycolors.GetValue(get_no1(prop.GetValue(9))), Color) : TextBox3.BringToFront()
+                            TextBox3.Font = New Font(strTextBox3, CSng(get_no(prop.GetValue(5)) / printUnitsPerMm), CInt(get_no1(prop.GetValue(6))), GraphicsUnit.Millimeter, CType(0, Byte)) : TextBox3.TextAlign = CInt(get_no1(prop.GetValue(7))) : TextBox3.MaxLength = CInt(get_no1(prop.GetValue(8))) : TextBox3.ForeColor = CType(mycolors.GetValue(get_no1(prop.GetValue(9))), Color) : TextBox3.BringToFront()
                         End If
                         If panel_no = 4 Then
                             TextBox4.Enabled = True : TextBox4.Visible = True : TextBox4.Left = get_no(prop.GetValue(0)) : TextBox4.Top = get_no(prop.GetValue(1)) : TextBox4.Width = get_no(prop.GetValue(2)) : TextBox4.Height = get_no(prop.GetValue(3))
                             Dim strTextBox4 As String = prop.GetValue(4).ToString.Replace("  ", " ") : If strTextBox4.StartsWith(" ") Then strTextBox4 = strTextBox4.Substring(1)
-                            TextBox4.Font = New Font(strTextBox4, CSng(get_no(prop.GetValue(5)) / milim), CInt(get_no1(prop.GetValue(6))), GraphicsUnit.Millimeter, CType(0, Byte)) : TextBox4.TextAlign = CInt(get_no1(prop.GetValue(7))) : TextBox4.MaxLength = CInt(get_no1(prop.GetValue(8))) : TextBox4.ForeColor = CType(mycolors.GetValue(get_no1(prop.GetValue(9))), Color) : TextBox4.BringToFront()
+                            TextBox4.Font = New Font(strTextBox4, CSng(get_no(prop.GetValue(5)) / printUnitsPerMm), CInt(get_no1(prop.GetValue(6))), GraphicsUnit.Millimeter, CType(0, Byte)) : TextBox4.TextAlign = CInt(get_no1(prop.GetValue(7))) : TextBox4.MaxLength = CInt(get_no1(prop.GetValue(8))) : TextBox4.ForeColor = CType(mycolors.GetValue(get_no1(prop.GetValue(9))), Color) : TextBox4.BringToFront()
                         End If
                         If panel_no = 5 Then
                             TextBox5.Enabled = True : TextBox5.Visible = True : TextBox5.Left = get_no(prop.GetValue(0)) : TextBox5.Top = get_no(prop.GetValue(1)) : TextBox5.Width = get_no(prop.GetValue(2)) : TextBox5.Height = get_no(prop.GetValue(3))
                             Dim strTextBox5 As String = prop.GetValue(4).ToString.Replace("  ", " ") : If strTextBox5.StartsWith(" ") Then strTextBox5 = strTextBox5.Substring(1)
-                            TextBox5.Font = New Font(strTextBox5, CSng(get_no(prop.GetValue(5)) / milim), CInt(get_no1(prop.GetValue(6))), GraphicsUnit.Millimeter, CType(0, Byte)) : TextBox5.TextAlign = CInt(get_no1(prop.GetValue(7))) : TextBox5.MaxLength = CInt(get_no1(prop.GetValue(8))) : TextBox5.ForeColor = CType(mycolors.GetValue(get_no1(prop.GetValue(9))), Color) : TextBox5.BringToFront()
+                            TextBox5.Font = New Font(strTextBox5, CSng(get_no(prop.GetValue(5)) / printUnitsPerMm), CInt(get_no1(prop.GetValue(6))), GraphicsUnit.Millimeter, CType(0, Byte)) : TextBox5.TextAlign = CInt(get_no1(prop.GetValue(7))) : TextBox5.MaxLength = CInt(get_no1(prop.GetValue(8))) : TextBox5.ForeColor = CType(mycolors.GetValue(get_no1(prop.GetValue(9))), Color) : TextBox5.BringToFront()
                         End If
                         If panel_no = 6 Then
                             TextBox6.Enabled = True : TextBox6.Visible = True : TextBox6.Left = get_no(prop.GetValue(0)) : TextBox6.Top = get_no(prop.GetValue(1)) : TextBox6.Width = get_no(prop.GetValue(2)) : TextBox6.Height = get_no(prop.GetValue(3))
                             Dim strTextBox6 As String = prop.GetValue(4).ToString.Replace("  ", " ") : If strTextBox6.StartsWith(" ") Then strTextBox6 = strTextBox6.Substring(1)
 
-                            TextBox6.Font = New Font(strTextBox6, CSng(get_no(prop.GetValue(5)) / milim), CInt(get_no1(prop.GetValue(6))), GraphicsUnit.Millimeter, CType(0, Byte)) : TextBox6.TextAlign = CInt(get_no1(prop.GetValue(7))) : TextBox6.MaxLength = CInt(get_no1(prop.GetValue(8))) : TextBox6.ForeColor = CType(mycolors.GetValue(get_no1(prop.GetValue(9))), Color) : TextBox6.BringToFront()
+                            TextBox6.Font = New Font(strTextBox6, CSng(get_no(prop.GetValue(5)) / printUnitsPerMm), CInt(get_no1(prop.GetValue(6))), GraphicsUnit.Millimeter, CType(0, Byte)) : TextBox6.TextAlign = CInt(get_no1(prop.GetValue(7))) : TextBox6.MaxLength = CInt(get_no1(prop.GetValue(8))) : TextBox6.ForeColor = CType(mycolors.GetValue(get_no1(prop.GetValue(9))), Color) : TextBox6.BringToFront()
                         End If
                         If panel_no = 7 Then
                             TextBox7.Enabled = True : TextBox7.Visible = True : TextBox7.Left = get_no(prop.GetValue(0)) : TextBox7.Top = get_no(prop.GetValue(1)) : TextBox7.Width = get_no(prop.GetValue(2)) : TextBox7.Height = get_no(prop.GetValue(3))
                             Dim strTextBox7 As String = prop.GetValue(4).ToString.Replace("  ", " ") : If strTextBox7.StartsWith(" ") Then strTextBox7 = strTextBox7.Substring(1)
-                            TextBox7.Font = New Font(strTextBox7, CSng(get_no(prop.GetValue(5)) / milim), CInt(get_no1(prop.GetValue(6))), GraphicsUnit.Millimeter, CType(0, Byte)) : TextBox7.TextAlign = CInt(get_no1(prop.GetValue(7))) : TextBox7.MaxLength = CInt(get_no1(prop.GetValue(8))) : TextBox7.ForeColor = CType(mycolors.GetValue(get_no1(prop.GetValue(9))), Color) : TextBox7.BringToFront()
+                            TextBox7.Font = New Font(strTextBox7, CSng(get_no(prop.GetValue(5)) / printUnitsPerMm), CInt(get_no1(prop.GetValue(6))), GraphicsUnit.Millimeter, CType(0, Byte)) : TextBox7.TextAlign = CInt(get_no1(prop.GetValue(7))) : TextBox7.MaxLength = CInt(get_no1(prop.GetValue(8))) : TextBox7.ForeColor = CType(mycolors.GetValue(get_no1(prop.GetValue(9))), Color) : TextBox7.BringToFront()
                         End If
                         If panel_no = 8 Then
                             TextBox8.Enabled = True : TextBox8.Visible = True : TextBox8.Left = get_no(prop.GetValue(0)) : TextBox8.Top = get_no(prop.GetValue(1)) : TextBox8.Width = get_no(prop.GetValue(2)) : TextBox8.Height = get_no(prop.GetValue(3))
                             Dim strTextBox8 As String = prop.GetValue(4).ToString.Replace("  ", " ") : If strTextBox8.StartsWith(" ") Then strTextBox8 = strTextBox8.Substring(1)
-                            TextBox8.Font = New Font(strTextBox8, CSng(get_no(prop.GetValue(5)) / milim), CInt(get_no1(prop.GetValue(6))), GraphicsUnit.Millimeter, CType(0, Byte)) : TextBox8.TextAlign = CInt(get_no1(prop.GetValue(7))) : TextBox8.MaxLength = CInt(get_no1(prop.GetValue(8))) : TextBox8.ForeColor = CType(mycolors.GetValue(get_no1(prop.GetValue(9))), Color) : TextBox8.BringToFront()
+                            TextBox8.Font = New Font(strTextBox8, CSng(get_no(prop.GetValue(5)) / printUnitsPerMm), CInt(get_no1(prop.GetValue(6))), GraphicsUnit.Millimeter, CType(0, Byte)) : TextBox8.TextAlign = CInt(get_no1(prop.GetValue(7))) : TextBox8.MaxLength = CInt(get_no1(prop.GetValue(8))) : TextBox8.ForeColor = CType(mycolors.GetValue(get_no1(prop.GetValue(9))), Color) : TextBox8.BringToFront()
                         End If
                         If panel_no = 9 Then
                             TextBox9.Enabled = True : TextBox9.Visible = True : TextBox9.Left = get_no(prop.GetValue(0)) : TextBox9.Top = get_no(prop.GetValue(1)) : TextBox9.Width = get_no(prop.GetValue(2)) : TextBox9.Height = get_no(prop.GetValue(3))
                             Dim strTextBox9 As String = prop.GetValue(4).ToString.Replace("  ", " ") : If strTextBox9.StartsWith(" ") Then strTextBox9 = strTextBox9.Substring(1)
-                            TextBox9.Font = New Font(strTextBox9, CSng(get_no(prop.GetValue(5)) / milim), CInt(get_no1(prop.GetValue(6))), GraphicsUnit.Millimeter, CType(0, Byte)) : TextBox9.TextAlign = CInt(get_no1(prop.GetValue(7))) : TextBox9.MaxLength = CInt(get_no1(prop.GetValue(8))) : TextBox9.ForeColor = CType(mycolors.GetValue(get_no1(prop.GetValue(9))), Color) : TextBox9.BringToFront()
+                            TextBox9.Font = New Font(strTextBox9, CSng(get_no(prop.GetValue(5)) / printUnitsPerMm), CInt(get_no1(prop.GetValue(6))), GraphicsUnit.Millimeter, CType(0, Byte)) : TextBox9.TextAlign = CInt(get_no1(prop.GetValue(7))) : TextBox9.MaxLength = CInt(get_no1(prop.GetValue(8))) : TextBox9.ForeColor = CType(mycolors.GetValue(get_no1(prop.GetValue(9))), Color) : TextBox9.BringToFront()
                         End If
                         If panel_no = 10 Then
                             TextBox10.Enabled = True : TextBox10.Visible = True : TextBox10.Left = get_no(prop.GetValue(0)) : TextBox10.Top = get_no(prop.GetValue(1)) : TextBox10.Width = get_no(prop.GetValue(2)) : TextBox10.Height = get_no(prop.GetValue(3))
                             Dim strTextBox10 As String = prop.GetValue(4).ToString.Replace("  ", " ") : If strTextBox10.StartsWith(" ") Then strTextBox10 = strTextBox10.Substring(1)
-                            TextBox10.Font = New Font(strTextBox10, CSng(get_no(prop.GetValue(5)) / milim), CInt(get_no1(prop.GetValue(6))), GraphicsUnit.Millimeter, CType(0, Byte)) : TextBox10.TextAlign = CInt(get_no1(prop.GetValue(7))) : TextBox10.MaxLength = CInt(get_no1(prop.GetValue(8))) : TextBox10.ForeColor = CType(mycolors.GetValue(get_no1(prop.GetValue(9))), Color) : TextBox10.BringToFront()
+                            TextBox10.Font = New Font(strTextBox10, CSng(get_no(prop.GetValue(5)) / printUnitsPerMm), CInt(get_no1(prop.GetValue(6))), GraphicsUnit.Millimeter, CType(0, Byte)) : TextBox10.TextAlign = CInt(get_no1(prop.GetValue(7))) : TextBox10.MaxLength = CInt(get_no1(prop.GetValue(8))) : TextBox10.ForeColor = CType(mycolors.GetValue(get_no1(prop.GetValue(9))), Color) : TextBox10.BringToFront()
                         End If
                         ' panel_no counts textbox entries only, separately from picture_no, so
                         ' image and textbox lines may be mixed in any order.

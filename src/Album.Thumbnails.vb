@@ -83,7 +83,7 @@ Partial Public Class Album
     Private Sub draw_thumb(ByVal x As String)
         Dim tempDub As Integer
         tempDub = 0
-        ' Invalid or missing templates add nothing, and x_pic_height stays the same.
+        ' Invalid or missing templates add nothing, and next_thumb_top stays the same.
         If My.Computer.FileSystem.FileExists(x) AndAlso chc_Validity(x) Then tempDub = 1
         If tempDub = 1 Then
             Dim temp As String = My.Computer.FileSystem.ReadAllText(x)
@@ -170,8 +170,8 @@ Partial Public Class Album
                         G.Dispose()
                         ' A transparent layer the size of the page that holds the optional page
                         ' mask, named by field 3. A .png is used in preference to a .gif.
-                        thubk = New Drawing.Bitmap(pic.Width, pic.Height, Imaging.PixelFormat.Format32bppArgb)
-                        G2 = Graphics.FromImage(thubk)
+                        thumbMask = New Drawing.Bitmap(pic.Width, pic.Height, Imaging.PixelFormat.Format32bppArgb)
+                        G2 = Graphics.FromImage(thumbMask)
 
                         If s_arr.Length > 3 Then
                             If My.Computer.FileSystem.FileExists(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & get_no1(s_arr.GetValue(3)) & ".png") Then
@@ -189,15 +189,15 @@ Partial Public Class Album
                     End If
 #End Region
 
-                    ' Image lines draw on pic and thubk from the most recent page line, so a page
-                    ' line must come first.
+                    ' Image lines draw on pic and thumbMask from the most recent page line, so a
+                    ' page line must come first.
                     If line.GetValue(0).ToString.ToLower.Substring(1) = "image" Then
                         s_arr = line.GetValue(1).split(",")
                         G = Graphics.FromImage(pic)
                         G.SmoothingMode = SmoothingMode.HighQuality
                         ' The page mask layer is drawn again for every box, so its opaque parts
                         ' cover boxes drawn earlier. Its transparent parts leave them visible.
-                        G.DrawImage(thubk, 0, 0, pic.Width, pic.Height)
+                        G.DrawImage(thumbMask, 0, 0, pic.Width, pic.Height)
                         G.FillRectangle(bx_clr.GetValue(temp_clr), New RectangleF(get_half_no(s_arr.GetValue(0)), get_half_no(s_arr.GetValue(1)), get_half_no(s_arr.GetValue(2)), get_half_no(s_arr.GetValue(3))))
                         If get_no(s_arr.GetValue(4)) > 0 Then
                             ' The box mask is drawn one pixel wider and taller than the box.
@@ -229,7 +229,7 @@ Partial Public Class Album
             Dim thumb As PictureBox
             thumb = New PictureBox
             thumb.BackgroundImageLayout = ImageLayout.Stretch
-            thumb.Location = New Point(4 + imr, x_pic_height)
+            thumb.Location = New Point(4 + imr, next_thumb_top)
             thumb.Name = "Thumb" & tempind
             thumb.Size = New Size(pic.Width, pic.Height)
             thumb.SizeMode = PictureBoxSizeMode.StretchImage
@@ -242,7 +242,7 @@ Partial Public Class Album
             listPanel.Controls.Add(thumb)
             ' The next preview starts 3 pixels below this one. For example, a 128-high preview at
             ' y 0 puts the next one at y 131.
-            x_pic_height = x_pic_height + 3 + pic.Height
+            next_thumb_top = next_thumb_top + 3 + pic.Height
         End If
     End Sub
 #End Region

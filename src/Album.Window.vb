@@ -33,15 +33,15 @@ Partial Public Class Album
         If aSplit.GetValue(3) >= 640 AndAlso aSplit.GetValue(3) <= My.Computer.Screen.WorkingArea.Height Then Height = aSplit.GetValue(3) Else Height = 720
 
 
-        ' The page preview is sized in A4 proportions, 210 by 297, scaled by panscan.
-        printPage.Width = 210 * panscan
-        printPage.Height = 297 * panscan
+        ' The page preview is sized in A4 proportions, 210 by 297, scaled by pixelsPerMm.
+        printPage.Width = 210 * pixelsPerMm
+        printPage.Height = 297 * pixelsPerMm
         ComboBox1.SelectedIndex = 3
         Label11.Text = "A4"
 
         ' Frames and captions take the thumbnails' box colours, in the same order.
         mycolors = New Color() {Color.Violet, Color.DarkViolet, Color.Indigo, Color.Navy, Color.Blue, Color.DodgerBlue, Color.LightSeaGreen, Color.SeaGreen, Color.ForestGreen, Color.OliveDrab, Color.YellowGreen, Color.Goldenrod, Color.Orange, Color.Chocolate, Color.Tomato, Color.Red}
-        norimw = New Integer(0) {} : norimh = New Integer(0) {}
+        fittedWidths = New Integer(0) {} : fittedHeights = New Integer(0) {}
         Randomize()
         rancd = ""
         For i As Integer = 1 To 4 : rancd &= Mid("ABCDEFGHIJKLMNOPQRSTUVWXYZ0123456789", Int(36 * Rnd()) + 1, 1) : Next
@@ -255,8 +255,8 @@ Partial Public Class Album
 
                 PictureBox1.BackgroundImage = photo
                 ' Index 0 records the picture size at zoom 1.
-                norimw.SetValue(PictureBox1.Width, 0)
-                norimh.SetValue(PictureBox1.Height, 0)
+                fittedWidths.SetValue(PictureBox1.Width, 0)
+                fittedHeights.SetValue(PictureBox1.Height, 0)
                 ' A new photo always starts at zoom 1 and enables the zoom buttons.
                 zu1.Text = 1
                 zu1.Visible = True
@@ -308,8 +308,8 @@ Partial Public Class Album
             copyGraphics.Dispose()
 
             PictureBox1.BackgroundImage = photo
-            norimw.SetValue(PictureBox1.Width, 0)
-            norimh.SetValue(PictureBox1.Height, 0)
+            fittedWidths.SetValue(PictureBox1.Width, 0)
+            fittedHeights.SetValue(PictureBox1.Height, 0)
             zu1.Text = 1
             zu1.Visible = True
             Label1.Visible = True
@@ -325,8 +325,8 @@ Partial Public Class Album
     ''' screen coordinates, so the offset is not disturbed by the picture moving under the cursor.
     ''' </summary>
     Private Sub Timer1_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer1.Tick
-        PictureBox1.Left = coefimx + (MousePosition.X - sox)
-        PictureBox1.Top = coefimy + (MousePosition.Y - soy)
+        PictureBox1.Left = dragStartLeft + (MousePosition.X - dragStartX)
+        PictureBox1.Top = dragStartTop + (MousePosition.Y - dragStartY)
         PictureBox1.Padding = New Padding(set_padding_left(PictureBox1), set_padding_top(PictureBox1), 0, 0)
 
     End Sub
@@ -336,10 +336,10 @@ Partial Public Class Album
     ''' computes offsets from these until MouseUp stops it.
     ''' </summary>
     Private Sub PictureBox1_MouseDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles PictureBox1.MouseDown
-        sox = MousePosition.X
-        soy = MousePosition.Y
-        coefimx = PictureBox1.Left
-        coefimy = PictureBox1.Top
+        dragStartX = MousePosition.X
+        dragStartY = MousePosition.Y
+        dragStartLeft = PictureBox1.Left
+        dragStartTop = PictureBox1.Top
 
         Timer1.Start()
     End Sub
@@ -437,8 +437,8 @@ Partial Public Class Album
                 copyGraphics.Dispose()
 
                 PictureBox2.BackgroundImage = photo
-                norimw.SetValue(PictureBox2.Width, 0)
-                norimh.SetValue(PictureBox2.Height, 0)
+                fittedWidths.SetValue(PictureBox2.Width, 0)
+                fittedHeights.SetValue(PictureBox2.Height, 0)
                 zu2.Text = 1
                 zu2.Visible = True
                 Label2.Visible = True

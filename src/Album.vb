@@ -81,28 +81,28 @@ Partial Public Class Album
     Public regok As Integer
 
     ''' <summary>
-    ''' milim is hundredths of an inch (print units) per millimetre; panscan is screen pixels per
-    ''' millimetre, 2 until a template sets it.
+    ''' printUnitsPerMm is hundredths of an inch (print units) per millimetre; pixelsPerMm is screen
+    ''' pixels per millimetre, 2 until a template sets it.
     ''' </summary>
-    Dim milim As Decimal = 100 / 25.4D, panscan As Decimal = 2
+    Dim printUnitsPerMm As Decimal = 100 / 25.4D, pixelsPerMm As Decimal = 2
     Dim tempind As Integer
     ''' <summary>
     ''' Bitmap wraps an unmanaged GDI+ image, so whoever assigns a new one here also decides when
     ''' the previous one is disposed.
     ''' </summary>
     Dim pic As Bitmap
-    Dim thubk As Bitmap
-    Dim x_pic_height As Integer
+    Dim thumbMask As Bitmap
+    Dim next_thumb_top As Integer
     ''' <summary>
     ''' Both names are Integer under the same Dim-list rule, and both start at zero.
     ''' </summary>
-    Dim sox, soy As Integer
-    Dim coefimx, coefimy As Integer
+    Dim dragStartX, dragStartY As Integer
+    Dim dragStartLeft, dragStartTop As Integer
 
     ''' <summary>
     ''' These are untyped Array fields, so their elements come back as Object. Indexing any of them
     ''' before it is assigned throws NullReferenceException.
     ''' </summary>
-    Dim norimw, norimh, mycolors As Array
+    Dim fittedWidths, fittedHeights, mycolors As Array
 
 End Class
