@@ -8,47 +8,47 @@ Partial Class Album
     Friend WithEvents Timer1 As System.Windows.Forms.Timer
     Friend WithEvents Panel1 As System.Windows.Forms.Panel
     Friend WithEvents bMinus1 As System.Windows.Forms.Label
-    Friend WithEvents zu1 As System.Windows.Forms.Label
+    Friend WithEvents zoom1 As System.Windows.Forms.Label
     Friend WithEvents bPlus1 As System.Windows.Forms.Label
-    Friend WithEvents inf1 As System.Windows.Forms.Label
+    Friend WithEvents openImage1 As System.Windows.Forms.Label
     Friend WithEvents PictureBox1 As System.Windows.Forms.PictureBox
     Friend WithEvents Panel10 As System.Windows.Forms.Panel
     Friend WithEvents bMinus10 As System.Windows.Forms.Label
-    Friend WithEvents zu10 As System.Windows.Forms.Label
+    Friend WithEvents zoom10 As System.Windows.Forms.Label
     Friend WithEvents bPlus10 As System.Windows.Forms.Label
-    Friend WithEvents inf10 As System.Windows.Forms.Label
+    Friend WithEvents openImage10 As System.Windows.Forms.Label
     Friend WithEvents PictureBox10 As System.Windows.Forms.PictureBox
     Friend WithEvents Panel9 As System.Windows.Forms.Panel
     Friend WithEvents bMinus9 As System.Windows.Forms.Label
-    Friend WithEvents zu9 As System.Windows.Forms.Label
+    Friend WithEvents zoom9 As System.Windows.Forms.Label
     Friend WithEvents bPlus9 As System.Windows.Forms.Label
-    Friend WithEvents inf9 As System.Windows.Forms.Label
+    Friend WithEvents openImage9 As System.Windows.Forms.Label
     Friend WithEvents PictureBox9 As System.Windows.Forms.PictureBox
     Friend WithEvents Panel8 As System.Windows.Forms.Panel
     Friend WithEvents bMinus8 As System.Windows.Forms.Label
-    Friend WithEvents zu8 As System.Windows.Forms.Label
+    Friend WithEvents zoom8 As System.Windows.Forms.Label
     Friend WithEvents bPlus8 As System.Windows.Forms.Label
-    Friend WithEvents inf8 As System.Windows.Forms.Label
+    Friend WithEvents openImage8 As System.Windows.Forms.Label
     Friend WithEvents PictureBox8 As System.Windows.Forms.PictureBox
     Friend WithEvents Panel7 As System.Windows.Forms.Panel
     Friend WithEvents bMinus7 As System.Windows.Forms.Label
-    Friend WithEvents zu7 As System.Windows.Forms.Label
+    Friend WithEvents zoom7 As System.Windows.Forms.Label
     Friend WithEvents bPlus7 As System.Windows.Forms.Label
-    Friend WithEvents inf7 As System.Windows.Forms.Label
+    Friend WithEvents openImage7 As System.Windows.Forms.Label
     Friend WithEvents PictureBox7 As System.Windows.Forms.PictureBox
     Friend WithEvents Panel6 As System.Windows.Forms.Panel
     Friend WithEvents bMinus6 As System.Windows.Forms.Label
-    Friend WithEvents zu6 As System.Windows.Forms.Label
+    Friend WithEvents zoom6 As System.Windows.Forms.Label
     Friend WithEvents bPlus6 As System.Windows.Forms.Label
-    Friend WithEvents inf6 As System.Windows.Forms.Label
+    Friend WithEvents openImage6 As System.Windows.Forms.Label
     Friend WithEvents PictureBox6 As System.Windows.Forms.PictureBox
     Friend WithEvents Panel5 As System.Windows.Forms.Panel
     Friend WithEvents bMinus5 As System.Windows.Forms.Label
-    Friend WithEvents zu5 As System.Windows.Forms.Label
+    Friend WithEvents zoom5 As System.Windows.Forms.Label
     Friend WithEvents bPlus5 As System.Windows.Forms.Label
-    Friend WithEvents inf5 As System.Windows.Forms.Label
+    Friend WithEvents openImage5 As System.Windows.Forms.Label
     Friend WithEvents PictureBox5 As System.Windows.Forms.PictureBox
     Friend WithEvents Panel4 As System.Windows.Forms.Panel
     Friend WithEvents bMinus4 As System.Windows.Forms.Label
-    Friend WithEvents zu4 As System.Windows.Forms.Label
+    Friend WithEvents zoom4 As System.Windows.Forms.Label
 End Class

@@ -13,11 +13,11 @@ Partial Class Album
         Me.listPanel = New System.Windows.Forms.Panel()
         Me.printPage = New System.Windows.Forms.Panel()
         Me.Panel1 = New System.Windows.Forms.Panel()
-        Me.zu1 = New System.Windows.Forms.Label()
+        Me.zoom1 = New System.Windows.Forms.Label()
         Me.Label1 = New System.Windows.Forms.Label()
         Me.bMinus1 = New System.Windows.Forms.Label()
         Me.bPlus1 = New System.Windows.Forms.Label()
-        Me.inf1 = New System.Windows.Forms.Label()
+        Me.openImage1 = New System.Windows.Forms.Label()
         Me.PictureBox1 = New System.Windows.Forms.PictureBox()
         Me.TextBox10 = New System.Windows.Forms.TextBox()
         Me.TextBox9 = New System.Windows.Forms.TextBox()
@@ -30,67 +30,67 @@ Partial Class Album
         Me.TextBox2 = New System.Windows.Forms.TextBox()
         Me.TextBox1 = New System.Windows.Forms.TextBox()
         Me.Panel10 = New System.Windows.Forms.Panel()
-        Me.zu10 = New System.Windows.Forms.Label()
+        Me.zoom10 = New System.Windows.Forms.Label()
         Me.Label10 = New System.Windows.Forms.Label()
         Me.bMinus10 = New System.Windows.Forms.Label()
         Me.bPlus10 = New System.Windows.Forms.Label()
-        Me.inf10 = New System.Windows.Forms.Label()
+        Me.openImage10 = New System.Windows.Forms.Label()
         Me.PictureBox10 = New System.Windows.Forms.PictureBox()
         Me.Panel9 = New System.Windows.Forms.Panel()
-        Me.zu9 = New System.Windows.Forms.Label()
+        Me.zoom9 = New System.Windows.Forms.Label()
         Me.Label9 = New System.Windows.Forms.Label()
         Me.bMinus9 = New System.Windows.Forms.Label()
         Me.bPlus9 = New System.Windows.Forms.Label()
-        Me.inf9 = New System.Windows.Forms.Label()
+        Me.openImage9 = New System.Windows.Forms.Label()
         Me.PictureBox9 = New System.Windows.Forms.PictureBox()
         Me.Panel8 = New System.Windows.Forms.Panel()
-        Me.zu8 = New System.Windows.Forms.Label()
+        Me.zoom8 = New System.Windows.Forms.Label()
         Me.Label8 = New System.Windows.Forms.Label()
         Me.bMinus8 = New System.Windows.Forms.Label()
         Me.bPlus8 = New System.Windows.Forms.Label()
-        Me.inf8 = New System.Windows.Forms.Label()
+        Me.openImage8 = New System.Windows.Forms.Label()
         Me.PictureBox8 = New System.Windows.Forms.PictureBox()
         Me.Panel7 = New System.Windows.Forms.Panel()
-        Me.zu7 = New System.Windows.Forms.Label()
+        Me.zoom7 = New System.Windows.Forms.Label()
         Me.Label7 = New System.Windows.Forms.Label()
         Me.bMinus7 = New System.Windows.Forms.Label()
         Me.bPlus7 = New System.Windows.Forms.Label()
-        Me.inf7 = New System.Windows.Forms.Label()
+        Me.openImage7 = New System.Windows.Forms.Label()
         Me.PictureBox7 = New System.Windows.Forms.PictureBox()
         Me.Panel6 = New System.Windows.Forms.Panel()
-        Me.zu6 = New System.Windows.Forms.Label()
+        Me.zoom6 = New System.Windows.Forms.Label()
         Me.Label6 = New System.Windows.Forms.Label()
         Me.bMinus6 = New System.Windows.Forms.Label()
         Me.bPlus6 = New System.Windows.Forms.Label()
-        Me.inf6 = New System.Windows.Forms.Label()
+        Me.openImage6 = New System.Windows.Forms.Label()
         Me.PictureBox6 = New System.Windows.Forms.PictureBox()
         Me.Panel5 = New System.Windows.Forms.Panel()
-        Me.zu5 = New System.Windows.Forms.Label()
+        Me.zoom5 = New System.Windows.Forms.Label()
         Me.Label5 = New System.Windows.Forms.Label()
         Me.bMinus5 = New System.Windows.Forms.Label()
         Me.bPlus5 = New System.Windows.Forms.Label()
-        Me.inf5 = New System.Windows.Forms.Label()
+        Me.openImage5 = New System.Windows.Forms.Label()
         Me.PictureBox5 = New System.Windows.Forms.PictureBox()
         Me.Panel4 = New System.Windows.Forms.Panel()
-        Me.zu4 = New System.Windows.Forms.Label()
+        Me.zoom4 = New System.Windows.Forms.Label()
         Me.Label4 = New System.Windows.Forms.Label()
         Me.bMinus4 = New System.Windows.Forms.Label()
         Me.bPlus4 = New System.Windows.Forms.Label()
-        Me.inf4 = New System.Windows.Forms.Label()
+        Me.openImage4 = New System.Windows.Forms.Label()
         Me.PictureBox4 = New System.Windows.Forms.PictureBox()
         Me.Panel3 = New System.Windows.Forms.Panel()
-        Me.zu3 = New System.Windows.Forms.Label()
+        Me.zoom3 = New System.Windows.Forms.Label()
         Me.Label3 = New System.Windows.Forms.Label()
         Me.bMinus3 = New System.Windows.Forms.Label()
         Me.bPlus3 = New System.Windows.Forms.Label()
-        Me.inf3 = New System.Windows.Forms.Label()
+        Me.openImage3 = New System.Windows.Forms.Label()
         Me.PictureBox3 = New System.Windows.Forms.PictureBox()
         Me.Panel2 = New System.Windows.Forms.Panel()
-        Me.zu2 = New System.Windows.Forms.Label()
+        Me.zoom2 = New System.Windows.Forms.Label()
         Me.Label2 = New System.Windows.Forms.Label()
         Me.bMinus2 = New System.Windows.Forms.Label()
         Me.bPlus2 = New System.Windows.Forms.Label()
-        Me.inf2 = New System.Windows.Forms.Label()
+        Me.openImage2 = New System.Windows.Forms.Label()
         Me.PictureBox2 = New System.Windows.Forms.PictureBox()
         Me.Label11 = New System.Windows.Forms.Label()
         Me.PrintDocument1 = New System.Drawing.Printing.PrintDocument()
@@ -222,11 +222,11 @@ Partial Class Album
         'Panel1
         '
         Me.Panel1.AllowDrop = True
-        Me.Panel1.Controls.Add(Me.zu1)
+        Me.Panel1.Controls.Add(Me.zoom1)
         Me.Panel1.Controls.Add(Me.Label1)
         Me.Panel1.Controls.Add(Me.bMinus1)
         Me.Panel1.Controls.Add(Me.bPlus1)
-        Me.Panel1.Controls.Add(Me.inf1)
+        Me.Panel1.Controls.Add(Me.openImage1)
         Me.Panel1.Controls.Add(Me.PictureBox1)
         Me.Panel1.Enabled = False
         Me.Panel1.Location = New System.Drawing.Point(0, 0)
@@ -236,21 +236,21 @@ Partial Class Album
         Me.Panel1.TabIndex = 1
         Me.Panel1.Visible = False
         '
-        'zu1
+        'zoom1
         '
-        Me.zu1.AutoSize = True
-        Me.zu1.BackColor = System.Drawing.Color.Black
-        Me.zu1.Font = New System.Drawing.Font("Tahoma", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.zu1.ForeColor = System.Drawing.Color.PaleTurquoise
-        Me.zu1.Location = New System.Drawing.Point(78, 6)
-        Me.zu1.Margin = New System.Windows.Forms.Padding(6, 0, 6, 0)
-        Me.zu1.Name = "zu1"
-        Me.zu1.Padding = New System.Windows.Forms.Padding(2)
-        Me.zu1.Size = New System.Drawing.Size(30, 33)
-        Me.zu1.TabIndex = 37
-        Me.zu1.Text = "1"
-        Me.zu1.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
-        Me.zu1.Visible = False
+        Me.zoom1.AutoSize = True
+        Me.zoom1.BackColor = System.Drawing.Color.Black
+        Me.zoom1.Font = New System.Drawing.Font("Tahoma", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.zoom1.ForeColor = System.Drawing.Color.PaleTurquoise
+        Me.zoom1.Location = New System.Drawing.Point(78, 6)
+        Me.zoom1.Margin = New System.Windows.Forms.Padding(6, 0, 6, 0)
+        Me.zoom1.Name = "zoom1"
+        Me.zoom1.Padding = New System.Windows.Forms.Padding(2)
+        Me.zoom1.Size = New System.Drawing.Size(30, 33)
+        Me.zoom1.TabIndex = 37
+        Me.zoom1.Text = "1"
+        Me.zoom1.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
+        Me.zoom1.Visible = False
         '
         'Label1
         '
@@ -300,19 +300,19 @@ Partial Class Album
         Me.bPlus1.TextAlign = System.Drawing.ContentAlignment.TopRight
         Me.ToolTip1.SetToolTip(Me.bPlus1, "Zoom in")
         '
-        'inf1
+        'openImage1
         '
-        Me.inf1.BackColor = System.Drawing.Color.White
-        Me.inf1.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.inf1.Font = New System.Drawing.Font("Tahoma", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.inf1.Location = New System.Drawing.Point(6, 6)
-        Me.inf1.Margin = New System.Windows.Forms.Padding(6, 0, 6, 0)
-        Me.inf1.Name = "inf1"
-        Me.inf1.Size = New System.Drawing.Size(42, 40)
-        Me.inf1.TabIndex = 40
-        Me.inf1.Text = "..."
-        Me.inf1.TextAlign = System.Drawing.ContentAlignment.TopRight
-        Me.ToolTip1.SetToolTip(Me.inf1, "Open an Image")
+        Me.openImage1.BackColor = System.Drawing.Color.White
+        Me.openImage1.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
+        Me.openImage1.Font = New System.Drawing.Font("Tahoma", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.openImage1.Location = New System.Drawing.Point(6, 6)
+        Me.openImage1.Margin = New System.Windows.Forms.Padding(6, 0, 6, 0)
+        Me.openImage1.Name = "openImage1"
+        Me.openImage1.Size = New System.Drawing.Size(42, 40)
+        Me.openImage1.TabIndex = 40
+        Me.openImage1.Text = "..."
+        Me.openImage1.TextAlign = System.Drawing.ContentAlignment.TopRight
+        Me.ToolTip1.SetToolTip(Me.openImage1, "Open an Image")
         '
         'PictureBox1
         '
@@ -460,11 +460,11 @@ Partial Class Album
         'Panel10
         '
         Me.Panel10.AllowDrop = True
-        Me.Panel10.Controls.Add(Me.zu10)
+        Me.Panel10.Controls.Add(Me.zoom10)
         Me.Panel10.Controls.Add(Me.Label10)
         Me.Panel10.Controls.Add(Me.bMinus10)
         Me.Panel10.Controls.Add(Me.bPlus10)
-        Me.Panel10.Controls.Add(Me.inf10)
+        Me.Panel10.Controls.Add(Me.openImage10)
         Me.Panel10.Controls.Add(Me.PictureBox10)
         Me.Panel10.Enabled = False
         Me.Panel10.Location = New System.Drawing.Point(312, 815)
@@ -474,21 +474,21 @@ Partial Class Album
         Me.Panel10.TabIndex = 41
         Me.Panel10.Visible = False
         '
-        'zu10
+        'zoom10
         '
-        Me.zu10.AutoSize = True
-        Me.zu10.BackColor = System.Drawing.Color.Black
-        Me.zu10.Font = New System.Drawing.Font("Tahoma", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.zu10.ForeColor = System.Drawing.Color.PaleTurquoise
-        Me.zu10.Location = New System.Drawing.Point(78, 6)
-        Me.zu10.Margin = New System.Windows.Forms.Padding(6, 0, 6, 0)
-        Me.zu10.Name = "zu10"
-        Me.zu10.Padding = New System.Windows.Forms.Padding(2)
-        Me.zu10.Size = New System.Drawing.Size(30, 33)
-        Me.zu10.TabIndex = 37
-        Me.zu10.Text = "1"
-        Me.zu10.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
-        Me.zu10.Visible = False
+        Me.zoom10.AutoSize = True
+        Me.zoom10.BackColor = System.Drawing.Color.Black
+        Me.zoom10.Font = New System.Drawing.Font("Tahoma", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.zoom10.ForeColor = System.Drawing.Color.PaleTurquoise
+        Me.zoom10.Location = New System.Drawing.Point(78, 6)
+        Me.zoom10.Margin = New System.Windows.Forms.Padding(6, 0, 6, 0)
+        Me.zoom10.Name = "zoom10"
+        Me.zoom10.Padding = New System.Windows.Forms.Padding(2)
+        Me.zoom10.Size = New System.Drawing.Size(30, 33)
+        Me.zoom10.TabIndex = 37
+        Me.zoom10.Text = "1"
+        Me.zoom10.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
+        Me.zoom10.Visible = False
         '
         'Label10
         '
@@ -538,19 +538,19 @@ Partial Class Album
         Me.bPlus10.TextAlign = System.Drawing.ContentAlignment.TopRight
         Me.ToolTip1.SetToolTip(Me.bPlus10, "Zoom in")
         '
-        'inf10
+        'openImage10
         '
-        Me.inf10.BackColor = System.Drawing.Color.White
-        Me.inf10.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.inf10.Font = New System.Drawing.Font("Tahoma", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.inf10.Location = New System.Drawing.Point(6, 6)
-        Me.inf10.Margin = New System.Windows.Forms.Padding(6, 0, 6, 0)
-        Me.inf10.Name = "inf10"
-        Me.inf10.Size = New System.Drawing.Size(42, 40)
-        Me.inf10.TabIndex = 40
-        Me.inf10.Text = "..."
-        Me.inf10.TextAlign = System.Drawing.ContentAlignment.TopRight
-        Me.ToolTip1.SetToolTip(Me.inf10, "Open an Image")
+        Me.openImage10.BackColor = System.Drawing.Color.White
+        Me.openImage10.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
+        Me.openImage10.Font = New System.Drawing.Font("Tahoma", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.openImage10.Location = New System.Drawing.Point(6, 6)
+        Me.openImage10.Margin = New System.Windows.Forms.Padding(6, 0, 6, 0)
+        Me.openImage10.Name = "openImage10"
+        Me.openImage10.Size = New System.Drawing.Size(42, 40)
+        Me.openImage10.TabIndex = 40
+        Me.openImage10.Text = "..."
+        Me.openImage10.TextAlign = System.Drawing.ContentAlignment.TopRight
+        Me.ToolTip1.SetToolTip(Me.openImage10, "Open an Image")
         '
         'PictureBox10
         '
@@ -567,11 +567,11 @@ Partial Class Album
         'Panel9
         '
         Me.Panel9.AllowDrop = True
-        Me.Panel9.Controls.Add(Me.zu9)
+        Me.Panel9.Controls.Add(Me.zoom9)
         Me.Panel9.Controls.Add(Me.Label9)
         Me.Panel9.Controls.Add(Me.bMinus9)
         Me.Panel9.Controls.Add(Me.bPlus9)
-        Me.Panel9.Controls.Add(Me.inf9)
+        Me.Panel9.Controls.Add(Me.openImage9)
         Me.Panel9.Controls.Add(Me.PictureBox9)
         Me.Panel9.Enabled = False
         Me.Panel9.Location = New System.Drawing.Point(0, 815)
@@ -581,21 +581,21 @@ Partial Class Album
         Me.Panel9.TabIndex = 41
         Me.Panel9.Visible = False
         '
-        'zu9
+        'zoom9
         '
-        Me.zu9.AutoSize = True
-        Me.zu9.BackColor = System.Drawing.Color.Black
-        Me.zu9.Font = New System.Drawing.Font("Tahoma", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.zu9.ForeColor = System.Drawing.Color.PaleTurquoise
-        Me.zu9.Location = New System.Drawing.Point(78, 6)
-        Me.zu9.Margin = New System.Windows.Forms.Padding(6, 0, 6, 0)
-        Me.zu9.Name = "zu9"
-        Me.zu9.Padding = New System.Windows.Forms.Padding(2)
-        Me.zu9.Size = New System.Drawing.Size(30, 33)
-        Me.zu9.TabIndex = 37
-        Me.zu9.Text = "1"
-        Me.zu9.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
-        Me.zu9.Visible = False
+        Me.zoom9.AutoSize = True
+        Me.zoom9.BackColor = System.Drawing.Color.Black
+        Me.zoom9.Font = New System.Drawing.Font("Tahoma", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.zoom9.ForeColor = System.Drawing.Color.PaleTurquoise
+        Me.zoom9.Location = New System.Drawing.Point(78, 6)
+        Me.zoom9.Margin = New System.Windows.Forms.Padding(6, 0, 6, 0)
+        Me.zoom9.Name = "zoom9"
+        Me.zoom9.Padding = New System.Windows.Forms.Padding(2)
+        Me.zoom9.Size = New System.Drawing.Size(30, 33)
+        Me.zoom9.TabIndex = 37
+        Me.zoom9.Text = "1"
+        Me.zoom9.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
+        Me.zoom9.Visible = False
         '
         'Label9
         '
@@ -645,19 +645,19 @@ Partial Class Album
         Me.bPlus9.TextAlign = System.Drawing.ContentAlignment.TopRight
         Me.ToolTip1.SetToolTip(Me.bPlus9, "Zoom in")
         '
-        'inf9
+        'openImage9
         '
-        Me.inf9.BackColor = System.Drawing.Color.White
-        Me.inf9.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.inf9.Font = New System.Drawing.Font("Tahoma", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.inf9.Location = New System.Drawing.Point(6, 6)
-        Me.inf9.Margin = New System.Windows.Forms.Padding(6, 0, 6, 0)
-        Me.inf9.Name = "inf9"
-        Me.inf9.Size = New System.Drawing.Size(42, 40)
-        Me.inf9.TabIndex = 40
-        Me.inf9.Text = "..."
-        Me.inf9.TextAlign = System.Drawing.ContentAlignment.TopRight
-        Me.ToolTip1.SetToolTip(Me.inf9, "Open an Image")
+        Me.openImage9.BackColor = System.Drawing.Color.White
+        Me.openImage9.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
+        Me.openImage9.Font = New System.Drawing.Font("Tahoma", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.openImage9.Location = New System.Drawing.Point(6, 6)
+        Me.openImage9.Margin = New System.Windows.Forms.Padding(6, 0, 6, 0)
+        Me.openImage9.Name = "openImage9"
+        Me.openImage9.Size = New System.Drawing.Size(42, 40)
+        Me.openImage9.TabIndex = 40
+        Me.openImage9.Text = "..."
+        Me.openImage9.TextAlign = System.Drawing.ContentAlignment.TopRight
+        Me.ToolTip1.SetToolTip(Me.openImage9, "Open an Image")
         '
         'PictureBox9
         '
@@ -674,11 +674,11 @@ Partial Class Album
         'Panel8
         '
         Me.Panel8.AllowDrop = True
-        Me.Panel8.Controls.Add(Me.zu8)
+        Me.Panel8.Controls.Add(Me.zoom8)
         Me.Panel8.Controls.Add(Me.Label8)
         Me.Panel8.Controls.Add(Me.bMinus8)
         Me.Panel8.Controls.Add(Me.bPlus8)
-        Me.Panel8.Controls.Add(Me.inf8)
+        Me.Panel8.Controls.Add(Me.openImage8)
         Me.Panel8.Controls.Add(Me.PictureBox8)
         Me.Panel8.Enabled = False
         Me.Panel8.Location = New System.Drawing.Point(312, 612)
@@ -688,21 +688,21 @@ Partial Class Album
         Me.Panel8.TabIndex = 41
         Me.Panel8.Visible = False
         '
-        'zu8
+        'zoom8
         '
-        Me.zu8.AutoSize = True
-        Me.zu8.BackColor = System.Drawing.Color.Black
-        Me.zu8.Font = New System.Drawing.Font("Tahoma", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.zu8.ForeColor = System.Drawing.Color.PaleTurquoise
-        Me.zu8.Location = New System.Drawing.Point(78, 6)
-        Me.zu8.Margin = New System.Windows.Forms.Padding(6, 0, 6, 0)
-        Me.zu8.Name = "zu8"
-        Me.zu8.Padding = New System.Windows.Forms.Padding(2)
-        Me.zu8.Size = New System.Drawing.Size(30, 33)
-        Me.zu8.TabIndex = 37
-        Me.zu8.Text = "1"
-        Me.zu8.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
-        Me.zu8.Visible = False
+        Me.zoom8.AutoSize = True
+        Me.zoom8.BackColor = System.Drawing.Color.Black
+        Me.zoom8.Font = New System.Drawing.Font("Tahoma", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.zoom8.ForeColor = System.Drawing.Color.PaleTurquoise
+        Me.zoom8.Location = New System.Drawing.Point(78, 6)
+        Me.zoom8.Margin = New System.Windows.Forms.Padding(6, 0, 6, 0)
+        Me.zoom8.Name = "zoom8"
+        Me.zoom8.Padding = New System.Windows.Forms.Padding(2)
+        Me.zoom8.Size = New System.Drawing.Size(30, 33)
+        Me.zoom8.TabIndex = 37
+        Me.zoom8.Text = "1"
+        Me.zoom8.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
+        Me.zoom8.Visible = False
         '
         'Label8
         '
@@ -752,19 +752,19 @@ Partial Class Album
         Me.bPlus8.TextAlign = System.Drawing.ContentAlignment.TopRight
         Me.ToolTip1.SetToolTip(Me.bPlus8, "Zoom in")
         '
-        'inf8
+        'openImage8
         '
-        Me.inf8.BackColor = System.Drawing.Color.White
-        Me.inf8.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.inf8.Font = New System.Drawing.Font("Tahoma", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.inf8.Location = New System.Drawing.Point(6, 6)
-        Me.inf8.Margin = New System.Windows.Forms.Padding(6, 0, 6, 0)
-        Me.inf8.Name = "inf8"
-        Me.inf8.Size = New System.Drawing.Size(42, 40)
-        Me.inf8.TabIndex = 40
-        Me.inf8.Text = "..."
-        Me.inf8.TextAlign = System.Drawing.ContentAlignment.TopRight
-        Me.ToolTip1.SetToolTip(Me.inf8, "Open an Image")
+        Me.openImage8.BackColor = System.Drawing.Color.White
+        Me.openImage8.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
+        Me.openImage8.Font = New System.Drawing.Font("Tahoma", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.openImage8.Location = New System.Drawing.Point(6, 6)
+        Me.openImage8.Margin = New System.Windows.Forms.Padding(6, 0, 6, 0)
+        Me.openImage8.Name = "openImage8"
+        Me.openImage8.Size = New System.Drawing.Size(42, 40)
+        Me.openImage8.TabIndex = 40
+        Me.openImage8.Text = "..."
+        Me.openImage8.TextAlign = System.Drawing.ContentAlignment.TopRight
+        Me.ToolTip1.SetToolTip(Me.openImage8, "Open an Image")
         '
         'PictureBox8
         '
@@ -781,11 +781,11 @@ Partial Class Album
         'Panel7
         '
         Me.Panel7.AllowDrop = True
-        Me.Panel7.Controls.Add(Me.zu7)
+        Me.Panel7.Controls.Add(Me.zoom7)
         Me.Panel7.Controls.Add(Me.Label7)
         Me.Panel7.Controls.Add(Me.bMinus7)
         Me.Panel7.Controls.Add(Me.bPlus7)
-        Me.Panel7.Controls.Add(Me.inf7)
+        Me.Panel7.Controls.Add(Me.openImage7)
         Me.Panel7.Controls.Add(Me.PictureBox7)
         Me.Panel7.Enabled = False
         Me.Panel7.Location = New System.Drawing.Point(0, 612)
@@ -795,21 +795,21 @@ Partial Class Album
         Me.Panel7.TabIndex = 41
         Me.Panel7.Visible = False
         '
-        'zu7
+        'zoom7
         '
-        Me.zu7.AutoSize = True
-        Me.zu7.BackColor = System.Drawing.Color.Black
-        Me.zu7.Font = New System.Drawing.Font("Tahoma", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.zu7.ForeColor = System.Drawing.Color.PaleTurquoise
-        Me.zu7.Location = New System.Drawing.Point(78, 6)
-        Me.zu7.Margin = New System.Windows.Forms.Padding(6, 0, 6, 0)
-        Me.zu7.Name = "zu7"
-        Me.zu7.Padding = New System.Windows.Forms.Padding(2)
-        Me.zu7.Size = New System.Drawing.Size(30, 33)
-        Me.zu7.TabIndex = 37
-        Me.zu7.Text = "1"
-        Me.zu7.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
-        Me.zu7.Visible = False
+        Me.zoom7.AutoSize = True
+        Me.zoom7.BackColor = System.Drawing.Color.Black
+        Me.zoom7.Font = New System.Drawing.Font("Tahoma", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.zoom7.ForeColor = System.Drawing.Color.PaleTurquoise
+        Me.zoom7.Location = New System.Drawing.Point(78, 6)
+        Me.zoom7.Margin = New System.Windows.Forms.Padding(6, 0, 6, 0)
+        Me.zoom7.Name = "zoom7"
+        Me.zoom7.Padding = New System.Windows.Forms.Padding(2)
+        Me.zoom7.Size = New System.Drawing.Size(30, 33)
+        Me.zoom7.TabIndex = 37
+        Me.zoom7.Text = "1"
+        Me.zoom7.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
+        Me.zoom7.Visible = False
         '
         'Label7
         '
@@ -859,19 +859,19 @@ Partial Class Album
         Me.bPlus7.TextAlign = System.Drawing.ContentAlignment.TopRight
         Me.ToolTip1.SetToolTip(Me.bPlus7, "Zoom in")
         '
-        'inf7
+        'openImage7
         '
-        Me.inf7.BackColor = System.Drawing.Color.White
-        Me.inf7.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.inf7.Font = New System.Drawing.Font("Tahoma", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.inf7.Location = New System.Drawing.Point(6, 6)
-        Me.inf7.Margin = New System.Windows.Forms.Padding(6, 0, 6, 0)
-        Me.inf7.Name = "inf7"
-        Me.inf7.Size = New System.Drawing.Size(42, 40)
-        Me.inf7.TabIndex = 40
-        Me.inf7.Text = "..."
-        Me.inf7.TextAlign = System.Drawing.ContentAlignment.TopRight
-        Me.ToolTip1.SetToolTip(Me.inf7, "Open an Image")
+        Me.openImage7.BackColor = System.Drawing.Color.White
+        Me.openImage7.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
+        Me.openImage7.Font = New System.Drawing.Font("Tahoma", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.openImage7.Location = New System.Drawing.Point(6, 6)
+        Me.openImage7.Margin = New System.Windows.Forms.Padding(6, 0, 6, 0)
+        Me.openImage7.Name = "openImage7"
+        Me.openImage7.Size = New System.Drawing.Size(42, 40)
+        Me.openImage7.TabIndex = 40
+        Me.openImage7.Text = "..."
+        Me.openImage7.TextAlign = System.Drawing.ContentAlignment.TopRight
+        Me.ToolTip1.SetToolTip(Me.openImage7, "Open an Image")
         '
         'PictureBox7
         '
@@ -888,11 +888,11 @@ Partial Class Album
         'Panel6
         '
         Me.Panel6.AllowDrop = True
-        Me.Panel6.Controls.Add(Me.zu6)
+        Me.Panel6.Controls.Add(Me.zoom6)
         Me.Panel6.Controls.Add(Me.Label6)
         Me.Panel6.Controls.Add(Me.bMinus6)
         Me.Panel6.Controls.Add(Me.bPlus6)
-        Me.Panel6.Controls.Add(Me.inf6)
+        Me.Panel6.Controls.Add(Me.openImage6)
         Me.Panel6.Controls.Add(Me.PictureBox6)
         Me.Panel6.Enabled = False
         Me.Panel6.Location = New System.Drawing.Point(312, 408)
@@ -902,21 +902,21 @@ Partial Class Album
         Me.Panel6.TabIndex = 41
         Me.Panel6.Visible = False
         '
-        'zu6
+        'zoom6
         '
-        Me.zu6.AutoSize = True
-        Me.zu6.BackColor = System.Drawing.Color.Black
-        Me.zu6.Font = New System.Drawing.Font("Tahoma", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.zu6.ForeColor = System.Drawing.Color.PaleTurquoise
-        Me.zu6.Location = New System.Drawing.Point(78, 6)
-        Me.zu6.Margin = New System.Windows.Forms.Padding(6, 0, 6, 0)
-        Me.zu6.Name = "zu6"
-        Me.zu6.Padding = New System.Windows.Forms.Padding(2)
-        Me.zu6.Size = New System.Drawing.Size(30, 33)
-        Me.zu6.TabIndex = 37
-        Me.zu6.Text = "1"
-        Me.zu6.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
-        Me.zu6.Visible = False
+        Me.zoom6.AutoSize = True
+        Me.zoom6.BackColor = System.Drawing.Color.Black
+        Me.zoom6.Font = New System.Drawing.Font("Tahoma", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.zoom6.ForeColor = System.Drawing.Color.PaleTurquoise
+        Me.zoom6.Location = New System.Drawing.Point(78, 6)
+        Me.zoom6.Margin = New System.Windows.Forms.Padding(6, 0, 6, 0)
+        Me.zoom6.Name = "zoom6"
+        Me.zoom6.Padding = New System.Windows.Forms.Padding(2)
+        Me.zoom6.Size = New System.Drawing.Size(30, 33)
+        Me.zoom6.TabIndex = 37
+        Me.zoom6.Text = "1"
+        Me.zoom6.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
+        Me.zoom6.Visible = False
         '
         'Label6
         '
@@ -966,19 +966,19 @@ Partial Class Album
         Me.bPlus6.TextAlign = System.Drawing.ContentAlignment.TopRight
         Me.ToolTip1.SetToolTip(Me.bPlus6, "Zoom in")
         '
-        'inf6
+        'openImage6
         '
-        Me.inf6.BackColor = System.Drawing.Color.White
-        Me.inf6.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.inf6.Font = New System.Drawing.Font("Tahoma", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.inf6.Location = New System.Drawing.Point(6, 6)
-        Me.inf6.Margin = New System.Windows.Forms.Padding(6, 0, 6, 0)
-        Me.inf6.Name = "inf6"
-        Me.inf6.Size = New System.Drawing.Size(42, 40)
-        Me.inf6.TabIndex = 40
-        Me.inf6.Text = "..."
-        Me.inf6.TextAlign = System.Drawing.ContentAlignment.TopRight
-        Me.ToolTip1.SetToolTip(Me.inf6, "Open an Image")
+        Me.openImage6.BackColor = System.Drawing.Color.White
+        Me.openImage6.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
+        Me.openImage6.Font = New System.Drawing.Font("Tahoma", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.openImage6.Location = New System.Drawing.Point(6, 6)
+        Me.openImage6.Margin = New System.Windows.Forms.Padding(6, 0, 6, 0)
+        Me.openImage6.Name = "openImage6"
+        Me.openImage6.Size = New System.Drawing.Size(42, 40)
+        Me.openImage6.TabIndex = 40
+        Me.openImage6.Text = "..."
+        Me.openImage6.TextAlign = System.Drawing.ContentAlignment.TopRight
+        Me.ToolTip1.SetToolTip(Me.openImage6, "Open an Image")
         '
         'PictureBox6
         '
@@ -995,11 +995,11 @@ Partial Class Album
         'Panel5
         '
         Me.Panel5.AllowDrop = True
-        Me.Panel5.Controls.Add(Me.zu5)
+        Me.Panel5.Controls.Add(Me.zoom5)
         Me.Panel5.Controls.Add(Me.Label5)
         Me.Panel5.Controls.Add(Me.bMinus5)
         Me.Panel5.Controls.Add(Me.bPlus5)
-        Me.Panel5.Controls.Add(Me.inf5)
+        Me.Panel5.Controls.Add(Me.openImage5)
         Me.Panel5.Controls.Add(Me.PictureBox5)
         Me.Panel5.Enabled = False
         Me.Panel5.Location = New System.Drawing.Point(0, 408)
@@ -1009,21 +1009,21 @@ Partial Class Album
         Me.Panel5.TabIndex = 41
         Me.Panel5.Visible = False
         '
-        'zu5
+        'zoom5
         '
-        Me.zu5.AutoSize = True
-        Me.zu5.BackColor = System.Drawing.Color.Black
-        Me.zu5.Font = New System.Drawing.Font("Tahoma", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.zu5.ForeColor = System.Drawing.Color.PaleTurquoise
-        Me.zu5.Location = New System.Drawing.Point(78, 6)
-        Me.zu5.Margin = New System.Windows.Forms.Padding(6, 0, 6, 0)
-        Me.zu5.Name = "zu5"
-        Me.zu5.Padding = New System.Windows.Forms.Padding(2)
-        Me.zu5.Size = New System.Drawing.Size(30, 33)
-        Me.zu5.TabIndex = 37
-        Me.zu5.Text = "1"
-        Me.zu5.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
-        Me.zu5.Visible = False
+        Me.zoom5.AutoSize = True
+        Me.zoom5.BackColor = System.Drawing.Color.Black
+        Me.zoom5.Font = New System.Drawing.Font("Tahoma", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.zoom5.ForeColor = System.Drawing.Color.PaleTurquoise
+        Me.zoom5.Location = New System.Drawing.Point(78, 6)
+        Me.zoom5.Margin = New System.Windows.Forms.Padding(6, 0, 6, 0)
+        Me.zoom5.Name = "zoom5"
+        Me.zoom5.Padding = New System.Windows.Forms.Padding(2)
+        Me.zoom5.Size = New System.Drawing.Size(30, 33)
+        Me.zoom5.TabIndex = 37
+        Me.zoom5.Text = "1"
+        Me.zoom5.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
+        Me.zoom5.Visible = False
         '
         'Label5
         '
@@ -1073,19 +1073,19 @@ Partial Class Album
         Me.bPlus5.TextAlign = System.Drawing.ContentAlignment.TopRight
         Me.ToolTip1.SetToolTip(Me.bPlus5, "Zoom in")
         '
-        'inf5
+        'openImage5
         '
-        Me.inf5.BackColor = System.Drawing.Color.White
-        Me.inf5.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.inf5.Font = New System.Drawing.Font("Tahoma", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.inf5.Location = New System.Drawing.Point(6, 6)
-        Me.inf5.Margin = New System.Windows.Forms.Padding(6, 0, 6, 0)
-        Me.inf5.Name = "inf5"
-        Me.inf5.Size = New System.Drawing.Size(42, 40)
-        Me.inf5.TabIndex = 40
-        Me.inf5.Text = "..."
-        Me.inf5.TextAlign = System.Drawing.ContentAlignment.TopRight
-        Me.ToolTip1.SetToolTip(Me.inf5, "Open an Image")
+        Me.openImage5.BackColor = System.Drawing.Color.White
+        Me.openImage5.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
+        Me.openImage5.Font = New System.Drawing.Font("Tahoma", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.openImage5.Location = New System.Drawing.Point(6, 6)
+        Me.openImage5.Margin = New System.Windows.Forms.Padding(6, 0, 6, 0)
+        Me.openImage5.Name = "openImage5"
+        Me.openImage5.Size = New System.Drawing.Size(42, 40)
+        Me.openImage5.TabIndex = 40
+        Me.openImage5.Text = "..."
+        Me.openImage5.TextAlign = System.Drawing.ContentAlignment.TopRight
+        Me.ToolTip1.SetToolTip(Me.openImage5, "Open an Image")
         '
         'PictureBox5
         '
@@ -1102,11 +1102,11 @@ Partial Class Album
         'Panel4
         '
         Me.Panel4.AllowDrop = True
-        Me.Panel4.Controls.Add(Me.zu4)
+        Me.Panel4.Controls.Add(Me.zoom4)
         Me.Panel4.Controls.Add(Me.Label4)
         Me.Panel4.Controls.Add(Me.bMinus4)
         Me.Panel4.Controls.Add(Me.bPlus4)
-        Me.Panel4.Controls.Add(Me.inf4)
+        Me.Panel4.Controls.Add(Me.openImage4)
         Me.Panel4.Controls.Add(Me.PictureBox4)
         Me.Panel4.Enabled = False
         Me.Panel4.Location = New System.Drawing.Point(312, 204)
@@ -1116,21 +1116,21 @@ Partial Class Album
         Me.Panel4.TabIndex = 41
         Me.Panel4.Visible = False
         '
-        'zu4
+        'zoom4
         '
-        Me.zu4.AutoSize = True
-        Me.zu4.BackColor = System.Drawing.Color.Black
-        Me.zu4.Font = New System.Drawing.Font("Tahoma", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.zu4.ForeColor = System.Drawing.Color.PaleTurquoise
-        Me.zu4.Location = New System.Drawing.Point(78, 6)
-        Me.zu4.Margin = New System.Windows.Forms.Padding(6, 0, 6, 0)
-        Me.zu4.Name = "zu4"
-        Me.zu4.Padding = New System.Windows.Forms.Padding(2)
-        Me.zu4.Size = New System.Drawing.Size(30, 33)
-        Me.zu4.TabIndex = 37
-        Me.zu4.Text = "1"
-        Me.zu4.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
-        Me.zu4.Visible = False
+        Me.zoom4.AutoSize = True
+        Me.zoom4.BackColor = System.Drawing.Color.Black
+        Me.zoom4.Font = New System.Drawing.Font("Tahoma", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.zoom4.ForeColor = System.Drawing.Color.PaleTurquoise
+        Me.zoom4.Location = New System.Drawing.Point(78, 6)
+        Me.zoom4.Margin = New System.Windows.Forms.Padding(6, 0, 6, 0)
+        Me.zoom4.Name = "zoom4"
+        Me.zoom4.Padding = New System.Windows.Forms.Padding(2)
+        Me.zoom4.Size = New System.Drawing.Size(30, 33)
+        Me.zoom4.TabIndex = 37
+        Me.zoom4.Text = "1"
+        Me.zoom4.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
+        Me.zoom4.Visible = False
         '
         'Label4
         '
@@ -1180,19 +1180,19 @@ Partial Class Album
         Me.bPlus4.TextAlign = System.Drawing.ContentAlignment.TopRight
         Me.ToolTip1.SetToolTip(Me.bPlus4, "Zoom in")
         '
-        'inf4
+        'openImage4
         '
-        Me.inf4.BackColor = System.Drawing.Color.White
-        Me.inf4.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.inf4.Font = New System.Drawing.Font("Tahoma", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.inf4.Location = New System.Drawing.Point(6, 6)
-        Me.inf4.Margin = New System.Windows.Forms.Padding(6, 0, 6, 0)
-        Me.inf4.Name = "inf4"
-        Me.inf4.Size = New System.Drawing.Size(42, 40)
-        Me.inf4.TabIndex = 40
-        Me.inf4.Text = "..."
-        Me.inf4.TextAlign = System.Drawing.ContentAlignment.TopRight
-        Me.ToolTip1.SetToolTip(Me.inf4, "Open an Image")
+        Me.openImage4.BackColor = System.Drawing.Color.White
+        Me.openImage4.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
+        Me.openImage4.Font = New System.Drawing.Font("Tahoma", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.openImage4.Location = New System.Drawing.Point(6, 6)
+        Me.openImage4.Margin = New System.Windows.Forms.Padding(6, 0, 6, 0)
+        Me.openImage4.Name = "openImage4"
+        Me.openImage4.Size = New System.Drawing.Size(42, 40)
+        Me.openImage4.TabIndex = 40
+        Me.openImage4.Text = "..."
+        Me.openImage4.TextAlign = System.Drawing.ContentAlignment.TopRight
+        Me.ToolTip1.SetToolTip(Me.openImage4, "Open an Image")
         '
         'PictureBox4
         '
@@ -1209,11 +1209,11 @@ Partial Class Album
         'Panel3
         '
         Me.Panel3.AllowDrop = True
-        Me.Panel3.Controls.Add(Me.zu3)
+        Me.Panel3.Controls.Add(Me.zoom3)
         Me.Panel3.Controls.Add(Me.Label3)
         Me.Panel3.Controls.Add(Me.bMinus3)
         Me.Panel3.Controls.Add(Me.bPlus3)
-        Me.Panel3.Controls.Add(Me.inf3)
+        Me.Panel3.Controls.Add(Me.openImage3)
         Me.Panel3.Controls.Add(Me.PictureBox3)
         Me.Panel3.Enabled = False
         Me.Panel3.Location = New System.Drawing.Point(0, 204)
@@ -1223,21 +1223,21 @@ Partial Class Album
         Me.Panel3.TabIndex = 41
         Me.Panel3.Visible = False
         '
-        'zu3
+        'zoom3
         '
-        Me.zu3.AutoSize = True
-        Me.zu3.BackColor = System.Drawing.Color.Black
-        Me.zu3.Font = New System.Drawing.Font("Tahoma", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.zu3.ForeColor = System.Drawing.Color.PaleTurquoise
-        Me.zu3.Location = New System.Drawing.Point(78, 6)
-        Me.zu3.Margin = New System.Windows.Forms.Padding(6, 0, 6, 0)
-        Me.zu3.Name = "zu3"
-        Me.zu3.Padding = New System.Windows.Forms.Padding(2)
-        Me.zu3.Size = New System.Drawing.Size(30, 33)
-        Me.zu3.TabIndex = 37
-        Me.zu3.Text = "1"
-        Me.zu3.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
-        Me.zu3.Visible = False
+        Me.zoom3.AutoSize = True
+        Me.zoom3.BackColor = System.Drawing.Color.Black
+        Me.zoom3.Font = New System.Drawing.Font("Tahoma", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.zoom3.ForeColor = System.Drawing.Color.PaleTurquoise
+        Me.zoom3.Location = New System.Drawing.Point(78, 6)
+        Me.zoom3.Margin = New System.Windows.Forms.Padding(6, 0, 6, 0)
+        Me.zoom3.Name = "zoom3"
+        Me.zoom3.Padding = New System.Windows.Forms.Padding(2)
+        Me.zoom3.Size = New System.Drawing.Size(30, 33)
+        Me.zoom3.TabIndex = 37
+        Me.zoom3.Text = "1"
+        Me.zoom3.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
+        Me.zoom3.Visible = False
         '
         'Label3
         '
@@ -1287,19 +1287,19 @@ Partial Class Album
         Me.bPlus3.TextAlign = System.Drawing.ContentAlignment.TopRight
         Me.ToolTip1.SetToolTip(Me.bPlus3, "Zoom in")
         '
-        'inf3
+        'openImage3
         '
-        Me.inf3.BackColor = System.Drawing.Color.White
-        Me.inf3.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.inf3.Font = New System.Drawing.Font("Tahoma", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.inf3.Location = New System.Drawing.Point(6, 6)
-        Me.inf3.Margin = New System.Windows.Forms.Padding(6, 0, 6, 0)
-        Me.inf3.Name = "inf3"
-        Me.inf3.Size = New System.Drawing.Size(42, 40)
-        Me.inf3.TabIndex = 40
-        Me.inf3.Text = "..."
-        Me.inf3.TextAlign = System.Drawing.ContentAlignment.TopRight
-        Me.ToolTip1.SetToolTip(Me.inf3, "Open an Image")
+        Me.openImage3.BackColor = System.Drawing.Color.White
+        Me.openImage3.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
+        Me.openImage3.Font = New System.Drawing.Font("Tahoma", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.openImage3.Location = New System.Drawing.Point(6, 6)
+        Me.openImage3.Margin = New System.Windows.Forms.Padding(6, 0, 6, 0)
+        Me.openImage3.Name = "openImage3"
+        Me.openImage3.Size = New System.Drawing.Size(42, 40)
+        Me.openImage3.TabIndex = 40
+        Me.openImage3.Text = "..."
+        Me.openImage3.TextAlign = System.Drawing.ContentAlignment.TopRight
+        Me.ToolTip1.SetToolTip(Me.openImage3, "Open an Image")
         '
         'PictureBox3
         '
@@ -1316,11 +1316,11 @@ Partial Class Album
         'Panel2
         '
         Me.Panel2.AllowDrop = True
-        Me.Panel2.Controls.Add(Me.zu2)
+        Me.Panel2.Controls.Add(Me.zoom2)
         Me.Panel2.Controls.Add(Me.Label2)
         Me.Panel2.Controls.Add(Me.bMinus2)
         Me.Panel2.Controls.Add(Me.bPlus2)
-        Me.Panel2.Controls.Add(Me.inf2)
+        Me.Panel2.Controls.Add(Me.openImage2)
         Me.Panel2.Controls.Add(Me.PictureBox2)
         Me.Panel2.Enabled = False
         Me.Panel2.Location = New System.Drawing.Point(312, 0)
@@ -1330,21 +1330,21 @@ Partial Class Album
         Me.Panel2.TabIndex = 2
         Me.Panel2.Visible = False
         '
-        'zu2
+        'zoom2
         '
-        Me.zu2.AutoSize = True
-        Me.zu2.BackColor = System.Drawing.Color.Black
-        Me.zu2.Font = New System.Drawing.Font("Tahoma", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.zu2.ForeColor = System.Drawing.Color.PaleTurquoise
-        Me.zu2.Location = New System.Drawing.Point(78, 6)
-        Me.zu2.Margin = New System.Windows.Forms.Padding(6, 0, 6, 0)
-        Me.zu2.Name = "zu2"
-        Me.zu2.Padding = New System.Windows.Forms.Padding(2)
-        Me.zu2.Size = New System.Drawing.Size(30, 33)
-        Me.zu2.TabIndex = 37
-        Me.zu2.Text = "1"
-        Me.zu2.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
-        Me.zu2.Visible = False
+        Me.zoom2.AutoSize = True
+        Me.zoom2.BackColor = System.Drawing.Color.Black
+        Me.zoom2.Font = New System.Drawing.Font("Tahoma", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.zoom2.ForeColor = System.Drawing.Color.PaleTurquoise
+        Me.zoom2.Location = New System.Drawing.Point(78, 6)
+        Me.zoom2.Margin = New System.Windows.Forms.Padding(6, 0, 6, 0)
+        Me.zoom2.Name = "zoom2"
+        Me.zoom2.Padding = New System.Windows.Forms.Padding(2)
+        Me.zoom2.Size = New System.Drawing.Size(30, 33)
+        Me.zoom2.TabIndex = 37
+        Me.zoom2.Text = "1"
+        Me.zoom2.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
+        Me.zoom2.Visible = False
         '
         'Label2
         '
@@ -1394,19 +1394,19 @@ Partial Class Album
         Me.bPlus2.TextAlign = System.Drawing.ContentAlignment.TopRight
         Me.ToolTip1.SetToolTip(Me.bPlus2, "Zoom in")
         '
-        'inf2
+        'openImage2
         '
-        Me.inf2.BackColor = System.Drawing.Color.White
-        Me.inf2.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.inf2.Font = New System.Drawing.Font("Tahoma", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.inf2.Location = New System.Drawing.Point(6, 6)
-        Me.inf2.Margin = New System.Windows.Forms.Padding(6, 0, 6, 0)
-        Me.inf2.Name = "inf2"
-        Me.inf2.Size = New System.Drawing.Size(42, 40)
-        Me.inf2.TabIndex = 40
-        Me.inf2.Text = "..."
-        Me.inf2.TextAlign = System.Drawing.ContentAlignment.TopRight
-        Me.ToolTip1.SetToolTip(Me.inf2, "Open an Image")
+        Me.openImage2.BackColor = System.Drawing.Color.White
+        Me.openImage2.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
+        Me.openImage2.Font = New System.Drawing.Font("Tahoma", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.openImage2.Location = New System.Drawing.Point(6, 6)
+        Me.openImage2.Margin = New System.Windows.Forms.Padding(6, 0, 6, 0)
+        Me.openImage2.Name = "openImage2"
+        Me.openImage2.Size = New System.Drawing.Size(42, 40)
+        Me.openImage2.TabIndex = 40
+        Me.openImage2.Text = "..."
+        Me.openImage2.TextAlign = System.Drawing.ContentAlignment.TopRight
+        Me.ToolTip1.SetToolTip(Me.openImage2, "Open an Image")
         '
         'PictureBox2
         '

@@ -5,7 +5,7 @@ Partial Public Class Album
     ''' Loads a picture from the file dialog into frame 2, sized to cover Panel2 and centred in it.
     ''' Frames 3 to 5 and the drop handlers repeat these same steps.
     ''' </summary>
-    Private Sub inf2_Click(sender As Object, e As EventArgs) Handles inf2.MouseClick
+    Private Sub openImage2_Click(sender As Object, e As EventArgs) Handles openImage2.MouseClick
         ' This is set on every click, so each dialog opens on the desktop.
         OpenFileDialog1.InitialDirectory = My.Computer.FileSystem.SpecialDirectories.Desktop
         Dim copyGraphics As Graphics
@@ -58,8 +58,8 @@ Partial Public Class Album
             fittedHeights.SetValue(PictureBox2.Height, 0)
             ' The label text is the zoom level itself. The plus and minus handlers read it back,
             ' so a new picture must restart it at 1.
-            zu2.Text = 1
-            zu2.Visible = True
+            zoom2.Text = 1
+            zoom2.Visible = True
             Label2.Visible = True
             bPlus2.Enabled = True
             bMinus2.Enabled = True
@@ -102,13 +102,13 @@ Partial Public Class Album
 
     Private Sub bPlus2_Click(sender As Object, e As EventArgs) Handles bPlus2.Click
         ' The label value bounds the zoom: steps of 0.1 are allowed only while it is below 2.
-        Dim zoom As Decimal = zu2.Text
+        Dim zoom As Decimal = zoom2.Text
         ' Each step is a tenth of the current size, not of the fitted size, so steps compound. A
         ' 355-wide box becomes 355 + 35.5 = 390.5, stored as 390.
         Dim dw As Decimal = PictureBox2.Width / 10
         Dim dh As Decimal = PictureBox2.Height / 10
         If zoom < 2 Then
-            zu2.Text = zoom + 0.1
+            zoom2.Text = zoom + 0.1
             ' Only the size changes. Left and Top stay put, so the picture grows to the right and
             ' down until the next drag release clamps it.
             PictureBox2.Width = PictureBox2.Width + dw
@@ -118,13 +118,13 @@ Partial Public Class Album
 
     Private Sub bMinus2_Click(sender As Object, e As EventArgs) Handles bMinus2.Click
         ' The value is read back from the label text, so it must still parse as a number.
-        Dim zoom As Decimal = zu2.Text
+        Dim zoom As Decimal = zoom2.Text
         Dim dw As Decimal = PictureBox2.Width / 11
         Dim dh As Decimal = PictureBox2.Height / 11
         ' Zooming out is allowed only while the label value is above 1. A step removes an eleventh
         ' of the current size, which undoes one step in, so 390 shrinks back to 355.
         If zoom > 1 Then
-            zu2.Text = zoom - 0.1
+            zoom2.Text = zoom - 0.1
             PictureBox2.Width = PictureBox2.Width - dw
             PictureBox2.Height = PictureBox2.Height - dh
         End If
@@ -176,8 +176,8 @@ Partial Public Class Album
                 PictureBox3.BackgroundImage = photo
                 fittedWidths.SetValue(PictureBox3.Width, 0)
                 fittedHeights.SetValue(PictureBox3.Height, 0)
-                zu3.Text = 1
-                zu3.Visible = True
+                zoom3.Text = 1
+                zoom3.Visible = True
                 Label3.Visible = True
                 bPlus3.Enabled = True
                 bMinus3.Enabled = True
@@ -188,9 +188,9 @@ Partial Public Class Album
     End Sub
 
     ''' <summary>
-    ''' Loads a picture for frame 3 from the dialog, in the same way as inf2_Click.
+    ''' Loads a picture for frame 3 from the dialog, in the same way as openImage2_Click.
     ''' </summary>
-    Private Sub inf3_Click(sender As Object, e As EventArgs) Handles inf3.MouseClick
+    Private Sub openImage3_Click(sender As Object, e As EventArgs) Handles openImage3.MouseClick
         OpenFileDialog1.InitialDirectory = My.Computer.FileSystem.SpecialDirectories.Desktop
         Dim copyGraphics As Graphics
         Dim imageHeight As Integer
@@ -227,8 +227,8 @@ Partial Public Class Album
             PictureBox3.BackgroundImage = photo
             fittedWidths.SetValue(PictureBox3.Width, 0)
             fittedHeights.SetValue(PictureBox3.Height, 0)
-            zu3.Text = 1
-            zu3.Visible = True
+            zoom3.Text = 1
+            zoom3.Visible = True
             Label3.Visible = True
             bPlus3.Enabled = True
             bMinus3.Enabled = True
@@ -264,11 +264,11 @@ Partial Public Class Album
 
     Private Sub bPlus3_Click(sender As Object, e As EventArgs) Handles bPlus3.Click
         ' Uses the same zoom rules as bPlus2_Click.
-        Dim zoom As Decimal = zu3.Text
+        Dim zoom As Decimal = zoom3.Text
         Dim dw As Decimal = PictureBox3.Width / 10
         Dim dh As Decimal = PictureBox3.Height / 10
         If zoom < 2 Then
-            zu3.Text = zoom + 0.1
+            zoom3.Text = zoom + 0.1
             PictureBox3.Width = PictureBox3.Width + dw
             PictureBox3.Height = PictureBox3.Height + dh
         End If
@@ -276,11 +276,11 @@ Partial Public Class Album
 
     Private Sub bMinus3_Click(sender As Object, e As EventArgs) Handles bMinus3.Click
         ' Uses the same zoom rules as bMinus2_Click.
-        Dim zoom As Decimal = zu3.Text
+        Dim zoom As Decimal = zoom3.Text
         Dim dw As Decimal = PictureBox3.Width / 11
         Dim dh As Decimal = PictureBox3.Height / 11
         If zoom > 1 Then
-            zu3.Text = zoom - 0.1
+            zoom3.Text = zoom - 0.1
             PictureBox3.Width = PictureBox3.Width - dw
             PictureBox3.Height = PictureBox3.Height - dh
         End If
@@ -328,8 +328,8 @@ Partial Public Class Album
                 PictureBox4.BackgroundImage = photo
                 fittedWidths.SetValue(PictureBox4.Width, 0)
                 fittedHeights.SetValue(PictureBox4.Height, 0)
-                zu4.Text = 1
-                zu4.Visible = True
+                zoom4.Text = 1
+                zoom4.Visible = True
                 Label4.Visible = True
                 bPlus4.Enabled = True
                 bMinus4.Enabled = True
@@ -340,9 +340,9 @@ Partial Public Class Album
     End Sub
 
     ''' <summary>
-    ''' Loads a picture for frame 4 from the dialog, in the same way as inf2_Click.
+    ''' Loads a picture for frame 4 from the dialog, in the same way as openImage2_Click.
     ''' </summary>
-    Private Sub inf4_Click(sender As Object, e As EventArgs) Handles inf4.MouseClick
+    Private Sub openImage4_Click(sender As Object, e As EventArgs) Handles openImage4.MouseClick
         OpenFileDialog1.InitialDirectory = My.Computer.FileSystem.SpecialDirectories.Desktop
         Dim copyGraphics As Graphics
         Dim imageHeight As Integer
@@ -379,8 +379,8 @@ Partial Public Class Album
             PictureBox4.BackgroundImage = photo
             fittedWidths.SetValue(PictureBox4.Width, 0)
             fittedHeights.SetValue(PictureBox4.Height, 0)
-            zu4.Text = 1
-            zu4.Visible = True
+            zoom4.Text = 1
+            zoom4.Visible = True
             Label4.Visible = True
             bPlus4.Enabled = True
             bMinus4.Enabled = True
@@ -414,22 +414,22 @@ Partial Public Class Album
     End Sub
 
     Private Sub bPlus4_Click(sender As Object, e As EventArgs) Handles bPlus4.Click
-        Dim zoom As Decimal = zu4.Text
+        Dim zoom As Decimal = zoom4.Text
         Dim dw As Decimal = PictureBox4.Width / 10
         Dim dh As Decimal = PictureBox4.Height / 10
         If zoom < 2 Then
-            zu4.Text = zoom + 0.1
+            zoom4.Text = zoom + 0.1
             PictureBox4.Width = PictureBox4.Width + dw
             PictureBox4.Height = PictureBox4.Height + dh
         End If
     End Sub
 
     Private Sub bMinus4_Click(sender As Object, e As EventArgs) Handles bMinus4.Click
-        Dim zoom As Decimal = zu4.Text
+        Dim zoom As Decimal = zoom4.Text
         Dim dw As Decimal = PictureBox4.Width / 11
         Dim dh As Decimal = PictureBox4.Height / 11
         If zoom > 1 Then
-            zu4.Text = zoom - 0.1
+            zoom4.Text = zoom - 0.1
             PictureBox4.Width = PictureBox4.Width - dw
             PictureBox4.Height = PictureBox4.Height - dh
         End If
@@ -477,8 +477,8 @@ Partial Public Class Album
                 PictureBox5.BackgroundImage = photo
                 fittedWidths.SetValue(PictureBox5.Width, 0)
                 fittedHeights.SetValue(PictureBox5.Height, 0)
-                zu5.Text = 1
-                zu5.Visible = True
+                zoom5.Text = 1
+                zoom5.Visible = True
                 Label5.Visible = True
                 bPlus5.Enabled = True
                 bMinus5.Enabled = True
@@ -488,9 +488,9 @@ Partial Public Class Album
         End If
     End Sub
     ''' <summary>
-    ''' Loads a picture for frame 5 from the dialog, in the same way as inf2_Click.
+    ''' Loads a picture for frame 5 from the dialog, in the same way as openImage2_Click.
     ''' </summary>
-    Private Sub inf5_Click(sender As Object, e As EventArgs) Handles inf5.MouseClick
+    Private Sub openImage5_Click(sender As Object, e As EventArgs) Handles openImage5.MouseClick
         OpenFileDialog1.InitialDirectory = My.Computer.FileSystem.SpecialDirectories.Desktop
         Dim copyGraphics As Graphics
         Dim imageHeight As Integer
@@ -527,8 +527,8 @@ Partial Public Class Album
             PictureBox5.BackgroundImage = photo
             fittedWidths.SetValue(PictureBox5.Width, 0)
             fittedHeights.SetValue(PictureBox5.Height, 0)
-            zu5.Text = 1
-            zu5.Visible = True
+            zoom5.Text = 1
+            zoom5.Visible = True
             Label5.Visible = True
             bPlus5.Enabled = True
             bMinus5.Enabled = True

@@ -38,11 +38,11 @@ Partial Public Class Album
         Dim zoom As Decimal
         Dim dw As Decimal
         Dim dh As Decimal
-        zoom = CDec(zu5.Text)
+        zoom = CDec(zoom5.Text)
         dw = PictureBox5.Width / 10
         dh = PictureBox5.Height / 10
         If zoom < 2 Then
-            zu5.Text = CDbl(zoom) + 0.1
+            zoom5.Text = CDbl(zoom) + 0.1
             PictureBox5.Width = CInt(PictureBox5.Width + dw)
             PictureBox5.Height = CInt(PictureBox5.Height + dh)
         End If
@@ -54,11 +54,11 @@ Partial Public Class Album
         Dim zoom As Decimal
         Dim dw As Decimal
         Dim dh As Decimal
-        zoom = CDec(zu5.Text)
+        zoom = CDec(zoom5.Text)
         dw = PictureBox5.Width / 11
         dh = PictureBox5.Height / 11
         If zoom > 1 Then
-            zu5.Text = CDbl(zoom) - 0.1
+            zoom5.Text = CDbl(zoom) - 0.1
             PictureBox5.Width = CInt(PictureBox5.Width - dw)
             PictureBox5.Height = CInt(PictureBox5.Height - dh)
         End If
@@ -107,8 +107,8 @@ Partial Public Class Album
                 fittedHeights.SetValue(PictureBox6.Height, 0)
                 ' A new image always restarts at factor 1 and the fitted size, and the zoom steps
                 ' of the previous image are dropped.
-                zu6.Text = 1
-                zu6.Visible = True
+                zoom6.Text = 1
+                zoom6.Visible = True
                 Label6.Visible = True
                 ' The zoom buttons only work once the frame holds an image.
                 bPlus6.Enabled = True
@@ -122,7 +122,7 @@ Partial Public Class Album
     ''' This loads the same way as a drop onto Panel6, but the file is chosen in a dialog that opens
     ''' on the desktop. Cancel changes nothing.
     ''' </summary>
-    Private Sub inf6_Click(sender As System.Object, e As System.EventArgs) Handles inf6.MouseClick
+    Private Sub openImage6_Click(sender As System.Object, e As System.EventArgs) Handles openImage6.MouseClick
         OpenFileDialog1.InitialDirectory = My.Computer.FileSystem.SpecialDirectories.Desktop
         If OpenFileDialog1.ShowDialog() = DialogResult.OK Then
             Dim img As Image = Image.FromFile(OpenFileDialog1.FileName)
@@ -149,8 +149,8 @@ Partial Public Class Album
             PictureBox6.BackgroundImage = bmp
             fittedWidths.SetValue(PictureBox6.Width, 0)
             fittedHeights.SetValue(PictureBox6.Height, 0)
-            zu6.Text = 1
-            zu6.Visible = True
+            zoom6.Text = 1
+            zoom6.Visible = True
             Label6.Visible = True
             bPlus6.Enabled = True
             bMinus6.Enabled = True
@@ -206,7 +206,7 @@ Partial Public Class Album
         Dim dh As Decimal
         ' The label text holds the zoom state. It is written and read back using the current
         ' culture's number format.
-        zoom = CDec(zu6.Text)
+        zoom = CDec(zoom6.Text)
         ' A tenth of the present size, so the steps compound: 100 becomes 110, then 121.
         dw = PictureBox6.Width / 10
         dh = PictureBox6.Height / 10
@@ -214,7 +214,7 @@ Partial Public Class Album
         ' step adds a tenth of the current size, so the top size is about 1.1^10, roughly 2.59
         ' times the fitted size.
         If zoom < 2 Then
-            zu6.Text = CDbl(zoom) + 0.1
+            zoom6.Text = CDbl(zoom) + 0.1
             PictureBox6.Width = CInt(PictureBox6.Width + dw)
             PictureBox6.Height = CInt(PictureBox6.Height + dh)
         End If
@@ -227,12 +227,12 @@ Partial Public Class Album
         Dim zoom As Decimal
         Dim dw As Decimal
         Dim dh As Decimal
-        zoom = CDec(zu6.Text)
+        zoom = CDec(zoom6.Text)
         dw = PictureBox6.Width / 11
         dh = PictureBox6.Height / 11
         ' Nothing shrinks while the label reads 1 or less.
         If zoom > 1 Then
-            zu6.Text = CDbl(zoom) - 0.1
+            zoom6.Text = CDbl(zoom) - 0.1
             PictureBox6.Width = CInt(PictureBox6.Width - dw)
             PictureBox6.Height = CInt(PictureBox6.Height - dh)
         End If
@@ -268,8 +268,8 @@ Partial Public Class Album
                 PictureBox7.BackgroundImage = bmp
                 fittedWidths.SetValue(PictureBox7.Width, 0)
                 fittedHeights.SetValue(PictureBox7.Height, 0)
-                zu7.Text = 1
-                zu7.Visible = True
+                zoom7.Text = 1
+                zoom7.Visible = True
                 Label7.Visible = True
                 bPlus7.Enabled = True
                 bMinus7.Enabled = True
@@ -280,7 +280,7 @@ Partial Public Class Album
     ''' <summary>
     ''' Dialog loading for frame 7, which works like frame 6.
     ''' </summary>
-    Private Sub inf7_Click(sender As System.Object, e As System.EventArgs) Handles inf7.MouseClick
+    Private Sub openImage7_Click(sender As System.Object, e As System.EventArgs) Handles openImage7.MouseClick
         OpenFileDialog1.InitialDirectory = My.Computer.FileSystem.SpecialDirectories.Desktop
         If OpenFileDialog1.ShowDialog() = DialogResult.OK Then
             Dim img As Image = Image.FromFile(OpenFileDialog1.FileName)
@@ -307,8 +307,8 @@ Partial Public Class Album
             PictureBox7.BackgroundImage = bmp
             fittedWidths.SetValue(PictureBox7.Width, 0)
             fittedHeights.SetValue(PictureBox7.Height, 0)
-            zu7.Text = 1
-            zu7.Visible = True
+            zoom7.Text = 1
+            zoom7.Visible = True
             Label7.Visible = True
             bPlus7.Enabled = True
             bMinus7.Enabled = True
@@ -357,11 +357,11 @@ Partial Public Class Album
         Dim zoom As Decimal
         Dim dw As Decimal
         Dim dh As Decimal
-        zoom = CDec(zu7.Text)
+        zoom = CDec(zoom7.Text)
         dw = PictureBox7.Width / 10
         dh = PictureBox7.Height / 10
         If zoom < 2 Then
-            zu7.Text = CDbl(zoom) + 0.1
+            zoom7.Text = CDbl(zoom) + 0.1
             PictureBox7.Width = CInt(PictureBox7.Width + dw)
             PictureBox7.Height = CInt(PictureBox7.Height + dh)
         End If
@@ -370,11 +370,11 @@ Partial Public Class Album
         Dim zoom As Decimal
         Dim dw As Decimal
         Dim dh As Decimal
-        zoom = CDec(zu7.Text)
+        zoom = CDec(zoom7.Text)
         dw = PictureBox7.Width / 11
         dh = PictureBox7.Height / 11
         If zoom > 1 Then
-            zu7.Text = CDbl(zoom) - 0.1
+            zoom7.Text = CDbl(zoom) - 0.1
             PictureBox7.Width = CInt(PictureBox7.Width - dw)
             PictureBox7.Height = CInt(PictureBox7.Height - dh)
         End If
@@ -410,8 +410,8 @@ Partial Public Class Album
                 PictureBox8.BackgroundImage = bmp
                 fittedWidths.SetValue(PictureBox8.Width, 0)
                 fittedHeights.SetValue(PictureBox8.Height, 0)
-                zu8.Text = 1
-                zu8.Visible = True
+                zoom8.Text = 1
+                zoom8.Visible = True
                 Label8.Visible = True
                 bPlus8.Enabled = True
                 bMinus8.Enabled = True
@@ -422,7 +422,7 @@ Partial Public Class Album
     ''' <summary>
     ''' Dialog loading for frame 8, which works like frame 6.
     ''' </summary>
-    Private Sub inf8_Click(sender As System.Object, e As System.EventArgs) Handles inf8.MouseClick
+    Private Sub openImage8_Click(sender As System.Object, e As System.EventArgs) Handles openImage8.MouseClick
         OpenFileDialog1.InitialDirectory = My.Computer.FileSystem.SpecialDirectories.Desktop
         If OpenFileDialog1.ShowDialog() = DialogResult.OK Then
             Dim img As Image = Image.FromFile(OpenFileDialog1.FileName)
@@ -449,8 +449,8 @@ Partial Public Class Album
             PictureBox8.BackgroundImage = bmp
             fittedWidths.SetValue(PictureBox8.Width, 0)
             fittedHeights.SetValue(PictureBox8.Height, 0)
-            zu8.Text = 1
-            zu8.Visible = True
+            zoom8.Text = 1
+            zoom8.Visible = True
             Label8.Visible = True
             bPlus8.Enabled = True
             bMinus8.Enabled = True
@@ -499,11 +499,11 @@ Partial Public Class Album
         Dim zoom As Decimal
         Dim dw As Decimal
         Dim dh As Decimal
-        zoom = CDec(zu8.Text)
+        zoom = CDec(zoom8.Text)
         dw = PictureBox8.Width / 10
         dh = PictureBox8.Height / 10
         If zoom < 2 Then
-            zu8.Text = CDbl(zoom) + 0.1
+            zoom8.Text = CDbl(zoom) + 0.1
             PictureBox8.Width = CInt(PictureBox8.Width + dw)
             PictureBox8.Height = CInt(PictureBox8.Height + dh)
         End If
@@ -512,11 +512,11 @@ Partial Public Class Album
         Dim zoom As Decimal
         Dim dw As Decimal
         Dim dh As Decimal
-        zoom = CDec(zu8.Text)
+        zoom = CDec(zoom8.Text)
         dw = PictureBox8.Width / 11
         dh = PictureBox8.Height / 11
         If zoom > 1 Then
-            zu8.Text = CDbl(zoom) - 0.1
+            zoom8.Text = CDbl(zoom) - 0.1
             PictureBox8.Width = CInt(PictureBox8.Width - dw)
             PictureBox8.Height = CInt(PictureBox8.Height - dh)
         End If

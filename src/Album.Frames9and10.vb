@@ -53,10 +53,10 @@ Partial Public Class Album
                 fittedWidths.SetValue(PictureBox9.Width, 0)
                 fittedHeights.SetValue(PictureBox9.Height, 0)
 
-                ' zu9 holds the zoom factor as text, and the zoom handlers parse it back into a
+                ' zoom9 holds the zoom factor as text, and the zoom handlers parse it back into a
                 ' number. It must stay numeric, and it restarts at 1 for each new image.
-                zu9.Text = 1
-                zu9.Visible = True
+                zoom9.Text = 1
+                zoom9.Visible = True
                 Label9.Visible = True
 
                 bPlus9.Enabled = True
@@ -70,7 +70,7 @@ Partial Public Class Album
     ''' Same load as the drop handler, using a file chosen in the dialog. The dialog opens on the
     ''' desktop.
     ''' </summary>
-    Private Sub inf9_Click(sender As Object, e As System.EventArgs) Handles inf9.MouseClick
+    Private Sub openImage9_Click(sender As Object, e As System.EventArgs) Handles openImage9.MouseClick
         OpenFileDialog1.InitialDirectory = My.Computer.FileSystem.SpecialDirectories.Desktop
         If OpenFileDialog1.ShowDialog = Windows.Forms.DialogResult.OK Then
 
@@ -103,8 +103,8 @@ Partial Public Class Album
             fittedWidths.SetValue(PictureBox9.Width, 0)
             fittedHeights.SetValue(PictureBox9.Height, 0)
 
-            zu9.Text = 1
-            zu9.Visible = True
+            zoom9.Text = 1
+            zoom9.Visible = True
             Label9.Visible = True
 
             bPlus9.Enabled = True
@@ -150,12 +150,12 @@ Partial Public Class Album
     ''' 220, then 242. It only acts while the factor reads below 2.
     ''' </summary>
     Private Sub bPlus9_Click(sender As Object, e As System.EventArgs) Handles bPlus9.Click
-        Dim zoom As Decimal = zu9.Text
+        Dim zoom As Decimal = zoom9.Text
         Dim dw As Decimal = PictureBox9.Width / 10
         Dim dh As Decimal = PictureBox9.Height / 10
 
         If zoom < 2 Then
-            zu9.Text = zoom + 0.1
+            zoom9.Text = zoom + 0.1
 
             ' The Decimal result is rounded when it is assigned to the Integer Width and Height.
             PictureBox9.Width = PictureBox9.Width + dw
@@ -170,12 +170,12 @@ Partial Public Class Album
     ''' next MouseUp.
     ''' </summary>
     Private Sub bMinus9_Click(sender As Object, e As System.EventArgs) Handles bMinus9.Click
-        Dim zoom As Decimal = zu9.Text
+        Dim zoom As Decimal = zoom9.Text
         Dim dw As Decimal = PictureBox9.Width / 11
         Dim dh As Decimal = PictureBox9.Height / 11
 
         If zoom > 1 Then
-            zu9.Text = zoom - 0.1
+            zoom9.Text = zoom - 0.1
 
             PictureBox9.Width = PictureBox9.Width - dw
             PictureBox9.Height = PictureBox9.Height - dh
@@ -229,8 +229,8 @@ Partial Public Class Album
                 fittedWidths.SetValue(PictureBox10.Width, 0)
                 fittedHeights.SetValue(PictureBox10.Height, 0)
 
-                zu10.Text = 1
-                zu10.Visible = True
+                zoom10.Text = 1
+                zoom10.Visible = True
                 Label10.Visible = True
 
                 bPlus10.Enabled = True
@@ -240,7 +240,7 @@ Partial Public Class Album
         End If
     End Sub
 
-    Private Sub inf10_Click(sender As Object, e As System.EventArgs) Handles inf10.MouseClick
+    Private Sub openImage10_Click(sender As Object, e As System.EventArgs) Handles openImage10.MouseClick
         OpenFileDialog1.InitialDirectory = My.Computer.FileSystem.SpecialDirectories.Desktop
         If OpenFileDialog1.ShowDialog = Windows.Forms.DialogResult.OK Then
 
@@ -273,8 +273,8 @@ Partial Public Class Album
             fittedWidths.SetValue(PictureBox10.Width, 0)
             fittedHeights.SetValue(PictureBox10.Height, 0)
 
-            zu10.Text = 1
-            zu10.Visible = True
+            zoom10.Text = 1
+            zoom10.Visible = True
             Label10.Visible = True
 
             bPlus10.Enabled = True
@@ -311,14 +311,14 @@ Partial Public Class Album
     End Sub
 
     Private Sub bPlus10_Click(sender As Object, e As System.EventArgs) Handles bPlus10.Click
-        Dim zoom As Decimal = zu10.Text
+        Dim zoom As Decimal = zoom10.Text
         Dim dw As Decimal = PictureBox10.Width / 10
         Dim dh As Decimal = PictureBox10.Height / 10
 
-        ' The factor in zu10 only rises while it reads below 2. Each step adds a tenth of the
+        ' The factor in zoom10 only rises while it reads below 2. Each step adds a tenth of the
         ' current size.
         If zoom < 2 Then
-            zu10.Text = zoom + 0.1
+            zoom10.Text = zoom + 0.1
 
             PictureBox10.Width = PictureBox10.Width + dw
             PictureBox10.Height = PictureBox10.Height + dh
@@ -327,12 +327,12 @@ Partial Public Class Album
     End Sub
 
     Private Sub bMinus10_Click(sender As Object, e As System.EventArgs) Handles bMinus10.Click
-        Dim zoom As Decimal = zu10.Text
+        Dim zoom As Decimal = zoom10.Text
         Dim dw As Decimal = PictureBox10.Width / 11
         Dim dh As Decimal = PictureBox10.Height / 11
 
         If zoom > 1 Then
-            zu10.Text = zoom - 0.1
+            zoom10.Text = zoom - 0.1
 
             PictureBox10.Width = PictureBox10.Width - dw
             PictureBox10.Height = PictureBox10.Height - dh

@@ -236,8 +236,8 @@ oops:
         TextBox1.Visible = False
         TextBox1.Text = ""
 
-        zu1.Text = 1
-        zu1.Visible = False
+        zoom1.Text = 1
+        zoom1.Visible = False
         Label1.Visible = False
         bPlus1.Enabled = False
         bMinus1.Enabled = False
@@ -252,8 +252,8 @@ oops:
         TextBox2.Enabled = False
         TextBox2.Visible = False
         TextBox2.Text = ""
-        zu2.Text = 1
-        zu2.Visible = False
+        zoom2.Text = 1
+        zoom2.Visible = False
         Label2.Visible = False
         bPlus2.Enabled = False
         bMinus2.Enabled = False
@@ -267,8 +267,8 @@ oops:
 
         TextBox3.Enabled = False
         TextBox3.Visible = False
-        zu3.Text = 1
-        zu3.Visible = False
+        zoom3.Text = 1
+        zoom3.Visible = False
         Label3.Visible = False
         bPlus3.Enabled = False
         bMinus3.Enabled = False
@@ -284,8 +284,8 @@ oops:
         TextBox4.Enabled = False
         TextBox4.Visible = False
         TextBox4.Text = ""
-        zu4.Text = 1
-        zu4.Visible = False
+        zoom4.Text = 1
+        zoom4.Visible = False
         Label4.Visible = False
         bPlus4.Enabled = False
         bMinus4.Enabled = False
@@ -299,8 +299,8 @@ oops:
         TextBox5.Enabled = False
         TextBox5.Visible = False
         TextBox5.Text = ""
-        zu5.Text = 1
-        zu5.Visible = False
+        zoom5.Text = 1
+        zoom5.Visible = False
         Label5.Visible = False
         bPlus5.Enabled = False
         bMinus5.Enabled = False
@@ -314,8 +314,8 @@ oops:
         TextBox6.Enabled = False
         TextBox6.Visible = False
         TextBox6.Text = ""
-        zu6.Text = 1
-        zu6.Visible = False
+        zoom6.Text = 1
+        zoom6.Visible = False
         Label6.Visible = False
         bPlus6.Enabled = False
         bMinus6.Enabled = False
@@ -329,8 +329,8 @@ oops:
         TextBox7.Enabled = False
         TextBox7.Visible = False
         TextBox7.Text = ""
-        zu7.Text = 1
-        zu7.Visible = False
+        zoom7.Text = 1
+        zoom7.Visible = False
         Label7.Visible = False
         bPlus7.Enabled = False
         bMinus7.Enabled = False
@@ -344,8 +344,8 @@ oops:
         TextBox8.Enabled = False
         TextBox8.Visible = False
         TextBox8.Text = ""
-        zu8.Text = 1
-        zu8.Visible = False
+        zoom8.Text = 1
+        zoom8.Visible = False
         Label8.Visible = False
         bPlus8.Enabled = False
         bMinus8.Enabled = False
@@ -359,8 +359,8 @@ oops:
         TextBox9.Enabled = False
         TextBox9.Visible = False
         TextBox9.Text = ""
-        zu9.Text = 1
-        zu9.Visible = False
+        zoom9.Text = 1
+        zoom9.Visible = False
         Label9.Visible = False
         bPlus9.Enabled = False
         bMinus9.Enabled = False
@@ -374,8 +374,8 @@ oops:
         TextBox10.Enabled = False
         TextBox10.Visible = False
         TextBox10.Text = ""
-        zu10.Text = 1
-        zu10.Visible = False
+        zoom10.Text = 1
+        zoom10.Visible = False
         Label10.Visible = False
         bPlus10.Enabled = False
         bMinus10.Enabled = False

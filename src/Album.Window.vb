@@ -58,81 +58,81 @@ Partial Public Class Album
         ' All ten frames share one DragEnter handler and the same hover handlers. Each frame's
         ' DragDrop is wired separately through Handles.
         AddHandler Panel1.DragEnter, AddressOf Panel_DragEnter
-        ' The inf controls reuse the plus-button hover colours.
-        AddHandler inf1.MouseEnter, AddressOf bPlus_MouseEnter
-        AddHandler inf1.MouseLeave, AddressOf bPlus_MouseLeave
+        ' The openImage controls reuse the plus-button hover colours.
+        AddHandler openImage1.MouseEnter, AddressOf bPlus_MouseEnter
+        AddHandler openImage1.MouseLeave, AddressOf bPlus_MouseLeave
         AddHandler bPlus1.MouseEnter, AddressOf bPlus_MouseEnter
         AddHandler bPlus1.MouseLeave, AddressOf bPlus_MouseLeave
         AddHandler bMinus1.MouseEnter, AddressOf bMinus_MouseEnter
         AddHandler bMinus1.MouseLeave, AddressOf bMinus_MouseLeave
 
         AddHandler Panel2.DragEnter, AddressOf Panel_DragEnter
-        AddHandler inf2.MouseEnter, AddressOf bPlus_MouseEnter
-        AddHandler inf2.MouseLeave, AddressOf bPlus_MouseLeave
+        AddHandler openImage2.MouseEnter, AddressOf bPlus_MouseEnter
+        AddHandler openImage2.MouseLeave, AddressOf bPlus_MouseLeave
         AddHandler bPlus2.MouseEnter, AddressOf bPlus_MouseEnter
         AddHandler bPlus2.MouseLeave, AddressOf bPlus_MouseLeave
         AddHandler bMinus2.MouseEnter, AddressOf bMinus_MouseEnter
         AddHandler bMinus2.MouseLeave, AddressOf bMinus_MouseLeave
 
         AddHandler Panel3.DragEnter, AddressOf Panel_DragEnter
-        AddHandler inf3.MouseEnter, AddressOf bPlus_MouseEnter
-        AddHandler inf3.MouseLeave, AddressOf bPlus_MouseLeave
+        AddHandler openImage3.MouseEnter, AddressOf bPlus_MouseEnter
+        AddHandler openImage3.MouseLeave, AddressOf bPlus_MouseLeave
         AddHandler bPlus3.MouseEnter, AddressOf bPlus_MouseEnter
         AddHandler bPlus3.MouseLeave, AddressOf bPlus_MouseLeave
         AddHandler bMinus3.MouseEnter, AddressOf bMinus_MouseEnter
         AddHandler bMinus3.MouseLeave, AddressOf bMinus_MouseLeave
 
         AddHandler Panel4.DragEnter, AddressOf Panel_DragEnter
-        AddHandler inf4.MouseEnter, AddressOf bPlus_MouseEnter
-        AddHandler inf4.MouseLeave, AddressOf bPlus_MouseLeave
+        AddHandler openImage4.MouseEnter, AddressOf bPlus_MouseEnter
+        AddHandler openImage4.MouseLeave, AddressOf bPlus_MouseLeave
         AddHandler bPlus4.MouseEnter, AddressOf bPlus_MouseEnter
         AddHandler bPlus4.MouseLeave, AddressOf bPlus_MouseLeave
         AddHandler bMinus4.MouseEnter, AddressOf bMinus_MouseEnter
         AddHandler bMinus4.MouseLeave, AddressOf bMinus_MouseLeave
 
         AddHandler Panel5.DragEnter, AddressOf Panel_DragEnter
-        AddHandler inf5.MouseEnter, AddressOf bPlus_MouseEnter
-        AddHandler inf5.MouseLeave, AddressOf bPlus_MouseLeave
+        AddHandler openImage5.MouseEnter, AddressOf bPlus_MouseEnter
+        AddHandler openImage5.MouseLeave, AddressOf bPlus_MouseLeave
         AddHandler bPlus5.MouseEnter, AddressOf bPlus_MouseEnter
         AddHandler bPlus5.MouseLeave, AddressOf bPlus_MouseLeave
         AddHandler bMinus5.MouseEnter, AddressOf bMinus_MouseEnter
         AddHandler bMinus5.MouseLeave, AddressOf bMinus_MouseLeave
 
         AddHandler Panel6.DragEnter, AddressOf Panel_DragEnter
-        AddHandler inf6.MouseEnter, AddressOf bPlus_MouseEnter
-        AddHandler inf6.MouseLeave, AddressOf bPlus_MouseLeave
+        AddHandler openImage6.MouseEnter, AddressOf bPlus_MouseEnter
+        AddHandler openImage6.MouseLeave, AddressOf bPlus_MouseLeave
         AddHandler bPlus6.MouseEnter, AddressOf bPlus_MouseEnter
         AddHandler bPlus6.MouseLeave, AddressOf bPlus_MouseLeave
         AddHandler bMinus6.MouseEnter, AddressOf bMinus_MouseEnter
         AddHandler bMinus6.MouseLeave, AddressOf bMinus_MouseLeave
 
         AddHandler Panel7.DragEnter, AddressOf Panel_DragEnter
-        AddHandler inf7.MouseEnter, AddressOf bPlus_MouseEnter
-        AddHandler inf7.MouseLeave, AddressOf bPlus_MouseLeave
+        AddHandler openImage7.MouseEnter, AddressOf bPlus_MouseEnter
+        AddHandler openImage7.MouseLeave, AddressOf bPlus_MouseLeave
         AddHandler bPlus7.MouseEnter, AddressOf bPlus_MouseEnter
         AddHandler bPlus7.MouseLeave, AddressOf bPlus_MouseLeave
         AddHandler bMinus7.MouseEnter, AddressOf bMinus_MouseEnter
         AddHandler bMinus7.MouseLeave, AddressOf bMinus_MouseLeave
 
         AddHandler Panel8.DragEnter, AddressOf Panel_DragEnter
-        AddHandler inf8.MouseEnter, AddressOf bPlus_MouseEnter
-        AddHandler inf8.MouseLeave, AddressOf bPlus_MouseLeave
+        AddHandler openImage8.MouseEnter, AddressOf bPlus_MouseEnter
+        AddHandler openImage8.MouseLeave, AddressOf bPlus_MouseLeave
         AddHandler bPlus8.MouseEnter, AddressOf bPlus_MouseEnter
         AddHandler bPlus8.MouseLeave, AddressOf bPlus_MouseLeave
         AddHandler bMinus8.MouseEnter, AddressOf bMinus_MouseEnter
         AddHandler bMinus8.MouseLeave, AddressOf bMinus_MouseLeave
 
         AddHandler Panel9.DragEnter, AddressOf Panel_DragEnter
-        AddHandler inf9.MouseEnter, AddressOf bPlus_MouseEnter
-        AddHandler inf9.MouseLeave, AddressOf bPlus_MouseLeave
+        AddHandler openImage9.MouseEnter, AddressOf bPlus_MouseEnter
+        AddHandler openImage9.MouseLeave, AddressOf bPlus_MouseLeave
         AddHandler bPlus9.MouseEnter, AddressOf bPlus_MouseEnter
         AddHandler bPlus9.MouseLeave, AddressOf bPlus_MouseLeave
         AddHandler bMinus9.MouseEnter, AddressOf bMinus_MouseEnter
         AddHandler bMinus9.MouseLeave, AddressOf bMinus_MouseLeave
 
         AddHandler Panel10.DragEnter, AddressOf Panel_DragEnter
-        AddHandler inf10.MouseEnter, AddressOf bPlus_MouseEnter
-        AddHandler inf10.MouseLeave, AddressOf bPlus_MouseLeave
+        AddHandler openImage10.MouseEnter, AddressOf bPlus_MouseEnter
+        AddHandler openImage10.MouseLeave, AddressOf bPlus_MouseLeave
         AddHandler bPlus10.MouseEnter, AddressOf bPlus_MouseEnter
         AddHandler bPlus10.MouseLeave, AddressOf bPlus_MouseLeave
         AddHandler bMinus10.MouseEnter, AddressOf bMinus_MouseEnter
@@ -258,8 +258,8 @@ Partial Public Class Album
                 fittedWidths.SetValue(PictureBox1.Width, 0)
                 fittedHeights.SetValue(PictureBox1.Height, 0)
                 ' A new photo always starts at zoom 1 and enables the zoom buttons.
-                zu1.Text = 1
-                zu1.Visible = True
+                zoom1.Text = 1
+                zoom1.Visible = True
                 Label1.Visible = True
 
                 bPlus1.Enabled = True : bMinus1.Enabled = True
@@ -273,7 +273,7 @@ Partial Public Class Album
     ''' This follows the same fit-and-copy steps as a drop on Panel1, with the file chosen from a
     ''' dialog that starts on the desktop.
     ''' </summary>
-    Private Sub inf1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles inf1.MouseClick
+    Private Sub openImage1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles openImage1.MouseClick
         Dim img As Drawing.Image
         Dim photo As Bitmap
         Dim copyGraphics As Graphics
@@ -310,8 +310,8 @@ Partial Public Class Album
             PictureBox1.BackgroundImage = photo
             fittedWidths.SetValue(PictureBox1.Width, 0)
             fittedHeights.SetValue(PictureBox1.Height, 0)
-            zu1.Text = 1
-            zu1.Visible = True
+            zoom1.Text = 1
+            zoom1.Visible = True
             Label1.Visible = True
 
             bPlus1.Enabled = True : bMinus1.Enabled = True
@@ -366,13 +366,13 @@ Partial Public Class Album
     ''' which undoes one step in: plus then minus takes 100 to 110 and back to 100.
     ''' </summary>
     Private Sub bPlus1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bPlus1.Click
-        Dim zoom As Decimal = CType(zu1.Text, Decimal)
+        Dim zoom As Decimal = CType(zoom1.Text, Decimal)
         Dim dw, dh As Decimal
         dw = PictureBox1.Width / 10
         dh = PictureBox1.Height / 10
 
         If zoom < 2 Then
-            zu1.Text = zoom + 0.1
+            zoom1.Text = zoom + 0.1
             PictureBox1.Width = CType(PictureBox1.Width + dw, Integer)
             PictureBox1.Height = CType(PictureBox1.Height + dh, Integer)
         End If
@@ -382,13 +382,13 @@ Partial Public Class Album
     ''' to the frame.
     ''' </summary>
     Private Sub bMinus1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bMinus1.Click
-        Dim zoom As Decimal = CType(zu1.Text, Decimal)
+        Dim zoom As Decimal = CType(zoom1.Text, Decimal)
         Dim dw, dh As Decimal
         dw = PictureBox1.Width / 11
         dh = PictureBox1.Height / 11
 
         If zoom > 1 Then
-            zu1.Text = zoom - 0.1
+            zoom1.Text = zoom - 0.1
             PictureBox1.Width = CType(PictureBox1.Width - dw, Integer)
             PictureBox1.Height = CType(PictureBox1.Height - dh, Integer)
         End If
@@ -439,8 +439,8 @@ Partial Public Class Album
                 PictureBox2.BackgroundImage = photo
                 fittedWidths.SetValue(PictureBox2.Width, 0)
                 fittedHeights.SetValue(PictureBox2.Height, 0)
-                zu2.Text = 1
-                zu2.Visible = True
+                zoom2.Text = 1
+                zoom2.Visible = True
                 Label2.Visible = True
 
                 bPlus2.Enabled = True : bMinus2.Enabled = True

@@ -6,19 +6,19 @@ Partial Public Class Album
     Private components As System.ComponentModel.IContainer
 
     Friend WithEvents bPlus4 As System.Windows.Forms.Label
-    Friend WithEvents inf4 As System.Windows.Forms.Label
+    Friend WithEvents openImage4 As System.Windows.Forms.Label
     Friend WithEvents PictureBox4 As System.Windows.Forms.PictureBox
     Friend WithEvents Panel3 As System.Windows.Forms.Panel
     Friend WithEvents bMinus3 As System.Windows.Forms.Label
-    Friend WithEvents zu3 As System.Windows.Forms.Label
+    Friend WithEvents zoom3 As System.Windows.Forms.Label
     Friend WithEvents bPlus3 As System.Windows.Forms.Label
-    Friend WithEvents inf3 As System.Windows.Forms.Label
+    Friend WithEvents openImage3 As System.Windows.Forms.Label
     Friend WithEvents PictureBox3 As System.Windows.Forms.PictureBox
     Friend WithEvents Panel2 As System.Windows.Forms.Panel
     Friend WithEvents bMinus2 As System.Windows.Forms.Label
-    Friend WithEvents zu2 As System.Windows.Forms.Label
+    Friend WithEvents zoom2 As System.Windows.Forms.Label
     Friend WithEvents bPlus2 As System.Windows.Forms.Label
-    Friend WithEvents inf2 As System.Windows.Forms.Label
+    Friend WithEvents openImage2 As System.Windows.Forms.Label
     Friend WithEvents PictureBox2 As System.Windows.Forms.PictureBox
     Friend WithEvents Timer2 As System.Windows.Forms.Timer
     Friend WithEvents Timer3 As System.Windows.Forms.Timer

@@ -7,11 +7,11 @@ Public Class PhotoTests
     Public Sub PhotoChosenByItsLabelCoversTheFrameCentred()
         Dim album = LaidOut("page=2,4,3", Frame)
         Dim photo = ImagePath("wide.png", 400, 100, Color.Red)
-        Dim dialog = Answer(Sub() Raise(album.inf1, "OnMouseClick", New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0)), ChooseFile(photo))
+        Dim dialog = Answer(Sub() Raise(album.openImage1, "OnMouseClick", New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0)), ChooseFile(photo))
         Assert.Equal("DialogForm", dialog)
         Assert.Equal(New Rectangle(-150, 0, 480, 120), album.PictureBox1.Bounds)
         Assert.Equal(New Size(400, 100), album.PictureBox1.BackgroundImage.Size)
-        Assert.Equal("1", album.zu1.Text)
+        Assert.Equal("1", album.zoom1.Text)
         Assert.True(album.bPlus1.Enabled AndAlso album.bMinus1.Enabled)
     End Sub
 
@@ -57,15 +57,15 @@ Public Class PhotoTests
         Dim album = LaidOut({"page=2,4,3"}.Concat(Enumerable.Repeat(Frame, 10)).ToArray())
         Drop(album.Panel1, ImagePath("wide.png", 400, 100, Color.Red))
         Raise(album.bMinus1, "OnClick")
-        Assert.Equal({"1", "480"}, {album.zu1.Text, CStr(album.PictureBox1.Width)})
+        Assert.Equal({"1", "480"}, {album.zoom1.Text, CStr(album.PictureBox1.Width)})
         Raise(album.bPlus1, "OnClick")
-        Assert.Equal({"1.1", "528", "132"}, {album.zu1.Text, CStr(album.PictureBox1.Width), CStr(album.PictureBox1.Height)})
+        Assert.Equal({"1.1", "528", "132"}, {album.zoom1.Text, CStr(album.PictureBox1.Width), CStr(album.PictureBox1.Height)})
         Raise(album.bMinus1, "OnClick")
-        Assert.Equal({"1", "480", "120"}, {album.zu1.Text, CStr(album.PictureBox1.Width), CStr(album.PictureBox1.Height)})
+        Assert.Equal({"1", "480", "120"}, {album.zoom1.Text, CStr(album.PictureBox1.Width), CStr(album.PictureBox1.Height)})
         For i = 1 To 12
             Raise(album.bPlus1, "OnClick")
         Next
-        Assert.Equal("2", album.zu1.Text)
+        Assert.Equal("2", album.zoom1.Text)
         ' In then out gives every frame its fitted size back, so the photo still covers it.
         For n = 2 To 10
             Dim frame = CStr(n)
