@@ -26,7 +26,7 @@ Partial Public Class Album
         End Try
     End Function
 
-    Private Sub dowtempl()
+    Private Sub download_templates()
         ' Any failure jumps to oops and the sub returns quietly. The status bar keeps the last
         ' progress text and the rest of the listing is skipped.
         On Error GoTo oops
@@ -102,7 +102,7 @@ Partial Public Class Album
 oops:
     End Sub
 
-    Private Sub dowmask()
+    Private Sub download_masks()
         On Error GoTo oops
         Dim ftpfiles As Array
 
@@ -155,7 +155,7 @@ oops:
 oops:
     End Sub
 
-    Private Sub dowbackg()
+    Private Sub download_backgrounds()
         On Error GoTo oops
         Dim ftpfiles As Array
 
@@ -411,12 +411,12 @@ oops:
 
     ''' <summary>
     ''' tempind is a field, so the cap of 120 and the first-six rule count across calls. Only
-    ''' entries that pass chc_Validity advance it.
+    ''' entries that pass is_valid_template advance it.
     ''' </summary>
     Public Sub get_templates()
         For Each f As String In files_list
             If tempind >= 120 Then Exit For
-            If chc_Validity(f) Then
+            If is_valid_template(f) Then
                 ' The first six valid templates always go through draw_thumb. Later ones do so
                 ' only when regok is 1, otherwise draw_thumb2.
                 If tempind < 6 Then
@@ -495,7 +495,7 @@ err2:
         Next
     End Sub
 
-    Private Sub clbackpanel()
+    Private Sub clear_bkg_tiles()
         Dim c As Object
         ' 9999 matches no tile tag, so after this every tile reacts to hover. Only the overlay
         ' Image is cleared; the thumbnail stays in BackgroundImage.
@@ -512,9 +512,9 @@ err2:
         Dim ypos As Integer
         Dim bmp As Bitmap
         Dim tGraph As Graphics
-        ' clbackpanel resets selectedTile, so it has to run before selectedTile takes the new tag
-        ' below.
-        clbackpanel()
+        ' clear_bkg_tiles resets selectedTile, so it has to run before selectedTile takes the new
+        ' tag below.
+        clear_bkg_tiles()
         sender.image = My.Resources.sel
         selectedTile = sender.tag
         ' The image is shrunk by printUnitsPerMm / pixelsPerMm. Width 1000 with printUnitsPerMm 10
@@ -553,7 +553,7 @@ err2:
     ''' Spaces are stripped first, so "1 2" reads as 12, and with pixelsPerMm 2 the result is 24.
     ''' Non-numeric text gives -1, which is not scaled.
     ''' </summary>
-    Private Function get_no(ByVal x As String)
+    Private Function get_pixels(ByVal x As String)
         Dim ret As Decimal = 0.0
         If IsNumeric(x.Replace(" ", "")) Then
             ret = pixelsPerMm * CDbl(x.Replace(" ", ""))
@@ -565,7 +565,7 @@ err2:
     ''' <summary>
     ''' CInt rounds half to even, so "2.5" gives 2 and "3.5" gives 4. Non-numeric text gives -1.
     ''' </summary>
-    Private Function get_no1(ByVal x As String)
+    Private Function get_integer(ByVal x As String)
         Dim ret As Integer = 0
         If IsNumeric(x.Replace(" ", "")) Then
             ret = CInt(x.Replace(" ", ""))
@@ -574,7 +574,7 @@ err2:
         Return ret
     End Function
 
-    Private Function get_half_no(ByVal x As String)
+    Private Function get_thumb_pixels(ByVal x As String)
         Dim ret As Integer = 0
         If IsNumeric(x.Replace(" ", "")) Then
             ' The sum lands in an Integer and is rounded half to even: "10" becomes 10.5, then 10,

@@ -6,9 +6,9 @@ Partial Public Class Album
     Private Sub draw_thumb2(ByVal x As String)
 
         Dim Proceed2 As Integer
-        ' If the file is missing or fails chc_Validity, no thumbnail is added and next_thumb_top is
-        ' left unchanged.
-        If My.Computer.FileSystem.FileExists(x) = True AndAlso chc_Validity(x) = True Then
+        ' If the file is missing or fails is_valid_template, no thumbnail is added and
+        ' next_thumb_top is left unchanged.
+        If My.Computer.FileSystem.FileExists(x) = True AndAlso is_valid_template(x) = True Then
             Proceed2 = 1
         Else : Proceed2 = 0
         End If
@@ -44,49 +44,49 @@ Partial Public Class Album
                         segs_size = segs.GetValue(1).split(",")
                         ' Paper codes 0 to 6 choose the bitmap size and label. For example, code 3
                         ' gives 128 by 91 and the label "A4".
-                        If get_no1(segs_size.GetValue(0)) = 0 Then 'Letter landscape
+                        If get_integer(segs_size.GetValue(0)) = 0 Then 'Letter landscape
                             pic = New Bitmap(93, 120)
                             Dim gpic As Graphics = Graphics.FromImage(pic)
                             gpic.FillRectangle(Brushes.White, New RectangleF(0, 0, 93, 120))
                             gpic.Dispose()
                             x_paper = "Letter"
                         End If
-                        If get_no1(segs_size.GetValue(0)) = 1 Then 'Letter Portrait
+                        If get_integer(segs_size.GetValue(0)) = 1 Then 'Letter Portrait
                             pic = New Bitmap(120, 93)
                             Dim gpic As Graphics = Graphics.FromImage(pic)
                             gpic.FillRectangle(Brushes.White, New RectangleF(0, 0, 120, 93))
                             gpic.Dispose()
                             x_paper = "Letter"
                         End If
-                        If get_no1(segs_size.GetValue(0)) = 2 Then 'A4 landscape
+                        If get_integer(segs_size.GetValue(0)) = 2 Then 'A4 landscape
                             pic = New Bitmap(91, 128)
                             Dim gpic As Graphics = Graphics.FromImage(pic)
                             gpic.FillRectangle(Brushes.White, New RectangleF(0, 0, 91, 128))
                             gpic.Dispose()
                             x_paper = "A4"
                         End If
-                        If get_no1(segs_size.GetValue(0)) = 3 Then 'a4 Portrait
+                        If get_integer(segs_size.GetValue(0)) = 3 Then 'a4 Portrait
                             pic = New Bitmap(128, 91)
                             Dim gpic As Graphics = Graphics.FromImage(pic)
                             gpic.FillRectangle(Brushes.White, New RectangleF(0, 0, 128, 91))
                             gpic.Dispose()
                             x_paper = "A4"
                         End If
-                        If get_no1(segs_size.GetValue(0)) = 4 Then 'a5 landscape
+                        If get_integer(segs_size.GetValue(0)) = 4 Then 'a5 landscape
                             pic = New Bitmap(46, 128)
                             Dim gpic As Graphics = Graphics.FromImage(pic)
                             gpic.FillRectangle(Brushes.White, New RectangleF(0, 0, 46, 128))
                             gpic.Dispose()
                             x_paper = "A5"
                         End If
-                        If get_no1(segs_size.GetValue(0)) = 5 Then 'a5 portrait
+                        If get_integer(segs_size.GetValue(0)) = 5 Then 'a5 portrait
                             pic = New Bitmap(128, 46)
                             Dim gpic As Graphics = Graphics.FromImage(pic)
                             gpic.FillRectangle(Brushes.White, New RectangleF(0, 0, 128, 46))
                             gpic.Dispose()
                             x_paper = "A5"
                         End If
-                        If get_no1(segs_size.GetValue(0)) = 6 Then 'square
+                        If get_integer(segs_size.GetValue(0)) = 6 Then 'square
                             pic = New Bitmap(91, 91)
                             Dim gpic As Graphics = Graphics.FromImage(pic)
                             gpic.FillRectangle(Brushes.White, New RectangleF(0, 0, 91, 91))
@@ -102,13 +102,13 @@ Partial Public Class Album
                         ' The fourth page field is the page mask number. A .png is used before a
                         ' .gif of the same number.
                         If segs_size.Length > 3 Then
-                            If My.Computer.FileSystem.FileExists(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & get_no1(segs_size.GetValue(3)) & ".png") Then
-                                Using mask As Image = System.Drawing.Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & get_no1(segs_size.GetValue(3)) & ".png")
+                            If My.Computer.FileSystem.FileExists(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & get_integer(segs_size.GetValue(3)) & ".png") Then
+                                Using mask As Image = System.Drawing.Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & get_integer(segs_size.GetValue(3)) & ".png")
                                     gpx.DrawImage(mask, New RectangleF(0, 0, pic.Width, pic.Height))
                                 End Using
 
-                            ElseIf My.Computer.FileSystem.FileExists(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & get_no1(segs_size.GetValue(3)) & ".gif") Then
-                                Using mask As Image = System.Drawing.Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & get_no1(segs_size.GetValue(3)) & ".gif")
+                            ElseIf My.Computer.FileSystem.FileExists(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & get_integer(segs_size.GetValue(3)) & ".gif") Then
+                                Using mask As Image = System.Drawing.Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & get_integer(segs_size.GetValue(3)) & ".gif")
                                     gpx.DrawImage(mask, New RectangleF(0, 0, pic.Width, pic.Height))
                                 End Using
 
@@ -131,18 +131,18 @@ Partial Public Class Album
                         ' mask. Each new slot is then drawn on top.
                         g.DrawImage(thumbMask, 0, 0, pic.Width, pic.Height)
 
-                        g.FillRectangle(odabra.GetValue(XY), New RectangleF(get_half_no(segs_size.GetValue(0)), get_half_no(segs_size.GetValue(1)), get_half_no(segs_size.GetValue(2)), get_half_no(segs_size.GetValue(3))))
+                        g.FillRectangle(odabra.GetValue(XY), New RectangleF(get_thumb_pixels(segs_size.GetValue(0)), get_thumb_pixels(segs_size.GetValue(1)), get_thumb_pixels(segs_size.GetValue(2)), get_thumb_pixels(segs_size.GetValue(3))))
                         ' The fifth field is the slot mask number. The mask is drawn one pixel
                         ' wider and taller than its slot.
-                        If get_no(segs_size.GetValue(4)) > 0 Then
-                            If My.Computer.FileSystem.FileExists(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & get_no1(segs_size.GetValue(4)) & ".png") Then
-                                Using mask As Image = System.Drawing.Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & get_no1(segs_size.GetValue(4)) & ".png")
-                                    g.DrawImage(mask, New RectangleF(get_half_no(segs_size.GetValue(0)), get_half_no(segs_size.GetValue(1)), get_half_no(segs_size.GetValue(2)) + 1, get_half_no(segs_size.GetValue(3)) + 1))
+                        If get_pixels(segs_size.GetValue(4)) > 0 Then
+                            If My.Computer.FileSystem.FileExists(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & get_integer(segs_size.GetValue(4)) & ".png") Then
+                                Using mask As Image = System.Drawing.Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & get_integer(segs_size.GetValue(4)) & ".png")
+                                    g.DrawImage(mask, New RectangleF(get_thumb_pixels(segs_size.GetValue(0)), get_thumb_pixels(segs_size.GetValue(1)), get_thumb_pixels(segs_size.GetValue(2)) + 1, get_thumb_pixels(segs_size.GetValue(3)) + 1))
                                 End Using
 
-                            ElseIf My.Computer.FileSystem.FileExists(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & get_no1(segs_size.GetValue(4)) & ".gif") Then
-                                Using mask As Image = System.Drawing.Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & get_no1(segs_size.GetValue(4)) & ".gif")
-                                    g.DrawImage(mask, New RectangleF(get_half_no(segs_size.GetValue(0)), get_half_no(segs_size.GetValue(1)), get_half_no(segs_size.GetValue(2)) + 1, get_half_no(segs_size.GetValue(3)) + 1))
+                            ElseIf My.Computer.FileSystem.FileExists(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & get_integer(segs_size.GetValue(4)) & ".gif") Then
+                                Using mask As Image = System.Drawing.Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & get_integer(segs_size.GetValue(4)) & ".gif")
+                                    g.DrawImage(mask, New RectangleF(get_thumb_pixels(segs_size.GetValue(0)), get_thumb_pixels(segs_size.GetValue(1)), get_thumb_pixels(segs_size.GetValue(2)) + 1, get_thumb_pixels(segs_size.GetValue(3)) + 1))
                                 End Using
 
                             End If

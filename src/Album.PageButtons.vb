@@ -5,7 +5,7 @@ Partial Public Class Album
         If ComboBox1.SelectedIndex = 5 Then
             printPage.BackgroundImage = Nothing
             LabelBackIma.Image = Nothing
-            Call clbackpanel()
+            Call clear_bkg_tiles()
         Else
             ' The list order must match the ImageLayout values: 0 None, 1 Tile, 2 Center, 3
             ' Stretch, 4 Zoom. Index 5 is the extra "clear" entry.
@@ -23,7 +23,7 @@ Partial Public Class Album
         If OpenFileDialog1.ShowDialog = DialogResult.OK Then
             ' While "clear" (index 5) is selected, a chosen file is ignored.
             If ComboBox1.SelectedIndex <> 5 Then
-                Call clbackpanel()
+                Call clear_bkg_tiles()
                 ' Pixels are divided by printUnitsPerMm/pixelsPerMm; with a ratio of 2, 1000 pixels
                 ' become 500, floored by Int. A zero printUnitsPerMm throws, and a zero result makes
                 ' the Bitmap constructor fail. The file is loaded once; LabelBackIma keeps it below.

@@ -11,8 +11,8 @@ Partial Public Class Album
     ''' page line before its image lines or none at all, which draw_thumb needs. A missing file
     ''' leaves the result True.
     ''' </summary>
-    Private Function chc_Validity(ByVal x As String) As Boolean
-        chc_Validity = True
+    Private Function is_valid_template(ByVal x As String) As Boolean
+        is_valid_template = True
         If My.Computer.FileSystem.FileExists(x) Then
             Dim hd_txt As String = My.Computer.FileSystem.ReadAllText(x)
             ' Lines are split on vbNewLine, and each key is compared after its first character is
@@ -31,10 +31,10 @@ Partial Public Class Album
                         If s_arr.Length > 1 Then
                             ' Field 0 picks one of seven preview shapes, 0 to 6, in draw_thumb.
                             ' Field 1 must be from 3 to 8.
-                            If get_no1(s_arr.GetValue(0)) < 0 Or get_no1(s_arr.GetValue(0)) > 6 Then chc_Validity = False : Exit Function
-                            If get_no1(s_arr.GetValue(1)) < 3 Or get_no1(s_arr.GetValue(1)) > 8 Then chc_Validity = False : Exit Function
+                            If get_integer(s_arr.GetValue(0)) < 0 Or get_integer(s_arr.GetValue(0)) > 6 Then is_valid_template = False : Exit Function
+                            If get_integer(s_arr.GetValue(1)) < 3 Or get_integer(s_arr.GetValue(1)) > 8 Then is_valid_template = False : Exit Function
                         Else
-                            chc_Validity = False : Exit Function
+                            is_valid_template = False : Exit Function
                         End If
                     End If
                     If line.GetValue(0).ToString.ToLower.Substring(1) = "textbox" Then
@@ -43,38 +43,38 @@ Partial Public Class Album
                         ' characters, fields 6 and 7 are limited to 0-3 and 0-2, and fields 5 to 9
                         ' are read as draw_template reads them, so text that is no number gives -1.
                         If s_arr.Length = 10 Then
-                            If get_no(s_arr.GetValue(0)) < 0 Then chc_Validity = False : Exit Function
-                            If get_no(s_arr.GetValue(1)) < 0 Then chc_Validity = False : Exit Function
-                            If get_no(s_arr.GetValue(2)) < 0 Then chc_Validity = False : Exit Function
-                            If get_no(s_arr.GetValue(3)) < 0 Then chc_Validity = False : Exit Function
-                            If s_arr.GetValue(4).length < 2 Then chc_Validity = False : Exit Function
-                            If get_no(s_arr.GetValue(5)) < 0 Then chc_Validity = False : Exit Function
-                            If get_no1(s_arr.GetValue(6)) < 0 Or get_no1(s_arr.GetValue(6)) > 3 Then chc_Validity = False : Exit Function
-                            If get_no1(s_arr.GetValue(7)) < 0 Or get_no1(s_arr.GetValue(7)) > 2 Then chc_Validity = False : Exit Function
-                            If get_no1(s_arr.GetValue(8)) < 0 Then chc_Validity = False : Exit Function
-                            If get_no1(s_arr.GetValue(9)) < 0 Then chc_Validity = False : Exit Function
+                            If get_pixels(s_arr.GetValue(0)) < 0 Then is_valid_template = False : Exit Function
+                            If get_pixels(s_arr.GetValue(1)) < 0 Then is_valid_template = False : Exit Function
+                            If get_pixels(s_arr.GetValue(2)) < 0 Then is_valid_template = False : Exit Function
+                            If get_pixels(s_arr.GetValue(3)) < 0 Then is_valid_template = False : Exit Function
+                            If s_arr.GetValue(4).length < 2 Then is_valid_template = False : Exit Function
+                            If get_pixels(s_arr.GetValue(5)) < 0 Then is_valid_template = False : Exit Function
+                            If get_integer(s_arr.GetValue(6)) < 0 Or get_integer(s_arr.GetValue(6)) > 3 Then is_valid_template = False : Exit Function
+                            If get_integer(s_arr.GetValue(7)) < 0 Or get_integer(s_arr.GetValue(7)) > 2 Then is_valid_template = False : Exit Function
+                            If get_integer(s_arr.GetValue(8)) < 0 Then is_valid_template = False : Exit Function
+                            If get_integer(s_arr.GetValue(9)) < 0 Then is_valid_template = False : Exit Function
                         Else
-                            chc_Validity = False : Exit Function
+                            is_valid_template = False : Exit Function
                         End If
                     End If
                     If line.GetValue(0).ToString.ToLower.Substring(1) = "image" Then
                         s_arr = line.GetValue(1).split(",")
                         ' An image line needs a page line before it, and exactly five fields: four
                         ' box values, then a mask number.
-                        If Not paged Then chc_Validity = False : Exit Function
+                        If Not paged Then is_valid_template = False : Exit Function
                         If s_arr.Length = 5 Then
-                            If get_no(s_arr.GetValue(0)) < 0 Then chc_Validity = False : Exit Function
-                            If get_no(s_arr.GetValue(1)) < 0 Then chc_Validity = False : Exit Function
-                            If get_no(s_arr.GetValue(2)) < 0 Then chc_Validity = False : Exit Function
-                            If get_no(s_arr.GetValue(3)) < 0 Then chc_Validity = False : Exit Function
-                            If get_no1(s_arr.GetValue(4)) < 0 Then chc_Validity = False : Exit Function
+                            If get_pixels(s_arr.GetValue(0)) < 0 Then is_valid_template = False : Exit Function
+                            If get_pixels(s_arr.GetValue(1)) < 0 Then is_valid_template = False : Exit Function
+                            If get_pixels(s_arr.GetValue(2)) < 0 Then is_valid_template = False : Exit Function
+                            If get_pixels(s_arr.GetValue(3)) < 0 Then is_valid_template = False : Exit Function
+                            If get_integer(s_arr.GetValue(4)) < 0 Then is_valid_template = False : Exit Function
                         Else
-                            chc_Validity = False : Exit Function
+                            is_valid_template = False : Exit Function
                         End If
                     End If
                 End If
             Next
-            If Not paged Then chc_Validity = False
+            If Not paged Then is_valid_template = False
         End If
     End Function
     ''' <summary>
@@ -84,7 +84,7 @@ Partial Public Class Album
         Dim tempDub As Integer
         tempDub = 0
         ' Invalid or missing templates add nothing, and next_thumb_top stays the same.
-        If My.Computer.FileSystem.FileExists(x) AndAlso chc_Validity(x) Then tempDub = 1
+        If My.Computer.FileSystem.FileExists(x) AndAlso is_valid_template(x) Then tempDub = 1
         If tempDub = 1 Then
             Dim temp As String = My.Computer.FileSystem.ReadAllText(x)
             Dim x_arr As System.Array = temp.Split(vbNewLine)
@@ -125,43 +125,43 @@ Partial Public Class Album
                         s_arr = line.GetValue(1).split(",")
                         ' Even codes are upright and odd codes are the same size turned sideways:
                         ' 0/1 are 93x120, 2/3 are 91x128, 4/5 are 46x128 and 6 is 91x91.
-                        If get_no1(s_arr.GetValue(0)) = 0 Then
+                        If get_integer(s_arr.GetValue(0)) = 0 Then
                             pic = New Bitmap(93, 120)
                             G = Graphics.FromImage(pic)
                             G.FillRectangle(Brushes.White, New RectangleF(0, 0, 93, 120))
                             pCode = "Letter"
                         End If
-                        If get_no1(s_arr.GetValue(0)) = 1 Then
+                        If get_integer(s_arr.GetValue(0)) = 1 Then
                             pic = New Bitmap(120, 93)
                             G = Graphics.FromImage(pic)
                             G.FillRectangle(Brushes.White, New RectangleF(0, 0, 120, 93))
                             pCode = "Letter"
                         End If
-                        If get_no1(s_arr.GetValue(0)) = 2 Then
+                        If get_integer(s_arr.GetValue(0)) = 2 Then
                             pic = New Bitmap(91, 128)
                             G = Graphics.FromImage(pic)
                             G.FillRectangle(Brushes.White, New RectangleF(0, 0, 91, 128))
                             pCode = "A4"
                         End If
-                        If get_no1(s_arr.GetValue(0)) = 3 Then
+                        If get_integer(s_arr.GetValue(0)) = 3 Then
                             pic = New Bitmap(128, 91)
                             G = Graphics.FromImage(pic)
                             G.FillRectangle(Brushes.White, New RectangleF(0, 0, 128, 91))
                             pCode = "A4"
                         End If
-                        If get_no1(s_arr.GetValue(0)) = 4 Then
+                        If get_integer(s_arr.GetValue(0)) = 4 Then
                             pic = New Bitmap(46, 128)
                             G = Graphics.FromImage(pic)
                             G.FillRectangle(Brushes.White, New RectangleF(0, 0, 46, 128))
                             pCode = "A5"
                         End If
-                        If get_no1(s_arr.GetValue(0)) = 5 Then
+                        If get_integer(s_arr.GetValue(0)) = 5 Then
                             pic = New Bitmap(128, 46)
                             G = Graphics.FromImage(pic)
                             G.FillRectangle(Brushes.White, New RectangleF(0, 0, 128, 46))
                             pCode = "A5"
                         End If
-                        If get_no1(s_arr.GetValue(0)) = 6 Then
+                        If get_integer(s_arr.GetValue(0)) = 6 Then
                             pic = New Bitmap(91, 91)
                             G = Graphics.FromImage(pic)
                             G.FillRectangle(Brushes.White, New RectangleF(0, 0, 91, 91))
@@ -174,12 +174,12 @@ Partial Public Class Album
                         G2 = Graphics.FromImage(thumbMask)
 
                         If s_arr.Length > 3 Then
-                            If My.Computer.FileSystem.FileExists(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & get_no1(s_arr.GetValue(3)) & ".png") Then
-                                Using mask As Image = Drawing.Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & get_no1(s_arr.GetValue(3)) & ".png")
+                            If My.Computer.FileSystem.FileExists(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & get_integer(s_arr.GetValue(3)) & ".png") Then
+                                Using mask As Image = Drawing.Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & get_integer(s_arr.GetValue(3)) & ".png")
                                     G2.DrawImage(mask, New RectangleF(0, 0, pic.Width, pic.Height))
                                 End Using
-                            ElseIf My.Computer.FileSystem.FileExists(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & get_no1(s_arr.GetValue(3)) & ".gif") Then
-                                Using mask As Image = Drawing.Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & get_no1(s_arr.GetValue(3)) & ".gif")
+                            ElseIf My.Computer.FileSystem.FileExists(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & get_integer(s_arr.GetValue(3)) & ".gif") Then
+                                Using mask As Image = Drawing.Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & get_integer(s_arr.GetValue(3)) & ".gif")
                                     G2.DrawImage(mask, New RectangleF(0, 0, pic.Width, pic.Height))
                                 End Using
                             End If
@@ -198,16 +198,16 @@ Partial Public Class Album
                         ' The page mask layer is drawn again for every box, so its opaque parts
                         ' cover boxes drawn earlier. Its transparent parts leave them visible.
                         G.DrawImage(thumbMask, 0, 0, pic.Width, pic.Height)
-                        G.FillRectangle(bx_clr.GetValue(temp_clr), New RectangleF(get_half_no(s_arr.GetValue(0)), get_half_no(s_arr.GetValue(1)), get_half_no(s_arr.GetValue(2)), get_half_no(s_arr.GetValue(3))))
-                        If get_no(s_arr.GetValue(4)) > 0 Then
+                        G.FillRectangle(bx_clr.GetValue(temp_clr), New RectangleF(get_thumb_pixels(s_arr.GetValue(0)), get_thumb_pixels(s_arr.GetValue(1)), get_thumb_pixels(s_arr.GetValue(2)), get_thumb_pixels(s_arr.GetValue(3))))
+                        If get_pixels(s_arr.GetValue(4)) > 0 Then
                             ' The box mask is drawn one pixel wider and taller than the box.
-                            If My.Computer.FileSystem.FileExists(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & get_no1(s_arr.GetValue(4)) & ".png") Then
-                                Using mask As Image = Drawing.Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & get_no1(s_arr.GetValue(4)) & ".png")
-                                    G.DrawImage(mask, New RectangleF(get_half_no(s_arr.GetValue(0)), get_half_no(s_arr.GetValue(1)), get_half_no(s_arr.GetValue(2)) + 1, get_half_no(s_arr.GetValue(3)) + 1))
+                            If My.Computer.FileSystem.FileExists(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & get_integer(s_arr.GetValue(4)) & ".png") Then
+                                Using mask As Image = Drawing.Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & get_integer(s_arr.GetValue(4)) & ".png")
+                                    G.DrawImage(mask, New RectangleF(get_thumb_pixels(s_arr.GetValue(0)), get_thumb_pixels(s_arr.GetValue(1)), get_thumb_pixels(s_arr.GetValue(2)) + 1, get_thumb_pixels(s_arr.GetValue(3)) + 1))
                                 End Using
-                            ElseIf My.Computer.FileSystem.FileExists(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & get_no1(s_arr.GetValue(4)) & ".gif") Then
-                                Using mask As Image = Drawing.Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & get_no1(s_arr.GetValue(4)) & ".gif")
-                                    G.DrawImage(mask, New RectangleF(get_half_no(s_arr.GetValue(0)), get_half_no(s_arr.GetValue(1)), get_half_no(s_arr.GetValue(2)) + 1, get_half_no(s_arr.GetValue(3)) + 1))
+                            ElseIf My.Computer.FileSystem.FileExists(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & get_integer(s_arr.GetValue(4)) & ".gif") Then
+                                Using mask As Image = Drawing.Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & get_integer(s_arr.GetValue(4)) & ".gif")
+                                    G.DrawImage(mask, New RectangleF(get_thumb_pixels(s_arr.GetValue(0)), get_thumb_pixels(s_arr.GetValue(1)), get_thumb_pixels(s_arr.GetValue(2)) + 1, get_thumb_pixels(s_arr.GetValue(3)) + 1))
                                 End Using
                             End If
                         End If

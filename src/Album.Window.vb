@@ -146,9 +146,9 @@ Partial Public Class Album
     Private Sub TimerListPanel_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TimerListPanel.Tick
         TimerListPanel.Stop()
         If IsConnectionAvailable("http://www.albumvendor.example/") Then
-            dowmask()
-            dowbackg()
-            dowtempl()
+            download_masks()
+            download_backgrounds()
+            download_templates()
         End If
     End Sub
 
@@ -158,7 +158,7 @@ Partial Public Class Album
     ''' </summary>
     Private Sub Thumb_doubleclick(ByVal sender As System.Object, ByVal e As System.EventArgs)
         hide_all()
-        clbackpanel()
+        clear_bkg_tiles()
         draw_template(sender.tag)
     End Sub
 

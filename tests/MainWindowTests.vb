@@ -57,9 +57,9 @@ Public Class MainWindowTests
     <Fact>
     Public Sub TemplateRulesRejectMalformedLines()
         Dim album = OpenAlbum()
-        Dim valid = Function(lines As String) CBool(Invoke(album, "chc_Validity", WriteTemplate("t.ini", lines.Split("|"c))))
+        Dim valid = Function(lines As String) CBool(Invoke(album, "is_valid_template", WriteTemplate("t.ini", lines.Split("|"c))))
         Assert.True(valid("page=6,8|image=0,0,90,60,0|textbox=10,80,190,15,Arial,6,3,2,40,15"))
-        Assert.True(CBool(Invoke(album, "chc_Validity", Path.Combine(TempDir, "missing.ini"))))
+        Assert.True(CBool(Invoke(album, "is_valid_template", Path.Combine(TempDir, "missing.ini"))))
         Assert.False(valid("page=7,4"))
         Assert.False(valid("page=2,2"))
         Assert.False(valid("page=2"))
