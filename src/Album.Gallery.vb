@@ -15,11 +15,10 @@ Partial Public Class Album
         Application.DoEvents()
         Dim uriObj As New System.Uri(host)
         Dim wr As WebRequest = WebRequest.Create(uriObj)
-        Dim ure As WebResponse
+        Dim response As WebResponse
         Try
-            ure = wr.GetResponse
-            ure.Close()
-            wr = Nothing
+            response = wr.GetResponse
+            response.Close()
             Return True
         Catch ex As Exception
             Return False
@@ -32,13 +31,10 @@ Partial Public Class Album
         On Error GoTo oops
         Dim ftpfiles As Array
 
-        Dim intervine As Integer = 0
+        Dim downloaded As Integer = 0
         Dim i As String
 
-        Dim request As FtpWebRequest = Nothing
-
-
-        request = DirectCast(WebRequest.Create("ftp://ftp.albumvendor.example/myphotoalbum/405template/"), FtpWebRequest)
+        Dim request As FtpWebRequest = DirectCast(WebRequest.Create("ftp://ftp.albumvendor.example/myphotoalbum/405template/"), FtpWebRequest)
 
         request.Method = WebRequestMethods.Ftp.ListDirectory
 
@@ -52,14 +48,10 @@ Partial Public Class Album
         ' retrieve the response stream
         Dim reader As IO.StreamReader = New IO.StreamReader(responseStream)
         ' create a reader to read the stream
-        Dim chr13 As Char
-        Dim chr10 As Char
-        chr10 = Convert.ToChar(10)
-        chr13 = Convert.ToChar(13)
 
         ' Splitting on both CR and LF with RemoveEmptyEntries handles CRLF listings. "a" CR LF "b"
         ' would otherwise yield "a", "", "b".
-        Dim delimiters As Char() = New Char(1) {chr13, chr10}
+        Dim delimiters As Char() = New Char(1) {ControlChars.Cr, ControlChars.Lf}
 
         ftpfiles = (reader.ReadToEnd().Split(delimiters, _
        StringSplitOptions.RemoveEmptyEntries))
@@ -73,7 +65,7 @@ Partial Public Class Album
                 ' server under the same name keeps its old local copy, and a run that failed
                 ' partway picks up only the missing names next time.
                 If Not System.IO.File.Exists(My.Computer.FileSystem.SpecialDirectories.Temp & "/109templates" & "/" & i.Substring(i.LastIndexOf(" ") + 1)) Then
-                    intervine += 1
+                    downloaded += 1
                     My.Computer.Network.DownloadFile( _
                         "http://www.albumvendor.example/myphotoalbum/405template/" _
                          & i.Substring(i.LastIndexOf(" ") + 1), _
@@ -83,17 +75,17 @@ Partial Public Class Album
                     ' already on disk are not drawn here.
                     draw_thumb(My.Computer.FileSystem.SpecialDirectories.Temp & "/109templates" & "/" & i.Substring(i.LastIndexOf(" ") + 1))
                     status1.Text = "Downloading templates... please wait... ["
-                    status1.Text += intervine & "]"
+                    status1.Text += downloaded & "]"
                     ' The downloads run synchronously on the UI thread. DoEvents lets the status
                     ' text and new thumbnails repaint between files.
                     Application.DoEvents()
                 End If
             End If
         Next
-        If (intervine = 0) Then
+        If (downloaded = 0) Then
             status1.Text = "Your gallery is up to date!"
         Else
-            status1.Text = "Successfuly downloaded " & intervine & " new template(s)!"
+            status1.Text = "Successfuly downloaded " & downloaded & " new template(s)!"
         End If
         response.Close()
         responseStream.Close()
@@ -108,10 +100,7 @@ oops:
 
         Dim i As String
 
-        Dim request As FtpWebRequest = Nothing
-
-
-        request = DirectCast(WebRequest.Create("ftp://ftp.albumvendor.example/myphotoalbum/405mask/"), FtpWebRequest)
+        Dim request As FtpWebRequest = DirectCast(WebRequest.Create("ftp://ftp.albumvendor.example/myphotoalbum/405mask/"), FtpWebRequest)
 
         request.Method = WebRequestMethods.Ftp.ListDirectory
 
@@ -125,12 +114,8 @@ oops:
         ' retrieve the response stream
         Dim reader As IO.StreamReader = New IO.StreamReader(responseStream)
         ' create a reader to read the stream
-        Dim chr13 As Char
-        Dim chr10 As Char
-        chr10 = Convert.ToChar(10)
-        chr13 = Convert.ToChar(13)
 
-        Dim delimiters As Char() = New Char(1) {chr13, chr10}
+        Dim delimiters As Char() = New Char(1) {ControlChars.Cr, ControlChars.Lf}
 
         ftpfiles = (reader.ReadToEnd().Split(delimiters, _
        StringSplitOptions.RemoveEmptyEntries))
@@ -161,10 +146,7 @@ oops:
 
         Dim i As String
 
-            Dim request As FtpWebRequest = Nothing
-
-
-            request = DirectCast(WebRequest.Create("ftp://ftp.albumvendor.example/myphotoalbum/405backg/"), FtpWebRequest)
+            Dim request As FtpWebRequest = DirectCast(WebRequest.Create("ftp://ftp.albumvendor.example/myphotoalbum/405backg/"), FtpWebRequest)
 
             request.Method = WebRequestMethods.Ftp.ListDirectory
 
@@ -178,12 +160,8 @@ oops:
             ' retrieve the response stream
             Dim reader As IO.StreamReader = New IO.StreamReader(responseStream)
             ' create a reader to read the stream
-            Dim chr13 As Char
-            Dim chr10 As Char
-            chr10 = Convert.ToChar(10)
-            chr13 = Convert.ToChar(13)
 
-            Dim delimiters As Char() = New Char(1) {chr13, chr10}
+            Dim delimiters As Char() = New Char(1) {ControlChars.Cr, ControlChars.Lf}
 
         ftpfiles = (reader.ReadToEnd().Split(delimiters, _
        StringSplitOptions.RemoveEmptyEntries))
@@ -437,24 +415,24 @@ oops:
         Dim xpos As Integer = 0
         Dim ypos As Integer = 6
         Dim randomNumber As Integer
-        Dim tbr As New TextureBrush(My.Resources.bw)
+        Dim bwBrush As New TextureBrush(My.Resources.bw)
         Dim thumb As Bitmap
         Dim tGraph As Graphics
 
         For Each x As String In bkg_list
-            ' A failing file jumps to err2 before its control is added or xpos moves on, so that
-            ' file is skipped; On Error GoTo -1 there ends that error, so the next file's can be
-            ' caught too.
-            On Error GoTo err2
+            ' A failing file jumps to skip_file before its control is added or xpos moves on, so
+            ' that file is skipped; On Error GoTo -1 there ends that error, so the next file's can
+            ' be caught too.
+            On Error GoTo skip_file
             ' The extension test is case-sensitive, so ".PNG" or ".JPG" files are not shown.
             If x.EndsWith(".png") Or x.EndsWith(".gif") Or x.EndsWith(".jpg") Then
-                Dim nuimage = New PictureBox
+                Dim tile = New PictureBox
                 Randomize()
                 ' Rnd is in [0, 1), so this gives 1 to 6, and each thumbnail's x lands between 7
                 ' and 12.
                 randomNumber = Int((6 * Rnd()) + 1)
 
-                With nuimage
+                With tile
                     .BackgroundImageLayout = ImageLayout.Stretch
                     .BorderStyle = BorderStyle.None
                     ' ypos runs 6, 68, 130 and so on, so ypos \ 62 is the row number and rows sit
@@ -470,27 +448,27 @@ oops:
                 tGraph = Graphics.FromImage(thumb)
                 ' The bw texture fills the tile first, so it shows through transparent parts of
                 ' png and gif backgrounds.
-                tGraph.FillRectangle(tbr, 0, 0, thumb.Width, thumb.Height)
+                tGraph.FillRectangle(bwBrush, 0, 0, thumb.Width, thumb.Height)
 
                 Dim bkgImage As Image = Image.FromFile(x)
                 tGraph.DrawImage(bkgImage, 0, 0, thumb.Width, thumb.Height)
                 tGraph.DrawRectangle(Pens.Gray, 0, 0, thumb.Width - 1, thumb.Height - 1)
                 bkgImage.Dispose() : tGraph.Dispose()
 
-                nuimage.BackgroundImage = thumb
+                tile.BackgroundImage = thumb
 
                 ' Bkg_doubleclick uses this tag as an index into bkg_list, so it is the file's own
                 ' position there, whatever entries before it were skipped.
-                nuimage.Tag = bkg_list.IndexOf(x)
+                tile.Tag = bkg_list.IndexOf(x)
 
-                AddHandler nuimage.DoubleClick, AddressOf Me.Bkg_doubleclick
-                AddHandler nuimage.MouseEnter, AddressOf Me.Bkg_mouseEnter
-                AddHandler nuimage.MouseLeave, AddressOf Me.Bkg_mouseLeave
-                Me.bkgPanel.Controls.Add(nuimage)
+                AddHandler tile.DoubleClick, AddressOf Me.Bkg_doubleclick
+                AddHandler tile.MouseEnter, AddressOf Me.Bkg_mouseEnter
+                AddHandler tile.MouseLeave, AddressOf Me.Bkg_mouseLeave
+                Me.bkgPanel.Controls.Add(tile)
                 ypos += 62
                 xpos += 1
             End If
-err2:
+skip_file:
             On Error GoTo -1
         Next
     End Sub

@@ -5,30 +5,28 @@ Partial Public Class Album
 
     Private Sub draw_thumb2(ByVal x As String)
 
-        Dim Proceed2 As Integer
+        Dim validTemplate As Integer
         ' If the file is missing or fails is_valid_template, no thumbnail is added and
         ' next_thumb_top is left unchanged.
         If My.Computer.FileSystem.FileExists(x) = True AndAlso is_valid_template(x) = True Then
-            Proceed2 = 1
-        Else : Proceed2 = 0
+            validTemplate = 1
+        Else : validTemplate = 0
         End If
 
-        If Proceed2 = 1 Then
+        If validTemplate = 1 Then
 
             Dim lines As Array = My.Computer.FileSystem.ReadAllText(x).Split(Global.Microsoft.VisualBasic.ChrW(13)) 'One line, faster way
 
-            Dim segs As Array
-            Dim segs_size As Array 'Levantanje vrednosti za velicinu iz TheBASE foldera. 109-master/109.txt
+            Dim keyValue As Array
+            Dim fields As Array
 
             'One bitmap for proper ratio
             Dim fnt As Font = New Font("Tahoma", 9, FontStyle.Regular, GraphicsUnit.Point)
             Dim Layout As StringFormat = New StringFormat
             Layout.Alignment = StringAlignment.Near
-            Dim x_paper As String = "A4"
-            Dim XY As Integer = 0
+            Dim paperLabel As String = "A4"
+            Dim colourIndex As Integer = 0
             Dim ColorList As System.Drawing.Brush() = {Brushes.Violet, Brushes.DarkViolet, Brushes.Indigo, Brushes.Navy, Brushes.Blue, Brushes.DodgerBlue, Brushes.LightSeaGreen, Brushes.SeaGreen, Brushes.ForestGreen, Brushes.OliveDrab, Brushes.YellowGreen, Brushes.Goldenrod, Brushes.Orange, Brushes.Chocolate, Brushes.Tomato, Brushes.Red}
-
-            Dim odabra As Array = ColorList
 
 
             For Each Line As String In lines
@@ -36,63 +34,63 @@ Partial Public Class Album
                 ' later line, so keys are compared after dropping their first character. Lines of
                 ' six characters or fewer are skipped.
                 If Line.Length > 6 Then
-                    segs = Line.Split("=")
+                    keyValue = Line.Split("=")
 
                     ' Link
                     '--------------------
-                    If segs.GetValue(0).ToString.ToLower.Substring(1) = "page" Then 'page #,separated($colums lines except images), Image $filename with extension
-                        segs_size = segs.GetValue(1).split(",")
+                    If keyValue.GetValue(0).ToString.ToLower.Substring(1) = "page" Then 'page #,separated($colums lines except images), Image $filename with extension
+                        fields = keyValue.GetValue(1).split(",")
                         ' Paper codes 0 to 6 choose the bitmap size and label. For example, code 3
                         ' gives 128 by 91 and the label "A4".
-                        If get_integer(segs_size.GetValue(0)) = 0 Then 'Letter landscape
+                        If get_integer(fields.GetValue(0)) = 0 Then 'Letter portrait
                             pic = New Bitmap(93, 120)
                             Dim gpic As Graphics = Graphics.FromImage(pic)
                             gpic.FillRectangle(Brushes.White, New RectangleF(0, 0, 93, 120))
                             gpic.Dispose()
-                            x_paper = "Letter"
+                            paperLabel = "Letter"
                         End If
-                        If get_integer(segs_size.GetValue(0)) = 1 Then 'Letter Portrait
+                        If get_integer(fields.GetValue(0)) = 1 Then 'Letter landscape
                             pic = New Bitmap(120, 93)
                             Dim gpic As Graphics = Graphics.FromImage(pic)
                             gpic.FillRectangle(Brushes.White, New RectangleF(0, 0, 120, 93))
                             gpic.Dispose()
-                            x_paper = "Letter"
+                            paperLabel = "Letter"
                         End If
-                        If get_integer(segs_size.GetValue(0)) = 2 Then 'A4 landscape
+                        If get_integer(fields.GetValue(0)) = 2 Then 'A4 portrait
                             pic = New Bitmap(91, 128)
                             Dim gpic As Graphics = Graphics.FromImage(pic)
                             gpic.FillRectangle(Brushes.White, New RectangleF(0, 0, 91, 128))
                             gpic.Dispose()
-                            x_paper = "A4"
+                            paperLabel = "A4"
                         End If
-                        If get_integer(segs_size.GetValue(0)) = 3 Then 'a4 Portrait
+                        If get_integer(fields.GetValue(0)) = 3 Then 'A4 landscape
                             pic = New Bitmap(128, 91)
                             Dim gpic As Graphics = Graphics.FromImage(pic)
                             gpic.FillRectangle(Brushes.White, New RectangleF(0, 0, 128, 91))
                             gpic.Dispose()
-                            x_paper = "A4"
+                            paperLabel = "A4"
                         End If
-                        If get_integer(segs_size.GetValue(0)) = 4 Then 'a5 landscape
+                        If get_integer(fields.GetValue(0)) = 4 Then 'A5 portrait
                             pic = New Bitmap(46, 128)
                             Dim gpic As Graphics = Graphics.FromImage(pic)
                             gpic.FillRectangle(Brushes.White, New RectangleF(0, 0, 46, 128))
                             gpic.Dispose()
-                            x_paper = "A5"
+                            paperLabel = "A5"
                         End If
-                        If get_integer(segs_size.GetValue(0)) = 5 Then 'a5 portrait
+                        If get_integer(fields.GetValue(0)) = 5 Then 'A5 landscape
                             pic = New Bitmap(128, 46)
                             Dim gpic As Graphics = Graphics.FromImage(pic)
                             gpic.FillRectangle(Brushes.White, New RectangleF(0, 0, 128, 46))
                             gpic.Dispose()
-                            x_paper = "A5"
+                            paperLabel = "A5"
                         End If
-                        If get_integer(segs_size.GetValue(0)) = 6 Then 'square
+                        If get_integer(fields.GetValue(0)) = 6 Then 'square
                             pic = New Bitmap(91, 91)
                             Dim gpic As Graphics = Graphics.FromImage(pic)
                             gpic.FillRectangle(Brushes.White, New RectangleF(0, 0, 91, 91))
                             gpic.Dispose()
 
-                            x_paper = "SQ"
+                            paperLabel = "SQ"
                         End If
 
                         ' thumbMask is a transparent layer the size of pic. It holds only the page
@@ -101,14 +99,14 @@ Partial Public Class Album
                         Dim gpx As Graphics = Graphics.FromImage(thumbMask)
                         ' The fourth page field is the page mask number. A .png is used before a
                         ' .gif of the same number.
-                        If segs_size.Length > 3 Then
-                            If My.Computer.FileSystem.FileExists(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & get_integer(segs_size.GetValue(3)) & ".png") Then
-                                Using mask As Image = System.Drawing.Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & get_integer(segs_size.GetValue(3)) & ".png")
+                        If fields.Length > 3 Then
+                            If My.Computer.FileSystem.FileExists(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & get_integer(fields.GetValue(3)) & ".png") Then
+                                Using mask As Image = System.Drawing.Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & get_integer(fields.GetValue(3)) & ".png")
                                     gpx.DrawImage(mask, New RectangleF(0, 0, pic.Width, pic.Height))
                                 End Using
 
-                            ElseIf My.Computer.FileSystem.FileExists(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & get_integer(segs_size.GetValue(3)) & ".gif") Then
-                                Using mask As Image = System.Drawing.Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & get_integer(segs_size.GetValue(3)) & ".gif")
+                            ElseIf My.Computer.FileSystem.FileExists(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & get_integer(fields.GetValue(3)) & ".gif") Then
+                                Using mask As Image = System.Drawing.Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & get_integer(fields.GetValue(3)) & ".gif")
                                     gpx.DrawImage(mask, New RectangleF(0, 0, pic.Width, pic.Height))
                                 End Using
 
@@ -119,10 +117,10 @@ Partial Public Class Album
                     End If
                     ' Image
                     '---------------------------
-                    If segs.GetValue(0).ToString.ToLower.Substring(1) = "image" Then
+                    If keyValue.GetValue(0).ToString.ToLower.Substring(1) = "image" Then
                         ' Image lines draw onto pic and thumbMask, so they only work after a page
                         ' line has created them.
-                        segs_size = segs.GetValue(1).split(",")
+                        fields = keyValue.GetValue(1).split(",")
 
                         Dim g As Graphics = Graphics.FromImage(pic)
 
@@ -131,18 +129,18 @@ Partial Public Class Album
                         ' mask. Each new slot is then drawn on top.
                         g.DrawImage(thumbMask, 0, 0, pic.Width, pic.Height)
 
-                        g.FillRectangle(odabra.GetValue(XY), New RectangleF(get_thumb_pixels(segs_size.GetValue(0)), get_thumb_pixels(segs_size.GetValue(1)), get_thumb_pixels(segs_size.GetValue(2)), get_thumb_pixels(segs_size.GetValue(3))))
+                        g.FillRectangle(ColorList.GetValue(colourIndex), New RectangleF(get_thumb_pixels(fields.GetValue(0)), get_thumb_pixels(fields.GetValue(1)), get_thumb_pixels(fields.GetValue(2)), get_thumb_pixels(fields.GetValue(3))))
                         ' The fifth field is the slot mask number. The mask is drawn one pixel
                         ' wider and taller than its slot.
-                        If get_pixels(segs_size.GetValue(4)) > 0 Then
-                            If My.Computer.FileSystem.FileExists(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & get_integer(segs_size.GetValue(4)) & ".png") Then
-                                Using mask As Image = System.Drawing.Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & get_integer(segs_size.GetValue(4)) & ".png")
-                                    g.DrawImage(mask, New RectangleF(get_thumb_pixels(segs_size.GetValue(0)), get_thumb_pixels(segs_size.GetValue(1)), get_thumb_pixels(segs_size.GetValue(2)) + 1, get_thumb_pixels(segs_size.GetValue(3)) + 1))
+                        If get_pixels(fields.GetValue(4)) > 0 Then
+                            If My.Computer.FileSystem.FileExists(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & get_integer(fields.GetValue(4)) & ".png") Then
+                                Using mask As Image = System.Drawing.Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & get_integer(fields.GetValue(4)) & ".png")
+                                    g.DrawImage(mask, New RectangleF(get_thumb_pixels(fields.GetValue(0)), get_thumb_pixels(fields.GetValue(1)), get_thumb_pixels(fields.GetValue(2)) + 1, get_thumb_pixels(fields.GetValue(3)) + 1))
                                 End Using
 
-                            ElseIf My.Computer.FileSystem.FileExists(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & get_integer(segs_size.GetValue(4)) & ".gif") Then
-                                Using mask As Image = System.Drawing.Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & get_integer(segs_size.GetValue(4)) & ".gif")
-                                    g.DrawImage(mask, New RectangleF(get_thumb_pixels(segs_size.GetValue(0)), get_thumb_pixels(segs_size.GetValue(1)), get_thumb_pixels(segs_size.GetValue(2)) + 1, get_thumb_pixels(segs_size.GetValue(3)) + 1))
+                            ElseIf My.Computer.FileSystem.FileExists(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & get_integer(fields.GetValue(4)) & ".gif") Then
+                                Using mask As Image = System.Drawing.Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & get_integer(fields.GetValue(4)) & ".gif")
+                                    g.DrawImage(mask, New RectangleF(get_thumb_pixels(fields.GetValue(0)), get_thumb_pixels(fields.GetValue(1)), get_thumb_pixels(fields.GetValue(2)) + 1, get_thumb_pixels(fields.GetValue(3)) + 1))
                                 End Using
 
                             End If
@@ -151,7 +149,7 @@ Partial Public Class Album
                         ' Height-1 to keep its right and bottom edges inside the bitmap.
                         g.DrawRectangle(System.Drawing.Pens.SlateGray, New Rectangle(0, 0, pic.Width - 1, pic.Height - 1))
 
-                        g.DrawString(x_paper, fnt, Brushes.Maroon, New RectangleF(1, 1, pic.Width - 1, pic.Height - 1), Layout)
+                        g.DrawString(paperLabel, fnt, Brushes.Maroon, New RectangleF(1, 1, pic.Width - 1, pic.Height - 1), Layout)
 
                         ' The label and icon are redrawn for every image line. Parts of the 64 by
                         ' 64 icon beyond the bitmap are clipped, for example below row 46 on A5
@@ -159,10 +157,10 @@ Partial Public Class Album
                         g.DrawImage(My.Resources._stop, 1, 1, 64, 64)
                         g.Dispose()
 
-                        XY = XY + 1
+                        colourIndex = colourIndex + 1
                         ' Colours cycle through the first twelve brushes only, so the thirteenth
                         ' slot reuses Violet.
-                        If XY >= 12 Then XY = 0
+                        If colourIndex >= 12 Then colourIndex = 0
                     End If
                 End If
 
@@ -170,25 +168,25 @@ Partial Public Class Album
             fnt.Dispose() : Layout.Dispose()
             Randomize()
             ' Gives 1 to 6, so thumbnails start 5 to 10 pixels from the left edge.
-            Dim Random32 As Integer = Int((6 * Rnd()) + 1)
+            Dim randomNumber As Integer = Int((6 * Rnd()) + 1)
 
 
             'Add control to listpanel
             'Just Thumbnail
-            Dim tikn As New PictureBox
-            tikn.BackgroundImageLayout = ImageLayout.Stretch
-            tikn.Location = New Point(CInt(4 + Random32), next_thumb_top)
-            tikn.Name = "Thumb" & CStr(tempind)
-            tikn.Size = New Size(pic.Width, pic.Height)
-            tikn.SizeMode = System.Windows.Forms.PictureBoxSizeMode.StretchImage
+            Dim thumb As New PictureBox
+            thumb.BackgroundImageLayout = ImageLayout.Stretch
+            thumb.Location = New Point(CInt(4 + randomNumber), next_thumb_top)
+            thumb.Name = "Thumb" & CStr(tempind)
+            thumb.Size = New Size(pic.Width, pic.Height)
+            thumb.SizeMode = System.Windows.Forms.PictureBoxSizeMode.StretchImage
 
-            tikn.BackgroundImage = pic
+            thumb.BackgroundImage = pic
             ' The handlers read the layout path from Tag.
-            tikn.Tag = x
-            AddHandler tikn.DoubleClick, AddressOf Thumb2_doubleclick
-            AddHandler tikn.MouseEnter, AddressOf Thumb2_mouseEnter
-            AddHandler tikn.MouseLeave, AddressOf Thumb2_mouseLeave
-            Me.listPanel.Controls.Add(tikn)
+            thumb.Tag = x
+            AddHandler thumb.DoubleClick, AddressOf Thumb2_doubleclick
+            AddHandler thumb.MouseEnter, AddressOf Thumb2_mouseEnter
+            AddHandler thumb.MouseLeave, AddressOf Thumb2_mouseLeave
+            Me.listPanel.Controls.Add(thumb)
 
             ' Thumbnails stack downward with a 3 pixel gap. For example, after a 91-pixel-tall A4
             ' portrait, the next one starts 94 pixels lower.

@@ -28,20 +28,20 @@ Partial Public Class Album
                 ' become 500, floored by Int. A zero printUnitsPerMm throws, and a zero result makes
                 ' the Bitmap constructor fail. The file is loaded once; LabelBackIma keeps it below.
                 Dim chosen As Image = Image.FromFile(OpenFileDialog1.FileName)
-                Dim wq As Integer = CInt(Int(Decimal.Divide(chosen.Width, Decimal.Divide(printUnitsPerMm, pixelsPerMm))))
-                Dim hq As Integer = CInt(Int(Decimal.Divide(chosen.Height, Decimal.Divide(printUnitsPerMm, pixelsPerMm))))
-                Dim manbp As New Bitmap(wq, hq)
-                Dim manhl As Graphics = Graphics.FromImage(manbp)
-                manhl.DrawImage(chosen, 0, 0, manbp.Width, manbp.Height)
-                manhl.Dispose()
+                Dim scaledWidth As Integer = CInt(Int(Decimal.Divide(chosen.Width, Decimal.Divide(printUnitsPerMm, pixelsPerMm))))
+                Dim scaledHeight As Integer = CInt(Int(Decimal.Divide(chosen.Height, Decimal.Divide(printUnitsPerMm, pixelsPerMm))))
+                Dim scaled As New Bitmap(scaledWidth, scaledHeight)
+                Dim scaledGraphics As Graphics = Graphics.FromImage(scaled)
+                scaledGraphics.DrawImage(chosen, 0, 0, scaled.Width, scaled.Height)
+                scaledGraphics.Dispose()
                 ' Setting the index raises SelectedIndexChanged, which applies Tile or Stretch
                 ' before the image is assigned.
-                If manbp.Width < 256 Then
+                If scaled.Width < 256 Then
                     ComboBox1.SelectedIndex = 1
                 Else
                     ComboBox1.SelectedIndex = 3
                 End If
-                printPage.BackgroundImage = manbp
+                printPage.BackgroundImage = scaled
                 LabelBackIma.Image = chosen
             End If
         End If

@@ -9,21 +9,21 @@ Partial Public Class Album
     Private Sub PrintDocument1_PrintPage(ByVal sender As System.Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs) Handles PrintDocument1.PrintPage
         Dim MyBrush As SolidBrush, MyFont As Font, g As Graphics
         Dim sf As New System.Drawing.StringFormat()
-        Dim b As Bitmap, ampl As Integer
+        Dim b As Bitmap, frameScale As Integer
 
 
-        ' ampl is an Integer, so the quotient is rounded to a whole number: pixelsPerMm 3 gives 28 /
-        ' 3 = 9.33, stored as 9. Each frame is rebuilt at ampl times its on-screen pixel size before
-        ' it is scaled onto the page. If pixelsPerMm is above 56, ampl becomes 0, the first frame's
-        ' Bitmap cannot be created, and the error jump ends the page.
-        ampl = 28 / pixelsPerMm
+        ' frameScale is an Integer, so the quotient is rounded to a whole number: pixelsPerMm 3
+        ' gives 28 / 3 = 9.33, stored as 9. Each frame is rebuilt at frameScale times its on-screen
+        ' pixel size before it is scaled onto the page. If pixelsPerMm is above 56, frameScale
+        ' becomes 0, the first frame's Bitmap cannot be created, and the error jump ends the page.
+        frameScale = 28 / pixelsPerMm
 
         ' HighQuality antialiases shapes and fill edges. It does not change how images or text are
         ' rendered.
         e.Graphics.SmoothingMode = Drawing2D.SmoothingMode.HighQuality
         ' Any run-time error from here on, such as a missing mask file or an empty LabelBackIma
-        ' image, jumps to fine, which cancels the print and tells the user.
-        On Error GoTo fine
+        ' image, jumps to print_failed, which cancels the print and tells the user.
+        On Error GoTo print_failed
         If printPage.BackgroundImage IsNot Nothing Then
             If printPage.BackgroundImageLayout = ImageLayout.None Then
                 ' The check is on printPage.BackgroundImage, but the picture drawn is
@@ -45,25 +45,24 @@ Partial Public Class Album
             If printPage.BackgroundImageLayout = ImageLayout.Zoom Then
                 Dim mwidth As Decimal
                 Dim mheight As Decimal
-                Dim desl_vert As Integer, desl_ori As Integer
+                Dim offsetX As Integer, offsetY As Integer
                 Dim ratio As Decimal
                 mwidth = (printPage.Width / pixelsPerMm) * printUnitsPerMm
                 mheight = (printPage.Height / pixelsPerMm) * printUnitsPerMm
                 ' Zoom fits the whole image inside the page area, keeps its aspect ratio, and
                 ' centres it along the axis that has room to spare.
                 ratio = LabelBackIma.Image.Width / LabelBackIma.Image.Height
-                ' desl_vert is used as the x offset and desl_ori as the y offset. Both are
-                ' Integers, so the halves are rounded. For example, a 1000 x 500 area and a 400 x
-                ' 400 image give ratio 1, which is not above 2, so the image is drawn 500 x 500 at
-                ' x = (1000 - 500) / 2 = 250.
-                desl_vert = (mwidth - (mheight * ratio)) / 2
-                desl_ori = (mheight - (mwidth / ratio)) / 2
+                ' Both offsets are Integers, so the halves are rounded. For example, a 1000 x 500
+                ' area and a 400 x 400 image give ratio 1, which is not above 2, so the image is
+                ' drawn 500 x 500 at x = (1000 - 500) / 2 = 250.
+                offsetX = (mwidth - (mheight * ratio)) / 2
+                offsetY = (mheight - (mwidth / ratio)) / 2
                 ' An image wider than the area fills the width: an 800 x 200 image (ratio 4) in
                 ' the same area is drawn 1000 x 250 at y = (500 - 250) / 2 = 125.
                 If ratio > (mwidth / mheight) Then
-                    e.Graphics.DrawImage(LabelBackIma.Image, 0, desl_ori, mwidth, Int(mwidth / ratio))
+                    e.Graphics.DrawImage(LabelBackIma.Image, 0, offsetY, mwidth, Int(mwidth / ratio))
                 Else
-                    e.Graphics.DrawImage(LabelBackIma.Image, desl_vert, 0, Int(mheight * ratio), mheight)
+                    e.Graphics.DrawImage(LabelBackIma.Image, offsetX, 0, Int(mheight * ratio), mheight)
                 End If
             End If
         End If
@@ -74,14 +73,14 @@ Partial Public Class Album
         If PictureBox1.BackgroundImage IsNot Nothing Then
 
 
-            ' The frame bitmap is ampl times the panel's size: a 200 x 150 panel with ampl 9 gives
-            ' 1800 x 1350 pixels.
-            b = New Bitmap(Panel1.Width * ampl, Panel1.Height * ampl)
+            ' The frame bitmap is frameScale times the panel's size: a 200 x 150 panel with
+            ' frameScale 9 gives 1800 x 1350 pixels.
+            b = New Bitmap(Panel1.Width * frameScale, Panel1.Height * frameScale)
             g = Graphics.FromImage(b)
 
-            ' The photo is placed at its Left and Top offset, scaled by ampl. Any part beyond the
-            ' bitmap's edges is cut off, so the print keeps the crop seen on screen.
-            g.DrawImage(PictureBox1.BackgroundImage, PictureBox1.Left * ampl, PictureBox1.Top * ampl, PictureBox1.Width * ampl, PictureBox1.Height * ampl)
+            ' The photo is placed at its Left and Top offset, scaled by frameScale. Any part beyond
+            ' the bitmap's edges is cut off, so the print keeps the crop seen on screen.
+            g.DrawImage(PictureBox1.BackgroundImage, PictureBox1.Left * frameScale, PictureBox1.Top * frameScale, PictureBox1.Width * frameScale, PictureBox1.Height * frameScale)
             If PictureBox1.Image IsNot Nothing Then
                 ' The mask file is named by the frame's Tag and is read from the 109masks folder
                 ' under the user's temp directory. It is stretched over the whole frame bitmap and
@@ -105,10 +104,10 @@ Partial Public Class Album
 
 
             ' Frames 2 to 10 repeat the steps of frame 1 and reuse b and g.
-            b = New Bitmap(Panel2.Width * ampl, Panel2.Height * ampl)
+            b = New Bitmap(Panel2.Width * frameScale, Panel2.Height * frameScale)
             g = Graphics.FromImage(b)
 
-            g.DrawImage(PictureBox2.BackgroundImage, PictureBox2.Left * ampl, PictureBox2.Top * ampl, PictureBox2.Width * ampl, PictureBox2.Height * ampl)
+            g.DrawImage(PictureBox2.BackgroundImage, PictureBox2.Left * frameScale, PictureBox2.Top * frameScale, PictureBox2.Width * frameScale, PictureBox2.Height * frameScale)
             If PictureBox2.Image IsNot Nothing Then
                 Dim mask As Image = Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & PictureBox2.Tag)
                 g.DrawImage(mask, 0, 0, b.Width, b.Height)
@@ -123,10 +122,10 @@ Partial Public Class Album
         If PictureBox3.BackgroundImage IsNot Nothing Then
 
 
-            b = New Bitmap(Panel3.Width * ampl, Panel3.Height * ampl)
+            b = New Bitmap(Panel3.Width * frameScale, Panel3.Height * frameScale)
             g = Graphics.FromImage(b)
 
-            g.DrawImage(PictureBox3.BackgroundImage, PictureBox3.Left * ampl, PictureBox3.Top * ampl, PictureBox3.Width * ampl, PictureBox3.Height * ampl)
+            g.DrawImage(PictureBox3.BackgroundImage, PictureBox3.Left * frameScale, PictureBox3.Top * frameScale, PictureBox3.Width * frameScale, PictureBox3.Height * frameScale)
             If PictureBox3.Image IsNot Nothing Then
                 Dim mask As Image = Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & PictureBox3.Tag)
                 g.DrawImage(mask, 0, 0, b.Width, b.Height)
@@ -141,10 +140,10 @@ Partial Public Class Album
         If PictureBox4.BackgroundImage IsNot Nothing Then
 
 
-            b = New Bitmap(Panel4.Width * ampl, Panel4.Height * ampl)
+            b = New Bitmap(Panel4.Width * frameScale, Panel4.Height * frameScale)
             g = Graphics.FromImage(b)
 
-            g.DrawImage(PictureBox4.BackgroundImage, PictureBox4.Left * ampl, PictureBox4.Top * ampl, PictureBox4.Width * ampl, PictureBox4.Height * ampl)
+            g.DrawImage(PictureBox4.BackgroundImage, PictureBox4.Left * frameScale, PictureBox4.Top * frameScale, PictureBox4.Width * frameScale, PictureBox4.Height * frameScale)
             If PictureBox4.Image IsNot Nothing Then
                 Dim mask As Image = Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & PictureBox4.Tag)
                 g.DrawImage(mask, 0, 0, b.Width, b.Height)
@@ -159,10 +158,10 @@ Partial Public Class Album
         If PictureBox5.BackgroundImage IsNot Nothing Then
 
 
-            b = New Bitmap(Panel5.Width * ampl, Panel5.Height * ampl)
+            b = New Bitmap(Panel5.Width * frameScale, Panel5.Height * frameScale)
             g = Graphics.FromImage(b)
 
-            g.DrawImage(PictureBox5.BackgroundImage, PictureBox5.Left * ampl, PictureBox5.Top * ampl, PictureBox5.Width * ampl, PictureBox5.Height * ampl)
+            g.DrawImage(PictureBox5.BackgroundImage, PictureBox5.Left * frameScale, PictureBox5.Top * frameScale, PictureBox5.Width * frameScale, PictureBox5.Height * frameScale)
             If PictureBox5.Image IsNot Nothing Then
                 Dim mask As Image = Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & PictureBox5.Tag)
                 g.DrawImage(mask, 0, 0, b.Width, b.Height)
@@ -177,10 +176,10 @@ Partial Public Class Album
         If PictureBox6.BackgroundImage IsNot Nothing Then
 
 
-            b = New Bitmap(Panel6.Width * ampl, Panel6.Height * ampl)
+            b = New Bitmap(Panel6.Width * frameScale, Panel6.Height * frameScale)
             g = Graphics.FromImage(b)
 
-            g.DrawImage(PictureBox6.BackgroundImage, PictureBox6.Left * ampl, PictureBox6.Top * ampl, PictureBox6.Width * ampl, PictureBox6.Height * ampl)
+            g.DrawImage(PictureBox6.BackgroundImage, PictureBox6.Left * frameScale, PictureBox6.Top * frameScale, PictureBox6.Width * frameScale, PictureBox6.Height * frameScale)
             If PictureBox6.Image IsNot Nothing Then
                 Dim mask As Image = Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & PictureBox6.Tag)
                 g.DrawImage(mask, 0, 0, b.Width, b.Height)
@@ -195,10 +194,10 @@ Partial Public Class Album
         If PictureBox7.BackgroundImage IsNot Nothing Then
 
 
-            b = New Bitmap(Panel7.Width * ampl, Panel7.Height * ampl)
+            b = New Bitmap(Panel7.Width * frameScale, Panel7.Height * frameScale)
             g = Graphics.FromImage(b)
 
-            g.DrawImage(PictureBox7.BackgroundImage, PictureBox7.Left * ampl, PictureBox7.Top * ampl, PictureBox7.Width * ampl, PictureBox7.Height * ampl)
+            g.DrawImage(PictureBox7.BackgroundImage, PictureBox7.Left * frameScale, PictureBox7.Top * frameScale, PictureBox7.Width * frameScale, PictureBox7.Height * frameScale)
             If PictureBox7.Image IsNot Nothing Then
                 Dim mask As Image = Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & PictureBox7.Tag)
                 g.DrawImage(mask, 0, 0, b.Width, b.Height)
@@ -213,10 +212,10 @@ Partial Public Class Album
         If PictureBox8.BackgroundImage IsNot Nothing Then
 
 
-            b = New Bitmap(Panel8.Width * ampl, Panel8.Height * ampl)
+            b = New Bitmap(Panel8.Width * frameScale, Panel8.Height * frameScale)
             g = Graphics.FromImage(b)
 
-            g.DrawImage(PictureBox8.BackgroundImage, PictureBox8.Left * ampl, PictureBox8.Top * ampl, PictureBox8.Width * ampl, PictureBox8.Height * ampl)
+            g.DrawImage(PictureBox8.BackgroundImage, PictureBox8.Left * frameScale, PictureBox8.Top * frameScale, PictureBox8.Width * frameScale, PictureBox8.Height * frameScale)
             If PictureBox8.Image IsNot Nothing Then
                 Dim mask As Image = Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & PictureBox8.Tag)
                 g.DrawImage(mask, 0, 0, b.Width, b.Height)
@@ -232,10 +231,10 @@ Partial Public Class Album
         If PictureBox9.BackgroundImage IsNot Nothing Then
 
 
-            b = New Bitmap(Panel9.Width * ampl, Panel9.Height * ampl)
+            b = New Bitmap(Panel9.Width * frameScale, Panel9.Height * frameScale)
             g = Graphics.FromImage(b)
 
-            g.DrawImage(PictureBox9.BackgroundImage, PictureBox9.Left * ampl, PictureBox9.Top * ampl, PictureBox9.Width * ampl, PictureBox9.Height * ampl)
+            g.DrawImage(PictureBox9.BackgroundImage, PictureBox9.Left * frameScale, PictureBox9.Top * frameScale, PictureBox9.Width * frameScale, PictureBox9.Height * frameScale)
             If PictureBox9.Image IsNot Nothing Then
                 Dim mask As Image = Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & PictureBox9.Tag)
                 g.DrawImage(mask, 0, 0, b.Width, b.Height)
@@ -250,10 +249,10 @@ Partial Public Class Album
         If PictureBox10.BackgroundImage IsNot Nothing Then
 
 
-            b = New Bitmap(Panel10.Width * ampl, Panel10.Height * ampl)
+            b = New Bitmap(Panel10.Width * frameScale, Panel10.Height * frameScale)
             g = Graphics.FromImage(b)
 
-            g.DrawImage(PictureBox10.BackgroundImage, PictureBox10.Left * ampl, PictureBox10.Top * ampl, PictureBox10.Width * ampl, PictureBox10.Height * ampl)
+            g.DrawImage(PictureBox10.BackgroundImage, PictureBox10.Left * frameScale, PictureBox10.Top * frameScale, PictureBox10.Width * frameScale, PictureBox10.Height * frameScale)
             If PictureBox10.Image IsNot Nothing Then
                 Dim mask As Image = Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & PictureBox10.Tag)
                 g.DrawImage(mask, 0, 0, b.Width, b.Height)
@@ -386,7 +385,7 @@ Partial Public Class Album
 
         End If
         Exit Sub
-fine:
+print_failed:
         e.Cancel = True
         MsgBox("Sorry! For some unknown error it was not possible to print the page...")
     End Sub

@@ -10,19 +10,19 @@ Partial Public Class Album
 
         Dim newFont As Font
         Dim newBrush As SolidBrush
-        Dim gr, gspecial As Graphics
+        Dim gr, frameGraphics As Graphics
         Dim picname As String
-        Dim bm, bmValid As Bitmap
-        Dim scf As Integer
+        Dim bm, frameBitmap As Bitmap
+        Dim frameScale As Integer
 
         ' One StringFormat serves every caption; only its Alignment changes between them.
         Dim sf As StringFormat = New StringFormat
 
-        ' scf is the oversampling factor for masked photos. Convert.ToInt32 rounds halves to even,
-        ' so 28/4 gives 7 and 28/8 (3.5) gives 4. Above a pixelsPerMm of 56 it rounds to 0, and
-        ' creating a zero-sized panel bitmap then goes to the error handler. A zero pixelsPerMm
+        ' frameScale is the oversampling factor for masked photos. Convert.ToInt32 rounds halves to
+        ' even, so 28/4 gives 7 and 28/8 (3.5) gives 4. Above a pixelsPerMm of 56 it rounds to 0,
+        ' and creating a zero-sized panel bitmap then goes to the error handler. A zero pixelsPerMm
         ' gives infinity, which cannot convert to an integer.
-        scf = Convert.ToInt32(28 / pixelsPerMm)
+        frameScale = Convert.ToInt32(28 / pixelsPerMm)
 
         ' The output is the on-screen page scaled by pixelsPerMm. A 600x400 page with pixelsPerMm 4
         ' gives 2400x1600.
@@ -33,7 +33,7 @@ Partial Public Class Album
         gr.FillRectangle(Brushes.White, 0, 0, CSng(pixelsPerMm * printPage.Width), CSng(pixelsPerMm * printPage.Height))
         ' Only failures from here on reach the message at the end. The scale, the bitmap and the
         ' white fill above run before this handler is set.
-        On Error GoTo errorr
+        On Error GoTo save_failed
         ' The test reads printPage but the drawing uses LabelBackIma.Image, so the two must be set
         ' together.
         If Not printPage.BackgroundImage Is Nothing Then
@@ -62,173 +62,174 @@ Partial Public Class Album
                 TileBrush.Dispose() : TileBitmap.Dispose()
             End If
             If printPage.BackgroundImageLayout = ImageLayout.Center Then
-                Dim imwid, imhei As Integer
-                imwid = LabelBackIma.Image.Width
-                imhei = LabelBackIma.Image.Height
+                Dim imageWidth, imageHeight As Integer
+                imageWidth = LabelBackIma.Image.Width
+                imageHeight = LabelBackIma.Image.Height
                 ' When the image is larger than the page the offset goes negative, cropping
                 ' equally on both sides. A 3000-wide image on a 2400-wide page starts at x = -300.
-                gr.DrawImage(LabelBackIma.Image, Int(((pixelsPerMm * printPage.Width) - imwid) / 2), Int(((pixelsPerMm * printPage.Height) - imhei) / 2), imwid, imhei)
+                gr.DrawImage(LabelBackIma.Image, Int(((pixelsPerMm * printPage.Width) - imageWidth) / 2), Int(((pixelsPerMm * printPage.Height) - imageHeight) / 2), imageWidth, imageHeight)
             End If
             If printPage.BackgroundImageLayout = ImageLayout.Zoom Then
-                Dim prvw, prvh, ratio As Decimal
-                Dim displ, top As Integer
-                prvw = printPage.Width * pixelsPerMm
-                prvh = printPage.Height * pixelsPerMm
+                Dim pageWidth, pageHeight, ratio As Decimal
+                Dim offsetX, offsetY As Integer
+                pageWidth = printPage.Width * pixelsPerMm
+                pageHeight = printPage.Height * pixelsPerMm
                 ' This is the width-to-height ratio, for example 1600x1200 gives 1.3333.
                 ratio = CDec(LabelBackIma.Image.Width / LabelBackIma.Image.Height)
-                ' displ and top are both computed, but only the one the branch below uses matters;
-                ' the other can be negative.
-                displ = CInt((prvw - (prvh * ratio)) / 2)
-                top = CInt((prvh - (prvw / ratio)) / 2)
+                ' offsetX and offsetY are both computed, but only the one the branch below uses
+                ' matters; the other can be negative.
+                offsetX = CInt((pageWidth - (pageHeight * ratio)) / 2)
+                offsetY = CInt((pageHeight - (pageWidth / ratio)) / 2)
                 ' An image wider in ratio than the page fills the width and is centred vertically.
-                ' On a 2400x1600 page, a ratio of 2 gives height 1200 and top 200.
-                If ratio > prvw / prvh Then
-                    gr.DrawImage(LabelBackIma.Image, 0, top, CSng(prvw), CSng(Int(prvw / ratio)))
+                ' On a 2400x1600 page, a ratio of 2 gives height 1200 and offsetY 200.
+                If ratio > pageWidth / pageHeight Then
+                    gr.DrawImage(LabelBackIma.Image, 0, offsetY, CSng(pageWidth), CSng(Int(pageWidth / ratio)))
                 Else
-                    gr.DrawImage(LabelBackIma.Image, displ, 0, CSng(Int(prvh * ratio)), CSng(prvh))
+                    gr.DrawImage(LabelBackIma.Image, offsetX, 0, CSng(Int(pageHeight * ratio)), CSng(pageHeight))
                 End If
             End If
         End If
-        ' Each photo is composited off-page first: its panel is rendered at scf times size, the
-        ' photo goes at its offset inside the panel, and the mask is stretched over the whole
+        ' Each photo is composited off-page first: its panel is rendered at frameScale times size,
+        ' the photo goes at its offset inside the panel, and the mask is stretched over the whole
         ' panel. Panels 2 to 10 below repeat this, and later panels cover earlier ones where they
         ' overlap.
         If Not PictureBox1.BackgroundImage Is Nothing Then
-            bmValid = New Bitmap(Panel1.Width * scf, Panel1.Height * scf)
-            gspecial = Graphics.FromImage(bmValid)
-            gspecial.DrawImage(PictureBox1.BackgroundImage, PictureBox1.Left * scf, PictureBox1.Top * scf, PictureBox1.Width * scf, PictureBox1.Height * scf)
+            frameBitmap = New Bitmap(Panel1.Width * frameScale, Panel1.Height * frameScale)
+            frameGraphics = Graphics.FromImage(frameBitmap)
+            frameGraphics.DrawImage(PictureBox1.BackgroundImage, PictureBox1.Left * frameScale, PictureBox1.Top * frameScale, PictureBox1.Width * frameScale, PictureBox1.Height * frameScale)
             If Not PictureBox1.Image Is Nothing Then
                 ' The mask file name comes from the picture box Tag and is read from the 109masks
                 ' folder under Temp. The file must exist there, or the error message is shown.
                 Dim mask As Image = Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & ("/109masks/") & PictureBox1.Tag)
-                gspecial.DrawImage(mask, 0, 0, bmValid.Width, bmValid.Height)
+                frameGraphics.DrawImage(mask, 0, 0, frameBitmap.Width, frameBitmap.Height)
                 mask.Dispose()
                 ' Any pure white pixel turns transparent, whether it came from the mask or from
                 ' the photo itself, so the background shows through there.
-                bmValid.MakeTransparent(Color.White)
+                frameBitmap.MakeTransparent(Color.White)
             End If
-            ' The panel-sized bitmap built at scf is resampled to pixelsPerMm size here. For
-            ' example, a panel 100 wide with scf 7 and pixelsPerMm 4 goes from 700 to 400 pixels.
-            gr.DrawImage(bmValid, Int(pixelsPerMm * Panel1.Left), Int(pixelsPerMm * Panel1.Top), Int(pixelsPerMm * Panel1.Width), Int(pixelsPerMm * Panel1.Height))
-            gspecial.Dispose() : bmValid.Dispose()
+            ' The panel-sized bitmap built at frameScale is resampled to pixelsPerMm size here. For
+            ' example, a panel 100 wide with frameScale 7 and pixelsPerMm 4 goes from 700 to 400
+            ' pixels.
+            gr.DrawImage(frameBitmap, Int(pixelsPerMm * Panel1.Left), Int(pixelsPerMm * Panel1.Top), Int(pixelsPerMm * Panel1.Width), Int(pixelsPerMm * Panel1.Height))
+            frameGraphics.Dispose() : frameBitmap.Dispose()
         End If
         If Not PictureBox2.BackgroundImage Is Nothing Then
-            bmValid = New Bitmap(Panel2.Width * scf, Panel2.Height * scf)
-            gspecial = Graphics.FromImage(bmValid)
-            gspecial.DrawImage(PictureBox2.BackgroundImage, PictureBox2.Left * scf, PictureBox2.Top * scf, PictureBox2.Width * scf, PictureBox2.Height * scf)
+            frameBitmap = New Bitmap(Panel2.Width * frameScale, Panel2.Height * frameScale)
+            frameGraphics = Graphics.FromImage(frameBitmap)
+            frameGraphics.DrawImage(PictureBox2.BackgroundImage, PictureBox2.Left * frameScale, PictureBox2.Top * frameScale, PictureBox2.Width * frameScale, PictureBox2.Height * frameScale)
             If Not PictureBox2.Image Is Nothing Then
                 Dim mask As Image = Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & ("/109masks/") & PictureBox2.Tag)
-                gspecial.DrawImage(mask, 0, 0, bmValid.Width, bmValid.Height)
+                frameGraphics.DrawImage(mask, 0, 0, frameBitmap.Width, frameBitmap.Height)
                 mask.Dispose()
-                bmValid.MakeTransparent(Color.White)
+                frameBitmap.MakeTransparent(Color.White)
             End If
-            gr.DrawImage(bmValid, Int(pixelsPerMm * Panel2.Left), Int(pixelsPerMm * Panel2.Top), Int(pixelsPerMm * Panel2.Width), Int(pixelsPerMm * Panel2.Height))
-            gspecial.Dispose() : bmValid.Dispose()
+            gr.DrawImage(frameBitmap, Int(pixelsPerMm * Panel2.Left), Int(pixelsPerMm * Panel2.Top), Int(pixelsPerMm * Panel2.Width), Int(pixelsPerMm * Panel2.Height))
+            frameGraphics.Dispose() : frameBitmap.Dispose()
         End If
         If Not PictureBox3.BackgroundImage Is Nothing Then
-            bmValid = New Bitmap(Panel3.Width * scf, Panel3.Height * scf)
-            gspecial = Graphics.FromImage(bmValid)
-            gspecial.DrawImage(PictureBox3.BackgroundImage, PictureBox3.Left * scf, PictureBox3.Top * scf, PictureBox3.Width * scf, PictureBox3.Height * scf)
+            frameBitmap = New Bitmap(Panel3.Width * frameScale, Panel3.Height * frameScale)
+            frameGraphics = Graphics.FromImage(frameBitmap)
+            frameGraphics.DrawImage(PictureBox3.BackgroundImage, PictureBox3.Left * frameScale, PictureBox3.Top * frameScale, PictureBox3.Width * frameScale, PictureBox3.Height * frameScale)
             If Not PictureBox3.Image Is Nothing Then
                 Dim mask As Image = Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & ("/109masks/") & PictureBox3.Tag)
-                gspecial.DrawImage(mask, 0, 0, bmValid.Width, bmValid.Height)
+                frameGraphics.DrawImage(mask, 0, 0, frameBitmap.Width, frameBitmap.Height)
                 mask.Dispose()
-                bmValid.MakeTransparent(Color.White)
+                frameBitmap.MakeTransparent(Color.White)
             End If
-            gr.DrawImage(bmValid, Int(pixelsPerMm * Panel3.Left), Int(pixelsPerMm * Panel3.Top), Int(pixelsPerMm * Panel3.Width), Int(pixelsPerMm * Panel3.Height))
-            gspecial.Dispose() : bmValid.Dispose()
+            gr.DrawImage(frameBitmap, Int(pixelsPerMm * Panel3.Left), Int(pixelsPerMm * Panel3.Top), Int(pixelsPerMm * Panel3.Width), Int(pixelsPerMm * Panel3.Height))
+            frameGraphics.Dispose() : frameBitmap.Dispose()
         End If
         If Not PictureBox4.BackgroundImage Is Nothing Then
-            bmValid = New Bitmap(Panel4.Width * scf, Panel4.Height * scf)
-            gspecial = Graphics.FromImage(bmValid)
-            gspecial.DrawImage(PictureBox4.BackgroundImage, PictureBox4.Left * scf, PictureBox4.Top * scf, PictureBox4.Width * scf, PictureBox4.Height * scf)
+            frameBitmap = New Bitmap(Panel4.Width * frameScale, Panel4.Height * frameScale)
+            frameGraphics = Graphics.FromImage(frameBitmap)
+            frameGraphics.DrawImage(PictureBox4.BackgroundImage, PictureBox4.Left * frameScale, PictureBox4.Top * frameScale, PictureBox4.Width * frameScale, PictureBox4.Height * frameScale)
             If Not PictureBox4.Image Is Nothing Then
                 Dim mask As Image = Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & ("/109masks/") & PictureBox4.Tag)
-                gspecial.DrawImage(mask, 0, 0, bmValid.Width, bmValid.Height)
+                frameGraphics.DrawImage(mask, 0, 0, frameBitmap.Width, frameBitmap.Height)
                 mask.Dispose()
-                bmValid.MakeTransparent(Color.White)
+                frameBitmap.MakeTransparent(Color.White)
             End If
-            gr.DrawImage(bmValid, Int(pixelsPerMm * Panel4.Left), Int(pixelsPerMm * Panel4.Top), Int(pixelsPerMm * Panel4.Width), Int(pixelsPerMm * Panel4.Height))
-            gspecial.Dispose() : bmValid.Dispose()
+            gr.DrawImage(frameBitmap, Int(pixelsPerMm * Panel4.Left), Int(pixelsPerMm * Panel4.Top), Int(pixelsPerMm * Panel4.Width), Int(pixelsPerMm * Panel4.Height))
+            frameGraphics.Dispose() : frameBitmap.Dispose()
         End If
         If Not PictureBox5.BackgroundImage Is Nothing Then
-            bmValid = New Bitmap(Panel5.Width * scf, Panel5.Height * scf)
-            gspecial = Graphics.FromImage(bmValid)
-            gspecial.DrawImage(PictureBox5.BackgroundImage, PictureBox5.Left * scf, PictureBox5.Top * scf, PictureBox5.Width * scf, PictureBox5.Height * scf)
+            frameBitmap = New Bitmap(Panel5.Width * frameScale, Panel5.Height * frameScale)
+            frameGraphics = Graphics.FromImage(frameBitmap)
+            frameGraphics.DrawImage(PictureBox5.BackgroundImage, PictureBox5.Left * frameScale, PictureBox5.Top * frameScale, PictureBox5.Width * frameScale, PictureBox5.Height * frameScale)
             If Not PictureBox5.Image Is Nothing Then
                 Dim mask As Image = Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & ("/109masks/") & PictureBox5.Tag)
-                gspecial.DrawImage(mask, 0, 0, bmValid.Width, bmValid.Height)
+                frameGraphics.DrawImage(mask, 0, 0, frameBitmap.Width, frameBitmap.Height)
                 mask.Dispose()
-                bmValid.MakeTransparent(Color.White)
+                frameBitmap.MakeTransparent(Color.White)
             End If
-            gr.DrawImage(bmValid, Int(pixelsPerMm * Panel5.Left), Int(pixelsPerMm * Panel5.Top), Int(pixelsPerMm * Panel5.Width), Int(pixelsPerMm * Panel5.Height))
-            gspecial.Dispose() : bmValid.Dispose()
+            gr.DrawImage(frameBitmap, Int(pixelsPerMm * Panel5.Left), Int(pixelsPerMm * Panel5.Top), Int(pixelsPerMm * Panel5.Width), Int(pixelsPerMm * Panel5.Height))
+            frameGraphics.Dispose() : frameBitmap.Dispose()
         End If
         If Not PictureBox6.BackgroundImage Is Nothing Then
-            bmValid = New Bitmap(Panel6.Width * scf, Panel6.Height * scf)
-            gspecial = Graphics.FromImage(bmValid)
-            gspecial.DrawImage(PictureBox6.BackgroundImage, PictureBox6.Left * scf, PictureBox6.Top * scf, PictureBox6.Width * scf, PictureBox6.Height * scf)
+            frameBitmap = New Bitmap(Panel6.Width * frameScale, Panel6.Height * frameScale)
+            frameGraphics = Graphics.FromImage(frameBitmap)
+            frameGraphics.DrawImage(PictureBox6.BackgroundImage, PictureBox6.Left * frameScale, PictureBox6.Top * frameScale, PictureBox6.Width * frameScale, PictureBox6.Height * frameScale)
             If Not PictureBox6.Image Is Nothing Then
                 Dim mask As Image = Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & ("/109masks/") & PictureBox6.Tag)
-                gspecial.DrawImage(mask, 0, 0, bmValid.Width, bmValid.Height)
+                frameGraphics.DrawImage(mask, 0, 0, frameBitmap.Width, frameBitmap.Height)
                 mask.Dispose()
-                bmValid.MakeTransparent(Color.White)
+                frameBitmap.MakeTransparent(Color.White)
             End If
-            gr.DrawImage(bmValid, Int(pixelsPerMm * Panel6.Left), Int(pixelsPerMm * Panel6.Top), Int(pixelsPerMm * Panel6.Width), Int(pixelsPerMm * Panel6.Height))
-            gspecial.Dispose() : bmValid.Dispose()
+            gr.DrawImage(frameBitmap, Int(pixelsPerMm * Panel6.Left), Int(pixelsPerMm * Panel6.Top), Int(pixelsPerMm * Panel6.Width), Int(pixelsPerMm * Panel6.Height))
+            frameGraphics.Dispose() : frameBitmap.Dispose()
         End If
         If Not PictureBox7.BackgroundImage Is Nothing Then
-            bmValid = New Bitmap(Panel7.Width * scf, Panel7.Height * scf)
-            gspecial = Graphics.FromImage(bmValid)
-            gspecial.DrawImage(PictureBox7.BackgroundImage, PictureBox7.Left * scf, PictureBox7.Top * scf, PictureBox7.Width * scf, PictureBox7.Height * scf)
+            frameBitmap = New Bitmap(Panel7.Width * frameScale, Panel7.Height * frameScale)
+            frameGraphics = Graphics.FromImage(frameBitmap)
+            frameGraphics.DrawImage(PictureBox7.BackgroundImage, PictureBox7.Left * frameScale, PictureBox7.Top * frameScale, PictureBox7.Width * frameScale, PictureBox7.Height * frameScale)
             If Not PictureBox7.Image Is Nothing Then
                 Dim mask As Image = Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & ("/109masks/") & PictureBox7.Tag)
-                gspecial.DrawImage(mask, 0, 0, bmValid.Width, bmValid.Height)
+                frameGraphics.DrawImage(mask, 0, 0, frameBitmap.Width, frameBitmap.Height)
                 mask.Dispose()
-                bmValid.MakeTransparent(Color.White)
+                frameBitmap.MakeTransparent(Color.White)
             End If
-            gr.DrawImage(bmValid, Int(pixelsPerMm * Panel7.Left), Int(pixelsPerMm * Panel7.Top), Int(pixelsPerMm * Panel7.Width), Int(pixelsPerMm * Panel7.Height))
-            gspecial.Dispose() : bmValid.Dispose()
+            gr.DrawImage(frameBitmap, Int(pixelsPerMm * Panel7.Left), Int(pixelsPerMm * Panel7.Top), Int(pixelsPerMm * Panel7.Width), Int(pixelsPerMm * Panel7.Height))
+            frameGraphics.Dispose() : frameBitmap.Dispose()
         End If
 
         If Not PictureBox8.BackgroundImage Is Nothing Then
-            bmValid = New Bitmap(Panel8.Width * scf, Panel8.Height * scf)
-            gspecial = Graphics.FromImage(bmValid)
-            gspecial.DrawImage(PictureBox8.BackgroundImage, PictureBox8.Left * scf, PictureBox8.Top * scf, PictureBox8.Width * scf, PictureBox8.Height * scf)
+            frameBitmap = New Bitmap(Panel8.Width * frameScale, Panel8.Height * frameScale)
+            frameGraphics = Graphics.FromImage(frameBitmap)
+            frameGraphics.DrawImage(PictureBox8.BackgroundImage, PictureBox8.Left * frameScale, PictureBox8.Top * frameScale, PictureBox8.Width * frameScale, PictureBox8.Height * frameScale)
             If Not PictureBox8.Image Is Nothing Then
                 Dim mask As Image = Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & ("/109masks/") & PictureBox8.Tag)
-                gspecial.DrawImage(mask, 0, 0, bmValid.Width, bmValid.Height)
+                frameGraphics.DrawImage(mask, 0, 0, frameBitmap.Width, frameBitmap.Height)
                 mask.Dispose()
-                bmValid.MakeTransparent(Color.White)
+                frameBitmap.MakeTransparent(Color.White)
             End If
-            gr.DrawImage(bmValid, Int(pixelsPerMm * Panel8.Left), Int(pixelsPerMm * Panel8.Top), Int(pixelsPerMm * Panel8.Width), Int(pixelsPerMm * Panel8.Height))
-            gspecial.Dispose() : bmValid.Dispose()
+            gr.DrawImage(frameBitmap, Int(pixelsPerMm * Panel8.Left), Int(pixelsPerMm * Panel8.Top), Int(pixelsPerMm * Panel8.Width), Int(pixelsPerMm * Panel8.Height))
+            frameGraphics.Dispose() : frameBitmap.Dispose()
         End If
         If Not PictureBox9.BackgroundImage Is Nothing Then
-            bmValid = New Bitmap(Panel9.Width * scf, Panel9.Height * scf)
-            gspecial = Graphics.FromImage(bmValid)
-            gspecial.DrawImage(PictureBox9.BackgroundImage, PictureBox9.Left * scf, PictureBox9.Top * scf, PictureBox9.Width * scf, PictureBox9.Height * scf)
+            frameBitmap = New Bitmap(Panel9.Width * frameScale, Panel9.Height * frameScale)
+            frameGraphics = Graphics.FromImage(frameBitmap)
+            frameGraphics.DrawImage(PictureBox9.BackgroundImage, PictureBox9.Left * frameScale, PictureBox9.Top * frameScale, PictureBox9.Width * frameScale, PictureBox9.Height * frameScale)
             If Not PictureBox9.Image Is Nothing Then
                 Dim mask As Image = Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & ("/109masks/") & PictureBox9.Tag)
-                gspecial.DrawImage(mask, 0, 0, bmValid.Width, bmValid.Height)
+                frameGraphics.DrawImage(mask, 0, 0, frameBitmap.Width, frameBitmap.Height)
                 mask.Dispose()
-                bmValid.MakeTransparent(Color.White)
+                frameBitmap.MakeTransparent(Color.White)
             End If
-            gr.DrawImage(bmValid, Int(pixelsPerMm * Panel9.Left), Int(pixelsPerMm * Panel9.Top), Int(pixelsPerMm * Panel9.Width), Int(pixelsPerMm * Panel9.Height))
-            gspecial.Dispose() : bmValid.Dispose()
+            gr.DrawImage(frameBitmap, Int(pixelsPerMm * Panel9.Left), Int(pixelsPerMm * Panel9.Top), Int(pixelsPerMm * Panel9.Width), Int(pixelsPerMm * Panel9.Height))
+            frameGraphics.Dispose() : frameBitmap.Dispose()
         End If
         If Not PictureBox10.BackgroundImage Is Nothing Then
-            bmValid = New Bitmap(Panel10.Width * scf, Panel10.Height * scf)
-            gspecial = Graphics.FromImage(bmValid)
-            gspecial.DrawImage(PictureBox10.BackgroundImage, PictureBox10.Left * scf, PictureBox10.Top * scf, PictureBox10.Width * scf, PictureBox10.Height * scf)
+            frameBitmap = New Bitmap(Panel10.Width * frameScale, Panel10.Height * frameScale)
+            frameGraphics = Graphics.FromImage(frameBitmap)
+            frameGraphics.DrawImage(PictureBox10.BackgroundImage, PictureBox10.Left * frameScale, PictureBox10.Top * frameScale, PictureBox10.Width * frameScale, PictureBox10.Height * frameScale)
             If Not PictureBox10.Image Is Nothing Then
                 Dim mask As Image = Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & ("/109masks/") & PictureBox10.Tag)
-                gspecial.DrawImage(mask, 0, 0, bmValid.Width, bmValid.Height)
+                frameGraphics.DrawImage(mask, 0, 0, frameBitmap.Width, frameBitmap.Height)
                 mask.Dispose()
-                bmValid.MakeTransparent(Color.White)
+                frameBitmap.MakeTransparent(Color.White)
             End If
-            gr.DrawImage(bmValid, Int(pixelsPerMm * Panel10.Left), Int(pixelsPerMm * Panel10.Top), Int(pixelsPerMm * Panel10.Width), Int(pixelsPerMm * Panel10.Height))
-            gspecial.Dispose() : bmValid.Dispose()
+            gr.DrawImage(frameBitmap, Int(pixelsPerMm * Panel10.Left), Int(pixelsPerMm * Panel10.Top), Int(pixelsPerMm * Panel10.Width), Int(pixelsPerMm * Panel10.Height))
+            frameGraphics.Dispose() : frameBitmap.Dispose()
         End If
         ' Captions are drawn after all photos, so text always lies above them. Blank captions are
         ' skipped, and boxes 2 to 10 repeat this block.
@@ -346,7 +347,7 @@ Partial Public Class Album
 
         ' This keeps the success path from falling through into the error message.
         Exit Sub
-errorr:
+save_failed:
         ' Every failure after the handler was set ends here with the same message, and the error
         ' detail is not shown.
         MsgBox("Sorry! For some unknown error it was not possible to save the image...")

@@ -15,22 +15,22 @@ Partial Public Class Album
     End Sub
 
     Private Sub Album_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        Dim aSplit As Array
+        Dim savedBounds As Array
         regok = 1
 
         ' A missing, empty or malformed value is replaced with the default before parsing.
         ' "20,20,740,720," splits into four numbers plus an empty fifth part.
         If String.IsNullOrEmpty(My.Computer.Registry.GetValue("HKEY_CURRENT_USER\GGALLERY", "Show", "20,20,740,720,")) Then My.Computer.Registry.SetValue("HKEY_CURRENT_USER\GGALLERY", "Show", "20,20,740,720,")
         If Not My.Computer.Registry.GetValue("HKEY_CURRENT_USER\GGALLERY", "Show", "20,20,740,720,").Split(",").Length = 5 Then My.Computer.Registry.SetValue("HKEY_CURRENT_USER\GGALLERY", "Show", "20,20,740,720,")
-        aSplit = My.Computer.Registry.GetValue("HKEY_CURRENT_USER\GGALLERY", "Show", "20,20,740,720,").Split(",")
+        savedBounds = My.Computer.Registry.GetValue("HKEY_CURRENT_USER\GGALLERY", "Show", "20,20,740,720,").Split(",")
         ' Each saved bound is used only if it is within range for the current working area. The
         ' position must leave at least 20 pixels on screen, and the size must be from 640 up to
         ' the working area. Otherwise a fixed fallback is used, so the window reappears on a
         ' smaller screen.
-        If aSplit.GetValue(0) >= 0 AndAlso aSplit.GetValue(0) <= My.Computer.Screen.WorkingArea.Width - 20 Then Left = aSplit.GetValue(0) Else Left = 0
-        If aSplit.GetValue(1) >= 0 AndAlso aSplit.GetValue(1) <= My.Computer.Screen.WorkingArea.Height - 20 Then Top = aSplit.GetValue(1) Else Top = 0
-        If aSplit.GetValue(2) >= 640 AndAlso aSplit.GetValue(2) <= My.Computer.Screen.WorkingArea.Width Then Width = aSplit.GetValue(2) Else Width = 720
-        If aSplit.GetValue(3) >= 640 AndAlso aSplit.GetValue(3) <= My.Computer.Screen.WorkingArea.Height Then Height = aSplit.GetValue(3) Else Height = 720
+        If savedBounds.GetValue(0) >= 0 AndAlso savedBounds.GetValue(0) <= My.Computer.Screen.WorkingArea.Width - 20 Then Left = savedBounds.GetValue(0) Else Left = 0
+        If savedBounds.GetValue(1) >= 0 AndAlso savedBounds.GetValue(1) <= My.Computer.Screen.WorkingArea.Height - 20 Then Top = savedBounds.GetValue(1) Else Top = 0
+        If savedBounds.GetValue(2) >= 640 AndAlso savedBounds.GetValue(2) <= My.Computer.Screen.WorkingArea.Width Then Width = savedBounds.GetValue(2) Else Width = 720
+        If savedBounds.GetValue(3) >= 640 AndAlso savedBounds.GetValue(3) <= My.Computer.Screen.WorkingArea.Height Then Height = savedBounds.GetValue(3) Else Height = 720
 
 
         ' The page preview is sized in A4 proportions, 210 by 297, scaled by pixelsPerMm.
