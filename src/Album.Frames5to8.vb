@@ -29,7 +29,7 @@ Partial Public Class Album
             PictureBox5.Top = 0 - (PictureBox5.Height - Panel5.Height)
         End If
         Timer5.Stop()
-        PictureBox5.Padding = New Padding(CInt(set_padding_left(PictureBox5)), CInt(set_padding_top(PictureBox5)), 0, 0)
+        PictureBox5.Padding = New Padding(set_padding_left(PictureBox5), set_padding_top(PictureBox5), 0, 0)
     End Sub
     ''' <summary>
     ''' Zoom in for frame 5, following the same rules as frame 6.
@@ -38,13 +38,13 @@ Partial Public Class Album
         Dim zoom As Decimal
         Dim dw As Decimal
         Dim dh As Decimal
-        zoom = CDec(zoom5.Text)
+        zoom = zoom5.Text
         dw = PictureBox5.Width / 10
         dh = PictureBox5.Height / 10
         If zoom < 2 Then
-            zoom5.Text = CDbl(zoom) + 0.1
-            PictureBox5.Width = CInt(PictureBox5.Width + dw)
-            PictureBox5.Height = CInt(PictureBox5.Height + dh)
+            zoom5.Text = zoom + 0.1
+            PictureBox5.Width = PictureBox5.Width + dw
+            PictureBox5.Height = PictureBox5.Height + dh
         End If
     End Sub
     ''' <summary>
@@ -54,13 +54,13 @@ Partial Public Class Album
         Dim zoom As Decimal
         Dim dw As Decimal
         Dim dh As Decimal
-        zoom = CDec(zoom5.Text)
+        zoom = zoom5.Text
         dw = PictureBox5.Width / 11
         dh = PictureBox5.Height / 11
         If zoom > 1 Then
-            zoom5.Text = CDbl(zoom) - 0.1
-            PictureBox5.Width = CInt(PictureBox5.Width - dw)
-            PictureBox5.Height = CInt(PictureBox5.Height - dh)
+            zoom5.Text = zoom - 0.1
+            PictureBox5.Width = PictureBox5.Width - dw
+            PictureBox5.Height = PictureBox5.Height - dh
         End If
     End Sub
     Private Sub Panel6_DragDrop(sender As System.Object, e As System.Windows.Forms.DragEventArgs) Handles Panel6.DragDrop
@@ -79,7 +79,7 @@ Partial Public Class Album
                 ' overflows, so no part of the frame is left empty. Example: a 200x100 panel
                 ' (ratio 2) and a 300x100 image (ratio 3) give a box of 300x100 with Left -50.
                 If imageRatio > frameRatio Then
-                    PictureBox6.Width = CInt(Int((Panel6.Height) * imageRatio))
+                    PictureBox6.Width = Int((Panel6.Height) * imageRatio)
                     PictureBox6.Height = Panel6.Height
                     ' Half of the overflow goes off each side. Int rounds down, so an odd overflow
                     ' of 101 puts the box at -50.
@@ -90,7 +90,7 @@ Partial Public Class Album
                     ' and its height overflows. Example: a 200x100 panel and a 100x100 image
                     ' (ratio 1) give a box of 200x200 with Top -50.
                     PictureBox6.Width = Panel6.Width
-                    PictureBox6.Height = CInt(Int(Panel6.Width / imageRatio))
+                    PictureBox6.Height = Int(Panel6.Width / imageRatio)
                     PictureBox6.Left = 0
                     PictureBox6.Top = -Int((PictureBox6.Height - Panel6.Height) / 2)
                 End If
@@ -114,7 +114,7 @@ Partial Public Class Album
                 bPlus6.Enabled = True
                 bMinus6.Enabled = True
                 ' Padding is computed after size and position are final.
-                PictureBox6.Padding = New Padding(CInt(set_padding_left(PictureBox6)), CInt(set_padding_top(PictureBox6)), 0, 0)
+                PictureBox6.Padding = New Padding(set_padding_left(PictureBox6), set_padding_top(PictureBox6), 0, 0)
             End If
         End If
     End Sub
@@ -131,13 +131,13 @@ Partial Public Class Album
             Dim imageRatio As Decimal = width / height
             Dim frameRatio As Decimal = Panel6.Width / Panel6.Height
             If imageRatio > frameRatio Then
-                PictureBox6.Width = CInt(Int((Panel6.Height) * imageRatio))
+                PictureBox6.Width = Int((Panel6.Height) * imageRatio)
                 PictureBox6.Height = Panel6.Height
                 PictureBox6.Left = -Int((PictureBox6.Width - Panel6.Width) / 2)
                 PictureBox6.Top = 0
             Else
                 PictureBox6.Width = Panel6.Width
-                PictureBox6.Height = CInt(Int(Panel6.Width / imageRatio))
+                PictureBox6.Height = Int(Panel6.Width / imageRatio)
                 PictureBox6.Left = 0
                 PictureBox6.Top = -Int((PictureBox6.Height - Panel6.Height) / 2)
             End If
@@ -154,7 +154,7 @@ Partial Public Class Album
             Label6.Visible = True
             bPlus6.Enabled = True
             bMinus6.Enabled = True
-            PictureBox6.Padding = New Padding(CInt(set_padding_left(PictureBox6)), CInt(set_padding_top(PictureBox6)), 0, 0)
+            PictureBox6.Padding = New Padding(set_padding_left(PictureBox6), set_padding_top(PictureBox6), 0, 0)
         End If
     End Sub
     Private Sub Timer6_Tick(sender As System.Object, e As System.EventArgs) Handles Timer6.Tick
@@ -162,7 +162,7 @@ Partial Public Class Album
         ' the start position. This way the box follows the cursor without the grab point jumping.
         PictureBox6.Left = dragStartLeft + (MousePosition.X - dragStartX)
         PictureBox6.Top = dragStartTop + (MousePosition.Y - dragStartY)
-        PictureBox6.Padding = New Padding(CInt(set_padding_left(PictureBox6)), CInt(set_padding_top(PictureBox6)), 0, 0)
+        PictureBox6.Padding = New Padding(set_padding_left(PictureBox6), set_padding_top(PictureBox6), 0, 0)
     End Sub
     ''' <summary>
     ''' The start state is stored before the timer starts, so the first tick already has a base to
@@ -198,7 +198,7 @@ Partial Public Class Album
         End If
         Timer6.Stop()
         ' Padding is recomputed from the final, clamped position.
-        PictureBox6.Padding = New Padding(CInt(set_padding_left(PictureBox6)), CInt(set_padding_top(PictureBox6)), 0, 0)
+        PictureBox6.Padding = New Padding(set_padding_left(PictureBox6), set_padding_top(PictureBox6), 0, 0)
     End Sub
     Private Sub bPlus6_Click(sender As System.Object, e As System.EventArgs) Handles bPlus6.Click
         Dim zoom As Decimal
@@ -206,7 +206,7 @@ Partial Public Class Album
         Dim dh As Decimal
         ' The label text holds the zoom state. It is written and read back using the current
         ' culture's number format.
-        zoom = CDec(zoom6.Text)
+        zoom = zoom6.Text
         ' A tenth of the present size, so the steps compound: 100 becomes 110, then 121.
         dw = PictureBox6.Width / 10
         dh = PictureBox6.Height / 10
@@ -214,9 +214,9 @@ Partial Public Class Album
         ' step adds a tenth of the current size, so the top size is about 1.1^10, roughly 2.59
         ' times the fitted size.
         If zoom < 2 Then
-            zoom6.Text = CDbl(zoom) + 0.1
-            PictureBox6.Width = CInt(PictureBox6.Width + dw)
-            PictureBox6.Height = CInt(PictureBox6.Height + dh)
+            zoom6.Text = zoom + 0.1
+            PictureBox6.Width = PictureBox6.Width + dw
+            PictureBox6.Height = PictureBox6.Height + dh
         End If
     End Sub
     ''' <summary>
@@ -227,14 +227,14 @@ Partial Public Class Album
         Dim zoom As Decimal
         Dim dw As Decimal
         Dim dh As Decimal
-        zoom = CDec(zoom6.Text)
+        zoom = zoom6.Text
         dw = PictureBox6.Width / 11
         dh = PictureBox6.Height / 11
         ' Nothing shrinks while the label reads 1 or less.
         If zoom > 1 Then
-            zoom6.Text = CDbl(zoom) - 0.1
-            PictureBox6.Width = CInt(PictureBox6.Width - dw)
-            PictureBox6.Height = CInt(PictureBox6.Height - dh)
+            zoom6.Text = zoom - 0.1
+            PictureBox6.Width = PictureBox6.Width - dw
+            PictureBox6.Height = PictureBox6.Height - dh
         End If
     End Sub
     ''' <summary>
@@ -250,13 +250,13 @@ Partial Public Class Album
                 Dim imageRatio As Decimal = width / height
                 Dim frameRatio As Decimal = Panel7.Width / Panel7.Height
                 If imageRatio > frameRatio Then
-                    PictureBox7.Width = CInt(Int((Panel7.Height) * imageRatio))
+                    PictureBox7.Width = Int((Panel7.Height) * imageRatio)
                     PictureBox7.Height = Panel7.Height
                     PictureBox7.Left = -Int((PictureBox7.Width - Panel7.Width) / 2)
                     PictureBox7.Top = 0
                 Else
                     PictureBox7.Width = Panel7.Width
-                    PictureBox7.Height = CInt(Int(Panel7.Width / imageRatio))
+                    PictureBox7.Height = Int(Panel7.Width / imageRatio)
                     PictureBox7.Left = 0
                     PictureBox7.Top = -Int((PictureBox7.Height - Panel7.Height) / 2)
                 End If
@@ -273,7 +273,7 @@ Partial Public Class Album
                 Label7.Visible = True
                 bPlus7.Enabled = True
                 bMinus7.Enabled = True
-                PictureBox7.Padding = New Padding(CInt(set_padding_left(PictureBox7)), CInt(set_padding_top(PictureBox7)), 0, 0)
+                PictureBox7.Padding = New Padding(set_padding_left(PictureBox7), set_padding_top(PictureBox7), 0, 0)
             End If
         End If
     End Sub
@@ -289,13 +289,13 @@ Partial Public Class Album
             Dim imageRatio As Decimal = width / height
             Dim frameRatio As Decimal = Panel7.Width / Panel7.Height
             If imageRatio > frameRatio Then
-                PictureBox7.Width = CInt(Int((Panel7.Height) * imageRatio))
+                PictureBox7.Width = Int((Panel7.Height) * imageRatio)
                 PictureBox7.Height = Panel7.Height
                 PictureBox7.Left = -Int((PictureBox7.Width - Panel7.Width) / 2)
                 PictureBox7.Top = 0
             Else
                 PictureBox7.Width = Panel7.Width
-                PictureBox7.Height = CInt(Int(Panel7.Width / imageRatio))
+                PictureBox7.Height = Int(Panel7.Width / imageRatio)
                 PictureBox7.Left = 0
                 PictureBox7.Top = -Int((PictureBox7.Height - Panel7.Height) / 2)
             End If
@@ -312,7 +312,7 @@ Partial Public Class Album
             Label7.Visible = True
             bPlus7.Enabled = True
             bMinus7.Enabled = True
-            PictureBox7.Padding = New Padding(CInt(set_padding_left(PictureBox7)), CInt(set_padding_top(PictureBox7)), 0, 0)
+            PictureBox7.Padding = New Padding(set_padding_left(PictureBox7), set_padding_top(PictureBox7), 0, 0)
         End If
     End Sub
     ''' <summary>
@@ -321,7 +321,7 @@ Partial Public Class Album
     Private Sub Timer7_Tick(sender As System.Object, e As System.EventArgs) Handles Timer7.Tick
         PictureBox7.Left = dragStartLeft + (MousePosition.X - dragStartX)
         PictureBox7.Top = dragStartTop + (MousePosition.Y - dragStartY)
-        PictureBox7.Padding = New Padding(CInt(set_padding_left(PictureBox7)), CInt(set_padding_top(PictureBox7)), 0, 0)
+        PictureBox7.Padding = New Padding(set_padding_left(PictureBox7), set_padding_top(PictureBox7), 0, 0)
     End Sub
     Private Sub PictureBox7_MouseDown(sender As System.Object, e As System.Windows.Forms.MouseEventArgs) Handles PictureBox7.MouseDown
         dragStartX = MousePosition.X
@@ -348,7 +348,7 @@ Partial Public Class Album
             PictureBox7.Top = 0 - (PictureBox7.Height - Panel7.Height)
         End If
         Timer7.Stop()
-        PictureBox7.Padding = New Padding(CInt(set_padding_left(PictureBox7)), CInt(set_padding_top(PictureBox7)), 0, 0)
+        PictureBox7.Padding = New Padding(set_padding_left(PictureBox7), set_padding_top(PictureBox7), 0, 0)
     End Sub
     ''' <summary>
     ''' Zoom in for frame 7, with the same limits as frame 6.
@@ -357,26 +357,26 @@ Partial Public Class Album
         Dim zoom As Decimal
         Dim dw As Decimal
         Dim dh As Decimal
-        zoom = CDec(zoom7.Text)
+        zoom = zoom7.Text
         dw = PictureBox7.Width / 10
         dh = PictureBox7.Height / 10
         If zoom < 2 Then
-            zoom7.Text = CDbl(zoom) + 0.1
-            PictureBox7.Width = CInt(PictureBox7.Width + dw)
-            PictureBox7.Height = CInt(PictureBox7.Height + dh)
+            zoom7.Text = zoom + 0.1
+            PictureBox7.Width = PictureBox7.Width + dw
+            PictureBox7.Height = PictureBox7.Height + dh
         End If
     End Sub
     Private Sub bMinus7_Click(sender As System.Object, e As System.EventArgs) Handles bMinus7.Click
         Dim zoom As Decimal
         Dim dw As Decimal
         Dim dh As Decimal
-        zoom = CDec(zoom7.Text)
+        zoom = zoom7.Text
         dw = PictureBox7.Width / 11
         dh = PictureBox7.Height / 11
         If zoom > 1 Then
-            zoom7.Text = CDbl(zoom) - 0.1
-            PictureBox7.Width = CInt(PictureBox7.Width - dw)
-            PictureBox7.Height = CInt(PictureBox7.Height - dh)
+            zoom7.Text = zoom - 0.1
+            PictureBox7.Width = PictureBox7.Width - dw
+            PictureBox7.Height = PictureBox7.Height - dh
         End If
     End Sub
     ''' <summary>
@@ -392,13 +392,13 @@ Partial Public Class Album
                 Dim imageRatio As Decimal = width / height
                 Dim frameRatio As Decimal = Panel8.Width / Panel8.Height
                 If imageRatio > frameRatio Then
-                    PictureBox8.Width = CInt(Int((Panel8.Height) * imageRatio))
+                    PictureBox8.Width = Int((Panel8.Height) * imageRatio)
                     PictureBox8.Height = Panel8.Height
                     PictureBox8.Left = -Int((PictureBox8.Width - Panel8.Width) / 2)
                     PictureBox8.Top = 0
                 Else
                     PictureBox8.Width = Panel8.Width
-                    PictureBox8.Height = CInt(Int(Panel8.Width / imageRatio))
+                    PictureBox8.Height = Int(Panel8.Width / imageRatio)
                     PictureBox8.Left = 0
                     PictureBox8.Top = -Int((PictureBox8.Height - Panel8.Height) / 2)
                 End If
@@ -415,7 +415,7 @@ Partial Public Class Album
                 Label8.Visible = True
                 bPlus8.Enabled = True
                 bMinus8.Enabled = True
-                PictureBox8.Padding = New Padding(CInt(set_padding_left(PictureBox8)), CInt(set_padding_top(PictureBox8)), 0, 0)
+                PictureBox8.Padding = New Padding(set_padding_left(PictureBox8), set_padding_top(PictureBox8), 0, 0)
             End If
         End If
     End Sub
@@ -431,13 +431,13 @@ Partial Public Class Album
             Dim imageRatio As Decimal = width / height
             Dim frameRatio As Decimal = Panel8.Width / Panel8.Height
             If imageRatio > frameRatio Then
-                PictureBox8.Width = CInt(Int((Panel8.Height) * imageRatio))
+                PictureBox8.Width = Int((Panel8.Height) * imageRatio)
                 PictureBox8.Height = Panel8.Height
                 PictureBox8.Left = -Int((PictureBox8.Width - Panel8.Width) / 2)
                 PictureBox8.Top = 0
             Else
                 PictureBox8.Width = Panel8.Width
-                PictureBox8.Height = CInt(Int(Panel8.Width / imageRatio))
+                PictureBox8.Height = Int(Panel8.Width / imageRatio)
                 PictureBox8.Left = 0
                 PictureBox8.Top = -Int((PictureBox8.Height - Panel8.Height) / 2)
             End If
@@ -454,7 +454,7 @@ Partial Public Class Album
             Label8.Visible = True
             bPlus8.Enabled = True
             bMinus8.Enabled = True
-            PictureBox8.Padding = New Padding(CInt(set_padding_left(PictureBox8)), CInt(set_padding_top(PictureBox8)), 0, 0)
+            PictureBox8.Padding = New Padding(set_padding_left(PictureBox8), set_padding_top(PictureBox8), 0, 0)
         End If
     End Sub
     ''' <summary>
@@ -463,7 +463,7 @@ Partial Public Class Album
     Private Sub Timer8_Tick(sender As System.Object, e As System.EventArgs) Handles Timer8.Tick
         PictureBox8.Left = dragStartLeft + (MousePosition.X - dragStartX)
         PictureBox8.Top = dragStartTop + (MousePosition.Y - dragStartY)
-        PictureBox8.Padding = New Padding(CInt(set_padding_left(PictureBox8)), CInt(set_padding_top(PictureBox8)), 0, 0)
+        PictureBox8.Padding = New Padding(set_padding_left(PictureBox8), set_padding_top(PictureBox8), 0, 0)
     End Sub
     Private Sub PictureBox8_MouseDown(sender As System.Object, e As System.Windows.Forms.MouseEventArgs) Handles PictureBox8.MouseDown
         dragStartX = MousePosition.X
@@ -490,7 +490,7 @@ Partial Public Class Album
             PictureBox8.Top = 0 - (PictureBox8.Height - Panel8.Height)
         End If
         Timer8.Stop()
-        PictureBox8.Padding = New Padding(CInt(set_padding_left(PictureBox8)), CInt(set_padding_top(PictureBox8)), 0, 0)
+        PictureBox8.Padding = New Padding(set_padding_left(PictureBox8), set_padding_top(PictureBox8), 0, 0)
     End Sub
     ''' <summary>
     ''' Zoom in for frame 8, with the same limits as frame 6.
@@ -499,26 +499,26 @@ Partial Public Class Album
         Dim zoom As Decimal
         Dim dw As Decimal
         Dim dh As Decimal
-        zoom = CDec(zoom8.Text)
+        zoom = zoom8.Text
         dw = PictureBox8.Width / 10
         dh = PictureBox8.Height / 10
         If zoom < 2 Then
-            zoom8.Text = CDbl(zoom) + 0.1
-            PictureBox8.Width = CInt(PictureBox8.Width + dw)
-            PictureBox8.Height = CInt(PictureBox8.Height + dh)
+            zoom8.Text = zoom + 0.1
+            PictureBox8.Width = PictureBox8.Width + dw
+            PictureBox8.Height = PictureBox8.Height + dh
         End If
     End Sub
     Private Sub bMinus8_Click(sender As System.Object, e As System.EventArgs) Handles bMinus8.Click
         Dim zoom As Decimal
         Dim dw As Decimal
         Dim dh As Decimal
-        zoom = CDec(zoom8.Text)
+        zoom = zoom8.Text
         dw = PictureBox8.Width / 11
         dh = PictureBox8.Height / 11
         If zoom > 1 Then
-            zoom8.Text = CDbl(zoom) - 0.1
-            PictureBox8.Width = CInt(PictureBox8.Width - dw)
-            PictureBox8.Height = CInt(PictureBox8.Height - dh)
+            zoom8.Text = zoom - 0.1
+            PictureBox8.Width = PictureBox8.Width - dw
+            PictureBox8.Height = PictureBox8.Height - dh
         End If
     End Sub
 End Class

@@ -7,10 +7,10 @@ Partial Public Class Album
     ''' </summary>
     Private Sub Album_FormClosing(sender As Object, e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         If Me.WindowState = FormWindowState.Normal Then
-            My.Computer.Registry.SetValue("HKEY_CURRENT_USER\GGALLERY", "Show", CType(Left, String) & "," & CType(Top, String) & "," & CType(Width, String) & "," & CType(Height, String) & ",")
+            My.Computer.Registry.SetValue("HKEY_CURRENT_USER\GGALLERY", "Show", Left & "," & Top & "," & Width & "," & Height & ",")
         Else
             ' Minimized or maximized: the bounds the window goes back to are the ones kept.
-            My.Computer.Registry.SetValue("HKEY_CURRENT_USER\GGALLERY", "Show", CType(RestoreBounds.Left, String) & "," & CType(RestoreBounds.Top, String) & "," & CType(RestoreBounds.Width, String) & "," & CType(RestoreBounds.Height, String) & ",")
+            My.Computer.Registry.SetValue("HKEY_CURRENT_USER\GGALLERY", "Show", RestoreBounds.Left & "," & RestoreBounds.Top & "," & RestoreBounds.Width & "," & RestoreBounds.Height & ",")
         End If
     End Sub
 
@@ -229,19 +229,19 @@ Partial Public Class Album
                 ' The photo is scaled to cover the whole frame and centred, so one axis overflows
                 ' and is cropped. For example, a 3000x1000 photo (ratio 3) in a 300x200 frame
                 ' (ratio 1.5) becomes 600x200 with Left = -150.
-                imageRatio = CType(imageWidth / imageHeight, Decimal)
-                frameRatio = CType(Panel1.Width / Panel1.Height, Decimal)
+                imageRatio = imageWidth / imageHeight
+                frameRatio = Panel1.Width / Panel1.Height
 
                 If imageRatio > frameRatio Then
-                    PictureBox1.Width = CType(Int(Panel1.Height * imageRatio), Integer)
+                    PictureBox1.Width = Int(Panel1.Height * imageRatio)
                     PictureBox1.Height = Panel1.Height
-                    PictureBox1.Left = -CType(Int((PictureBox1.Width - Panel1.Width) / 2), Double)
+                    PictureBox1.Left = -Int((PictureBox1.Width - Panel1.Width) / 2)
                     PictureBox1.Top = 0
                 Else
                     PictureBox1.Width = Panel1.Width
-                    PictureBox1.Height = CType(Int(Panel1.Width / imageRatio), Integer)
+                    PictureBox1.Height = Int(Panel1.Width / imageRatio)
                     PictureBox1.Left = 0
-                    PictureBox1.Top = -CType(Int((PictureBox1.Height - Panel1.Height) / 2), Double)
+                    PictureBox1.Top = -Int((PictureBox1.Height - Panel1.Height) / 2)
                 End If
 
                 ' Image.FromFile keeps the file locked until the image is disposed. Copying the
@@ -286,19 +286,19 @@ Partial Public Class Album
             img = Drawing.Image.FromFile(OpenFileDialog1.FileName)
             imageWidth = img.Width
             imageHeight = img.Height
-            imageRatio = CType(imageWidth / imageHeight, Decimal)
-            frameRatio = CType(Panel1.Width / Panel1.Height, Decimal)
+            imageRatio = imageWidth / imageHeight
+            frameRatio = Panel1.Width / Panel1.Height
 
             If imageRatio > frameRatio Then
-                PictureBox1.Width = CType(Int(Panel1.Height * imageRatio), Integer)
+                PictureBox1.Width = Int(Panel1.Height * imageRatio)
                 PictureBox1.Height = Panel1.Height
-                PictureBox1.Left = -CType(Int((PictureBox1.Width - Panel1.Width) / 2), Double)
+                PictureBox1.Left = -Int((PictureBox1.Width - Panel1.Width) / 2)
                 PictureBox1.Top = 0
             Else
                 PictureBox1.Width = Panel1.Width
-                PictureBox1.Height = CType(Int(Panel1.Width / imageRatio), Integer)
+                PictureBox1.Height = Int(Panel1.Width / imageRatio)
                 PictureBox1.Left = 0
-                PictureBox1.Top = -CType(Int((PictureBox1.Height - Panel1.Height) / 2), Double)
+                PictureBox1.Top = -Int((PictureBox1.Height - Panel1.Height) / 2)
             End If
 
             photo = New Bitmap(imageWidth, imageHeight)
@@ -366,15 +366,15 @@ Partial Public Class Album
     ''' which undoes one step in: plus then minus takes 100 to 110 and back to 100.
     ''' </summary>
     Private Sub bPlus1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bPlus1.Click
-        Dim zoom As Decimal = CType(zoom1.Text, Decimal)
+        Dim zoom As Decimal = zoom1.Text
         Dim dw, dh As Decimal
         dw = PictureBox1.Width / 10
         dh = PictureBox1.Height / 10
 
         If zoom < 2 Then
             zoom1.Text = zoom + 0.1
-            PictureBox1.Width = CType(PictureBox1.Width + dw, Integer)
-            PictureBox1.Height = CType(PictureBox1.Height + dh, Integer)
+            PictureBox1.Width = PictureBox1.Width + dw
+            PictureBox1.Height = PictureBox1.Height + dh
         End If
     End Sub
     ''' <summary>
@@ -382,15 +382,15 @@ Partial Public Class Album
     ''' to the frame.
     ''' </summary>
     Private Sub bMinus1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bMinus1.Click
-        Dim zoom As Decimal = CType(zoom1.Text, Decimal)
+        Dim zoom As Decimal = zoom1.Text
         Dim dw, dh As Decimal
         dw = PictureBox1.Width / 11
         dh = PictureBox1.Height / 11
 
         If zoom > 1 Then
             zoom1.Text = zoom - 0.1
-            PictureBox1.Width = CType(PictureBox1.Width - dw, Integer)
-            PictureBox1.Height = CType(PictureBox1.Height - dh, Integer)
+            PictureBox1.Width = PictureBox1.Width - dw
+            PictureBox1.Height = PictureBox1.Height - dh
         End If
     End Sub
 
@@ -415,19 +415,19 @@ Partial Public Class Album
                 img = Drawing.Image.FromFile(files(i))
                 imageWidth = img.Width
                 imageHeight = img.Height
-                imageRatio = CType(imageWidth / imageHeight, Decimal)
-                frameRatio = CType(Panel2.Width / Panel2.Height, Decimal)
+                imageRatio = imageWidth / imageHeight
+                frameRatio = Panel2.Width / Panel2.Height
 
                 If imageRatio > frameRatio Then
-                    PictureBox2.Width = CType(Int(Panel2.Height * imageRatio), Integer)
+                    PictureBox2.Width = Int(Panel2.Height * imageRatio)
                     PictureBox2.Height = Panel2.Height
-                    PictureBox2.Left = -CType(Int((PictureBox2.Width - Panel2.Width) / 2), Double)
+                    PictureBox2.Left = -Int((PictureBox2.Width - Panel2.Width) / 2)
                     PictureBox2.Top = 0
                 Else
                     PictureBox2.Width = Panel2.Width
-                    PictureBox2.Height = CType(Int(Panel2.Width / imageRatio), Integer)
+                    PictureBox2.Height = Int(Panel2.Width / imageRatio)
                     PictureBox2.Left = 0
-                    PictureBox2.Top = -CType(Int((PictureBox2.Height - Panel2.Height) / 2), Double)
+                    PictureBox2.Top = -Int((PictureBox2.Height - Panel2.Height) / 2)
                 End If
 
                 photo = New Bitmap(imageWidth, imageHeight)
