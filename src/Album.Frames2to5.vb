@@ -1,5 +1,4 @@
 Partial Public Class Album
-    Inherits Form
 
     ''' <summary>
     ''' Loads a picture from the file dialog into frame 2, sized to cover Panel2 and centred in it.

@@ -1,5 +1,4 @@
 Partial Public Class Album
-    Inherits System.Windows.Forms.Form
 
     ''' <summary>
     ''' Drag start for frame 5, following the same rules as frame 6.

@@ -1,5 +1,4 @@
 Partial Public Class Album
-    Inherits System.Windows.Forms.Form
 
     ''' <summary>
     ''' Loads a dropped image into frame 9. Only the first dropped path is used, and only if it ends

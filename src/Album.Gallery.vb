@@ -2,7 +2,6 @@ Imports System.IO
 Imports System.Net
 
 Partial Public Class Album
-    Inherits System.Windows.Forms.Form
 
     Private files_list, bkg_list, selectedTile As Object
 

@@ -1,7 +1,6 @@
 Imports System.Drawing.Drawing2D
 
 Partial Public Class Album
-    Inherits System.Windows.Forms.Form
 
     Private Sub draw_thumb2(ByVal x As String)
 

@@ -1,5 +1,4 @@
 Partial Public Class Album
-    Inherits System.Windows.Forms.Form
 
     Private Sub ComboBox1_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ComboBox1.SelectedIndexChanged
         If ComboBox1.SelectedIndex = 5 Then

@@ -1,5 +1,4 @@
 Partial Public Class Album
-    Inherits System.Windows.Forms.Form
 
     ''' <summary>
     ''' Draws a single page in three layers: the background, then up to ten framed photos, then up

@@ -1,5 +1,4 @@
 Partial Public Class Album
-    Inherits System.Windows.Forms.Form
 
     ''' <summary>
     ''' Builds the full-resolution page: white base, then background, then masked photos, then

@@ -1,7 +1,7 @@
 Imports System.Drawing.Printing
 
 Partial Public Class Album
-    Inherits System.Windows.Forms.Form
+
 #Region "Templates"
 #Region "Draw templates"
     ''' <summary>

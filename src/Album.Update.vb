@@ -1,5 +1,4 @@
 Partial Public Class Album
-    Inherits System.Windows.Forms.Form
 
     Private Sub bUpdate_Click(sender As System.Object, e As System.EventArgs) Handles bUpdate.Click
         ' Process.Start does not wait; if it throws, About never shows.

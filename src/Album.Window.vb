@@ -1,5 +1,4 @@
 Partial Public Class Album
-    Inherits System.Windows.Forms.Form
 
     ''' <summary>
     ''' Bounds are saved as "Left,Top,Width,Height,". The trailing comma makes Split return five
