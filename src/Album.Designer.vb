@@ -92,12 +92,12 @@ Partial Class Album
         Me.bPlus2 = New System.Windows.Forms.Label()
         Me.openImage2 = New System.Windows.Forms.Label()
         Me.PictureBox2 = New System.Windows.Forms.PictureBox()
-        Me.Label11 = New System.Windows.Forms.Label()
+        Me.pageLabel = New System.Windows.Forms.Label()
         Me.PrintDocument1 = New System.Drawing.Printing.PrintDocument()
         Me.ToolTip1 = New System.Windows.Forms.ToolTip(Me.components)
         Me.bUpdate = New System.Windows.Forms.Button()
         Me.bPrintP = New System.Windows.Forms.Button()
-        Me.Button1 = New System.Windows.Forms.Button()
+        Me.bBkg = New System.Windows.Forms.Button()
         Me.bSaveAs = New System.Windows.Forms.Button()
         Me.Timer1 = New System.Windows.Forms.Timer(Me.components)
         Me.Timer2 = New System.Windows.Forms.Timer(Me.components)
@@ -112,14 +112,14 @@ Partial Class Album
         Me.TimerListPanel = New System.Windows.Forms.Timer(Me.components)
         Me.OpenFileDialog1 = New System.Windows.Forms.OpenFileDialog()
         Me.PrintDialog1 = New System.Windows.Forms.PrintDialog()
-        Me.Panel11 = New System.Windows.Forms.Panel()
+        Me.pageScroller = New System.Windows.Forms.Panel()
         Me.StatusStrip1 = New System.Windows.Forms.StatusStrip()
         Me.status1 = New System.Windows.Forms.ToolStripStatusLabel()
-        Me.ComboBox1 = New System.Windows.Forms.ComboBox()
-        Me.Panel13 = New System.Windows.Forms.Panel()
+        Me.bkgMode = New System.Windows.Forms.ComboBox()
+        Me.toolbar = New System.Windows.Forms.Panel()
         Me.bPrint = New System.Windows.Forms.Button()
         Me.LabelBackIma = New System.Windows.Forms.Label()
-        Me.Label14 = New System.Windows.Forms.Label()
+        Me.bkgModeLabel = New System.Windows.Forms.Label()
         Me.backPanel.SuspendLayout()
         Me.printPage.SuspendLayout()
         Me.Panel1.SuspendLayout()
@@ -142,9 +142,9 @@ Partial Class Album
         CType(Me.PictureBox3, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.Panel2.SuspendLayout()
         CType(Me.PictureBox2, System.ComponentModel.ISupportInitialize).BeginInit()
-        Me.Panel11.SuspendLayout()
+        Me.pageScroller.SuspendLayout()
         Me.StatusStrip1.SuspendLayout()
-        Me.Panel13.SuspendLayout()
+        Me.toolbar.SuspendLayout()
         Me.SuspendLayout()
         '
         'backPanel
@@ -211,7 +211,7 @@ Partial Class Album
         Me.printPage.Controls.Add(Me.Panel4)
         Me.printPage.Controls.Add(Me.Panel3)
         Me.printPage.Controls.Add(Me.Panel2)
-        Me.printPage.Controls.Add(Me.Label11)
+        Me.printPage.Controls.Add(Me.pageLabel)
         Me.printPage.Location = New System.Drawing.Point(12, 12)
         Me.printPage.Margin = New System.Windows.Forms.Padding(6)
         Me.printPage.Name = "printPage"
@@ -1420,17 +1420,17 @@ Partial Class Album
         Me.PictureBox2.TabStop = False
         Me.ToolTip1.SetToolTip(Me.PictureBox2, "Image 2")
         '
-        'Label11
+        'pageLabel
         '
-        Me.Label11.AutoSize = True
-        Me.Label11.BackColor = System.Drawing.Color.Transparent
-        Me.Label11.Font = New System.Drawing.Font("Tahoma", 48.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.Label11.ForeColor = System.Drawing.Color.Gainsboro
-        Me.Label11.Location = New System.Drawing.Point(0, 0)
-        Me.Label11.Margin = New System.Windows.Forms.Padding(6, 0, 6, 0)
-        Me.Label11.Name = "Label11"
-        Me.Label11.Size = New System.Drawing.Size(0, 154)
-        Me.Label11.TabIndex = 52
+        Me.pageLabel.AutoSize = True
+        Me.pageLabel.BackColor = System.Drawing.Color.Transparent
+        Me.pageLabel.Font = New System.Drawing.Font("Tahoma", 48.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.pageLabel.ForeColor = System.Drawing.Color.Gainsboro
+        Me.pageLabel.Location = New System.Drawing.Point(0, 0)
+        Me.pageLabel.Margin = New System.Windows.Forms.Padding(6, 0, 6, 0)
+        Me.pageLabel.Name = "pageLabel"
+        Me.pageLabel.Size = New System.Drawing.Size(0, 154)
+        Me.pageLabel.TabIndex = 52
         '
         'PrintDocument1
         '
@@ -1474,25 +1474,25 @@ Partial Class Album
         Me.ToolTip1.SetToolTip(Me.bPrintP, "Print preview")
         Me.bPrintP.UseVisualStyleBackColor = False
         '
-        'Button1
+        'bBkg
         '
-        Me.Button1.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.Button1.AutoSize = True
-        Me.Button1.BackColor = System.Drawing.Color.Transparent
-        Me.Button1.FlatAppearance.BorderSize = 0
-        Me.Button1.FlatAppearance.CheckedBackColor = System.Drawing.Color.WhiteSmoke
-        Me.Button1.FlatAppearance.MouseDownBackColor = System.Drawing.Color.Orange
-        Me.Button1.FlatAppearance.MouseOverBackColor = System.Drawing.Color.Lavender
-        Me.Button1.FlatStyle = System.Windows.Forms.FlatStyle.Flat
-        Me.Button1.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.Button1.Location = New System.Drawing.Point(920, 17)
-        Me.Button1.Margin = New System.Windows.Forms.Padding(2)
-        Me.Button1.Name = "Button1"
-        Me.Button1.Size = New System.Drawing.Size(88, 44)
-        Me.Button1.TabIndex = 4
-        Me.Button1.Text = "BKG"
-        Me.ToolTip1.SetToolTip(Me.Button1, "Open background image")
-        Me.Button1.UseVisualStyleBackColor = False
+        Me.bBkg.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.bBkg.AutoSize = True
+        Me.bBkg.BackColor = System.Drawing.Color.Transparent
+        Me.bBkg.FlatAppearance.BorderSize = 0
+        Me.bBkg.FlatAppearance.CheckedBackColor = System.Drawing.Color.WhiteSmoke
+        Me.bBkg.FlatAppearance.MouseDownBackColor = System.Drawing.Color.Orange
+        Me.bBkg.FlatAppearance.MouseOverBackColor = System.Drawing.Color.Lavender
+        Me.bBkg.FlatStyle = System.Windows.Forms.FlatStyle.Flat
+        Me.bBkg.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.bBkg.Location = New System.Drawing.Point(920, 17)
+        Me.bBkg.Margin = New System.Windows.Forms.Padding(2)
+        Me.bBkg.Name = "bBkg"
+        Me.bBkg.Size = New System.Drawing.Size(88, 44)
+        Me.bBkg.TabIndex = 4
+        Me.bBkg.Text = "BKG"
+        Me.ToolTip1.SetToolTip(Me.bBkg, "Open background image")
+        Me.bBkg.UseVisualStyleBackColor = False
         '
         'bSaveAs
         '
@@ -1522,17 +1522,17 @@ Partial Class Album
         Me.PrintDialog1.Document = Me.PrintDocument1
         Me.PrintDialog1.UseEXDialog = True
         '
-        'Panel11
+        'pageScroller
         '
-        Me.Panel11.AutoScroll = True
-        Me.Panel11.Controls.Add(Me.printPage)
-        Me.Panel11.Dock = System.Windows.Forms.DockStyle.Fill
-        Me.Panel11.Location = New System.Drawing.Point(558, 81)
-        Me.Panel11.Margin = New System.Windows.Forms.Padding(6)
-        Me.Panel11.Name = "Panel11"
-        Me.Panel11.Padding = New System.Windows.Forms.Padding(12)
-        Me.Panel11.Size = New System.Drawing.Size(850, 1207)
-        Me.Panel11.TabIndex = 53
+        Me.pageScroller.AutoScroll = True
+        Me.pageScroller.Controls.Add(Me.printPage)
+        Me.pageScroller.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.pageScroller.Location = New System.Drawing.Point(558, 81)
+        Me.pageScroller.Margin = New System.Windows.Forms.Padding(6)
+        Me.pageScroller.Name = "pageScroller"
+        Me.pageScroller.Padding = New System.Windows.Forms.Padding(12)
+        Me.pageScroller.Size = New System.Drawing.Size(850, 1207)
+        Me.pageScroller.TabIndex = 53
         '
         'StatusStrip1
         '
@@ -1551,36 +1551,36 @@ Partial Class Album
         Me.status1.Name = "status1"
         Me.status1.Size = New System.Drawing.Size(0, 17)
         '
-        'ComboBox1
+        'bkgMode
         '
-        Me.ComboBox1.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.ComboBox1.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
-        Me.ComboBox1.FormattingEnabled = True
-        Me.ComboBox1.ItemHeight = 25
-        Me.ComboBox1.Items.AddRange(New Object() {"Normal", "Title", "Center", "Strech", "Zoom", "No Background"})
-        Me.ComboBox1.Location = New System.Drawing.Point(1146, 19)
-        Me.ComboBox1.Margin = New System.Windows.Forms.Padding(1)
-        Me.ComboBox1.Name = "ComboBox1"
-        Me.ComboBox1.Size = New System.Drawing.Size(224, 33)
-        Me.ComboBox1.TabIndex = 0
+        Me.bkgMode.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.bkgMode.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
+        Me.bkgMode.FormattingEnabled = True
+        Me.bkgMode.ItemHeight = 25
+        Me.bkgMode.Items.AddRange(New Object() {"Normal", "Title", "Center", "Strech", "Zoom", "No Background"})
+        Me.bkgMode.Location = New System.Drawing.Point(1146, 19)
+        Me.bkgMode.Margin = New System.Windows.Forms.Padding(1)
+        Me.bkgMode.Name = "bkgMode"
+        Me.bkgMode.Size = New System.Drawing.Size(224, 33)
+        Me.bkgMode.TabIndex = 0
         '
-        'Panel13
+        'toolbar
         '
-        Me.Panel13.BackColor = System.Drawing.Color.MediumTurquoise
-        Me.Panel13.Controls.Add(Me.Button1)
-        Me.Panel13.Controls.Add(Me.bPrintP)
-        Me.Panel13.Controls.Add(Me.ComboBox1)
-        Me.Panel13.Controls.Add(Me.bPrint)
-        Me.Panel13.Controls.Add(Me.bUpdate)
-        Me.Panel13.Controls.Add(Me.bSaveAs)
-        Me.Panel13.Controls.Add(Me.LabelBackIma)
-        Me.Panel13.Controls.Add(Me.Label14)
-        Me.Panel13.Dock = System.Windows.Forms.DockStyle.Top
-        Me.Panel13.Location = New System.Drawing.Point(0, 0)
-        Me.Panel13.Margin = New System.Windows.Forms.Padding(6)
-        Me.Panel13.Name = "Panel13"
-        Me.Panel13.Size = New System.Drawing.Size(1408, 81)
-        Me.Panel13.TabIndex = 55
+        Me.toolbar.BackColor = System.Drawing.Color.MediumTurquoise
+        Me.toolbar.Controls.Add(Me.bBkg)
+        Me.toolbar.Controls.Add(Me.bPrintP)
+        Me.toolbar.Controls.Add(Me.bkgMode)
+        Me.toolbar.Controls.Add(Me.bPrint)
+        Me.toolbar.Controls.Add(Me.bUpdate)
+        Me.toolbar.Controls.Add(Me.bSaveAs)
+        Me.toolbar.Controls.Add(Me.LabelBackIma)
+        Me.toolbar.Controls.Add(Me.bkgModeLabel)
+        Me.toolbar.Dock = System.Windows.Forms.DockStyle.Top
+        Me.toolbar.Location = New System.Drawing.Point(0, 0)
+        Me.toolbar.Margin = New System.Windows.Forms.Padding(6)
+        Me.toolbar.Name = "toolbar"
+        Me.toolbar.Size = New System.Drawing.Size(1408, 81)
+        Me.toolbar.TabIndex = 55
         '
         'bPrint
         '
@@ -1610,17 +1610,17 @@ Partial Class Album
         Me.LabelBackIma.TabIndex = 9
         Me.LabelBackIma.Visible = False
         '
-        'Label14
+        'bkgModeLabel
         '
-        Me.Label14.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.Label14.ForeColor = System.Drawing.Color.White
-        Me.Label14.Location = New System.Drawing.Point(1000, 21)
-        Me.Label14.Margin = New System.Windows.Forms.Padding(6, 0, 6, 0)
-        Me.Label14.Name = "Label14"
-        Me.Label14.Size = New System.Drawing.Size(142, 37)
-        Me.Label14.TabIndex = 1
-        Me.Label14.Text = "Bkg mode:"
-        Me.Label14.TextAlign = System.Drawing.ContentAlignment.MiddleRight
+        Me.bkgModeLabel.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.bkgModeLabel.ForeColor = System.Drawing.Color.White
+        Me.bkgModeLabel.Location = New System.Drawing.Point(1000, 21)
+        Me.bkgModeLabel.Margin = New System.Windows.Forms.Padding(6, 0, 6, 0)
+        Me.bkgModeLabel.Name = "bkgModeLabel"
+        Me.bkgModeLabel.Size = New System.Drawing.Size(142, 37)
+        Me.bkgModeLabel.TabIndex = 1
+        Me.bkgModeLabel.Text = "Bkg mode:"
+        Me.bkgModeLabel.TextAlign = System.Drawing.ContentAlignment.MiddleRight
         '
         'Album
         '
@@ -1628,9 +1628,9 @@ Partial Class Album
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
         Me.BackColor = System.Drawing.Color.Gray
         Me.ClientSize = New System.Drawing.Size(1408, 1310)
-        Me.Controls.Add(Me.Panel11)
+        Me.Controls.Add(Me.pageScroller)
         Me.Controls.Add(Me.backPanel)
-        Me.Controls.Add(Me.Panel13)
+        Me.Controls.Add(Me.toolbar)
         Me.Controls.Add(Me.StatusStrip1)
         Me.Icon = CType(resources.GetObject("$this.Icon"), System.Drawing.Icon)
         Me.Margin = New System.Windows.Forms.Padding(6)
@@ -1670,11 +1670,11 @@ Partial Class Album
         Me.Panel2.ResumeLayout(False)
         Me.Panel2.PerformLayout()
         CType(Me.PictureBox2, System.ComponentModel.ISupportInitialize).EndInit()
-        Me.Panel11.ResumeLayout(False)
+        Me.pageScroller.ResumeLayout(False)
         Me.StatusStrip1.ResumeLayout(False)
         Me.StatusStrip1.PerformLayout()
-        Me.Panel13.ResumeLayout(False)
-        Me.Panel13.PerformLayout()
+        Me.toolbar.ResumeLayout(False)
+        Me.toolbar.PerformLayout()
         Me.ResumeLayout(False)
         Me.PerformLayout()
 

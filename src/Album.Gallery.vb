@@ -483,7 +483,7 @@ skip_file:
     End Sub
 
     Private Sub Bkg_doubleclick(ByVal sender As Object, ByVal e As System.EventArgs)
-        If ComboBox1.SelectedIndex = 5 OrElse printPage.Visible = False Then Exit Sub
+        If bkgMode.SelectedIndex = 5 OrElse printPage.Visible = False Then Exit Sub
 
         Dim xpos As Integer
         Dim ypos As Integer
@@ -505,9 +505,9 @@ skip_file:
         tGraph = Graphics.FromImage(bmp)
         tGraph.DrawImage(bkgImage, 0, 0, bmp.Width, bmp.Height)
         tGraph.Dispose()
-        ' A scaled width under 256 selects item 1 of ComboBox1, anything wider item 3. In the
+        ' A scaled width under 256 selects item 1 of bkgMode, anything wider item 3. In the
         ' example above, 200 selects item 1.
-        If bmp.Width < 256 Then ComboBox1.SelectedIndex = 1 Else ComboBox1.SelectedIndex = 3
+        If bmp.Width < 256 Then bkgMode.SelectedIndex = 1 Else bkgMode.SelectedIndex = 3
         printPage.BackgroundImage = bmp
         LabelBackIma.Image = bkgImage
     End Sub

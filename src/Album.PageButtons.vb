@@ -1,14 +1,14 @@
 Partial Public Class Album
 
-    Private Sub ComboBox1_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ComboBox1.SelectedIndexChanged
-        If ComboBox1.SelectedIndex = 5 Then
+    Private Sub bkgMode_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bkgMode.SelectedIndexChanged
+        If bkgMode.SelectedIndex = 5 Then
             printPage.BackgroundImage = Nothing
             LabelBackIma.Image = Nothing
             Call clear_bkg_tiles()
         Else
             ' The list order must match the ImageLayout values: 0 None, 1 Tile, 2 Center, 3
             ' Stretch, 4 Zoom. Index 5 is the extra "clear" entry.
-            printPage.BackgroundImageLayout = ComboBox1.SelectedIndex
+            printPage.BackgroundImageLayout = bkgMode.SelectedIndex
         End If
     End Sub
 
@@ -18,10 +18,10 @@ Partial Public Class Album
         End If
     End Sub
 
-    Private Sub Button1_Click(ByVal sender As Object, ByVal e As EventArgs) Handles Button1.Click
+    Private Sub bBkg_Click(ByVal sender As Object, ByVal e As EventArgs) Handles bBkg.Click
         If OpenFileDialog1.ShowDialog = DialogResult.OK Then
             ' While "clear" (index 5) is selected, a chosen file is ignored.
-            If ComboBox1.SelectedIndex <> 5 Then
+            If bkgMode.SelectedIndex <> 5 Then
                 Call clear_bkg_tiles()
                 ' Pixels are divided by printUnitsPerMm/pixelsPerMm; with a ratio of 2, 1000 pixels
                 ' become 500, floored by Int. A zero printUnitsPerMm throws, and a zero result makes
@@ -36,9 +36,9 @@ Partial Public Class Album
                 ' Setting the index raises SelectedIndexChanged, which applies Tile or Stretch
                 ' before the image is assigned.
                 If scaled.Width < 256 Then
-                    ComboBox1.SelectedIndex = 1
+                    bkgMode.SelectedIndex = 1
                 Else
-                    ComboBox1.SelectedIndex = 3
+                    bkgMode.SelectedIndex = 3
                 End If
                 printPage.BackgroundImage = scaled
                 LabelBackIma.Image = chosen

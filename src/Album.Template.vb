@@ -43,7 +43,7 @@ Partial Public Class Album
                     ' character. A line that starts with "=" has an empty key, and Substring(1)
                     ' throws on it.
                     If keyValue.GetValue(0).ToString.ToLower.Substring(1) = "page" Then
-                        ' Page fields are 0 paper code, 1 scale, 2 ComboBox1 index and 3
+                        ' Page fields are 0 paper code, 1 scale, 2 bkgMode index and 3
                         ' background mask number. At least two fields are needed, and the mask
                         ' step only runs with four or more.
                         fields = keyValue.GetValue(1).split(",")
@@ -63,7 +63,7 @@ Partial Public Class Album
                             PrintDocument1.DefaultPageSettings.PaperSize = paper_of(PaperKind.Letter)
                             PrintDocument1.DefaultPageSettings.Landscape = False
                             Me.Text = "MiteZo - Letter"
-                            Label11.Text = "Letter"
+                            pageLabel.Text = "Letter"
                             status1.Text = "Paper size: Letter (216 x 279 mm); TIP: Drag & drop photo(s) into rectangle(s)!"
                         End If
                         If get_integer(fields.GetValue(0)) = 1 Then
@@ -75,7 +75,7 @@ Partial Public Class Album
                             PrintDocument1.DefaultPageSettings.Landscape = True
 
                             Me.Text = "MiteZo - Letter"
-                            Label11.Text = "Letter"
+                            pageLabel.Text = "Letter"
                             status1.Text = "Paper size: Letter (Landscape - 279 x 216 mm); TIP: Drag & drop photo(s) into rectangle(s)!"
                         End If
                         If get_integer(fields.GetValue(0)) = 2 Then
@@ -83,7 +83,7 @@ Partial Public Class Album
                             PrintDocument1.DefaultPageSettings.PaperSize = paper_of(PaperKind.A4)
                             PrintDocument1.DefaultPageSettings.Landscape = False
                             Me.Text = "MiteZo - A4"
-                            Label11.Text = "A4"
+                            pageLabel.Text = "A4"
                             status1.Text = "Paper size: A4 (210 x 297 mm); TIP: Drag & drop photo(s) into rectangle(s)!"
                         End If
                         If get_integer(fields.GetValue(0)) = 3 Then
@@ -92,7 +92,7 @@ Partial Public Class Album
                             PrintDocument1.DefaultPageSettings.Landscape = True
 
                             Me.Text = "MiteZo - A4"
-                            Label11.Text = "A4"
+                            pageLabel.Text = "A4"
                             status1.Text = "Paper size: A4 (Landscape 297 x 210 mm); TIP: Drag & drop photo(s) into rectangle(s)!"
                         End If
                         If get_integer(fields.GetValue(0)) = 4 Then
@@ -100,7 +100,7 @@ Partial Public Class Album
                             PrintDocument1.DefaultPageSettings.PaperSize = paper_of(PaperKind.A5)
                             PrintDocument1.DefaultPageSettings.Landscape = False
                             Me.Text = "MiteZo - A5"
-                            Label11.Text = "A5"
+                            pageLabel.Text = "A5"
                             status1.Text = "Paper size: A5 (148 x 210 mm); TIP: Drag & drop photo(s) into rectangle(s)!"
                         End If
                         If get_integer(fields.GetValue(0)) = 5 Then
@@ -109,7 +109,7 @@ Partial Public Class Album
                             PrintDocument1.DefaultPageSettings.Landscape = True
 
                             Me.Text = "MiteZo - A5"
-                            Label11.Text = "A5"
+                            pageLabel.Text = "A5"
                             status1.Text = "Paper size: A5 (Landscape 210 x 148 mm); TIP: Drag & drop photo(s) into rectangle(s)!"
                         End If
                         If get_integer(fields.GetValue(0)) = 6 Then
@@ -119,11 +119,11 @@ Partial Public Class Album
                             PrintDocument1.DefaultPageSettings.PaperSize = paper_of(PaperKind.A4)
                             PrintDocument1.DefaultPageSettings.Landscape = False
                             Me.Text = "MiteZo - Square"
-                            Label11.Text = "SQ"
+                            pageLabel.Text = "SQ"
                             status1.Text = "Paper size: Square from A4 (210 x 210 mm); TIP: Drag & drop photo(s) into rectangle(s)!"
                         End If
                         ' The background mask is optional. A page line with three or fewer fields
-                        ' keeps the previous background and ComboBox1 selection.
+                        ' keeps the previous background and bkgMode selection.
                         If fields.Length > 3 Then
                             ' Masks are looked up by number as <n>.png, then <n>.gif, in the
                             ' 109masks folder under the temp directory. PNG wins when both exist,
@@ -138,17 +138,17 @@ Partial Public Class Album
                                 Dim h As Integer = Int(pageMask.Height / (printUnitsPerMm / pixelsPerMm))
                                 Dim bm As New Bitmap(w, h) : Dim g As Graphics = Graphics.FromImage(bm)
                                 g.DrawImage(pageMask, 0, 0, bm.Width, bm.Height) : g.Dispose()
-                                ' ComboBox1 is only set when a mask file is found, and an index
+                                ' bkgMode is only set when a mask file is found, and an index
                                 ' outside its item list throws. printPage gets the scaled copy,
                                 ' while LabelBackIma gets the file at its own size.
-                                ComboBox1.SelectedIndex = CInt(get_integer(fields.GetValue(2))) : printPage.BackgroundImage = bm : LabelBackIma.Image = pageMask
+                                bkgMode.SelectedIndex = CInt(get_integer(fields.GetValue(2))) : printPage.BackgroundImage = bm : LabelBackIma.Image = pageMask
                             ElseIf My.Computer.FileSystem.FileExists(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & get_integer(fields.GetValue(3)) & ".gif") = True Then
                                 Dim pageMask As Image = Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks/" & get_integer(fields.GetValue(3)) & ".gif")
                                 Dim w As Integer = Int(pageMask.Width / (printUnitsPerMm / pixelsPerMm))
                                 Dim h As Integer = Int(pageMask.Height / (printUnitsPerMm / pixelsPerMm))
                                 Dim bm As New Bitmap(w, h) : Dim g As Graphics = Graphics.FromImage(bm)
                                 g.DrawImage(pageMask, 0, 0, bm.Width, bm.Height) : g.Dispose()
-                                ComboBox1.SelectedIndex = CInt(get_integer(fields.GetValue(2))) : printPage.BackgroundImage = bm : LabelBackIma.Image = pageMask
+                                bkgMode.SelectedIndex = CInt(get_integer(fields.GetValue(2))) : printPage.BackgroundImage = bm : LabelBackIma.Image = pageMask
                             End If
                         End If
                     End If

@@ -35,8 +35,8 @@ Partial Public Class Album
         ' The page preview is sized in A4 proportions, 210 by 297, scaled by pixelsPerMm.
         printPage.Width = 210 * pixelsPerMm
         printPage.Height = 297 * pixelsPerMm
-        ComboBox1.SelectedIndex = 3
-        Label11.Text = "A4"
+        bkgMode.SelectedIndex = 3
+        pageLabel.Text = "A4"
 
         ' Frames and captions take the thumbnails' box colours, in the same order.
         mycolors = New Color() {Color.Violet, Color.DarkViolet, Color.Indigo, Color.Navy, Color.Blue, Color.DodgerBlue, Color.LightSeaGreen, Color.SeaGreen, Color.ForestGreen, Color.OliveDrab, Color.YellowGreen, Color.Goldenrod, Color.Orange, Color.Chocolate, Color.Tomato, Color.Red}

@@ -57,17 +57,17 @@ Partial Public Class Album
     Friend WithEvents TimerListPanel As System.Windows.Forms.Timer
     Friend WithEvents OpenFileDialog1 As System.Windows.Forms.OpenFileDialog
     Friend WithEvents PrintDialog1 As System.Windows.Forms.PrintDialog
-    Friend WithEvents Panel11 As System.Windows.Forms.Panel
-    Friend WithEvents Label11 As System.Windows.Forms.Label
+    Friend WithEvents pageScroller As System.Windows.Forms.Panel
+    Friend WithEvents pageLabel As System.Windows.Forms.Label
     Friend WithEvents StatusStrip1 As System.Windows.Forms.StatusStrip
     Friend WithEvents status1 As System.Windows.Forms.ToolStripStatusLabel
     Friend WithEvents bkgPanel As System.Windows.Forms.Panel
-    Friend WithEvents ComboBox1 As System.Windows.Forms.ComboBox
-    Friend WithEvents Panel13 As System.Windows.Forms.Panel
+    Friend WithEvents bkgMode As System.Windows.Forms.ComboBox
+    Friend WithEvents toolbar As System.Windows.Forms.Panel
     Friend WithEvents bPrintP As System.Windows.Forms.Button
     Friend WithEvents bPrint As System.Windows.Forms.Button
-    Friend WithEvents Button1 As System.Windows.Forms.Button
-    Friend WithEvents Label14 As System.Windows.Forms.Label
+    Friend WithEvents bBkg As System.Windows.Forms.Button
+    Friend WithEvents bkgModeLabel As System.Windows.Forms.Label
     Friend WithEvents bUpdate As System.Windows.Forms.Button
     Friend WithEvents bSaveAs As System.Windows.Forms.Button
     Friend WithEvents LabelBackIma As System.Windows.Forms.Label

@@ -9,8 +9,8 @@ Public Class MainWindowTests
     Public Sub MainWindowOpensWithItsToolbar()
         Dim album = OpenAlbum()
         Assert.True(album.Visible)
-        Assert.Equal({"PRINT", "PREVIEW", "SAVE AS", "UPDATE", "BKG"}, {album.bPrint.Text, album.bPrintP.Text, album.bSaveAs.Text, album.bUpdate.Text, album.Button1.Text})
-        Assert.Equal({"Normal", "Title", "Center", "Strech", "Zoom", "No Background"}, album.ComboBox1.Items.Cast(Of String)())
+        Assert.Equal({"PRINT", "PREVIEW", "SAVE AS", "UPDATE", "BKG"}, {album.bPrint.Text, album.bPrintP.Text, album.bSaveAs.Text, album.bUpdate.Text, album.bBkg.Text})
+        Assert.Equal({"Normal", "Title", "Center", "Strech", "Zoom", "No Background"}, album.bkgMode.Items.Cast(Of String)())
         Assert.NotNull(album.Icon)
     End Sub
 
@@ -109,7 +109,7 @@ Public Class MainWindowTests
         Assert.NotNull(album.PictureBox2.Image)
         Assert.Null(album.PictureBox3.Image)
         Assert.Equal(New Size(40, 40), album.printPage.BackgroundImage.Size)
-        Assert.Equal(3, album.ComboBox1.SelectedIndex)
+        Assert.Equal(3, album.bkgMode.SelectedIndex)
     End Sub
 
     <Fact>

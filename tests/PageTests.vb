@@ -127,9 +127,9 @@ Public Class PageTests
         Assert.Equal(New Size(32, 32), album.printPage.BackgroundImage.Size)
         Assert.Equal(ImageLayout.Tile, album.printPage.BackgroundImageLayout)
         Assert.NotNull(tile.Image)
-        album.ComboBox1.SelectedIndex = 4
+        album.bkgMode.SelectedIndex = 4
         Assert.Equal(ImageLayout.Zoom, album.printPage.BackgroundImageLayout)
-        album.ComboBox1.SelectedIndex = 5
+        album.bkgMode.SelectedIndex = 5
         Assert.Null(album.printPage.BackgroundImage)
         Assert.Null(album.LabelBackIma.Image)
         Raise(tile, "OnDoubleClick")
@@ -140,9 +140,9 @@ Public Class PageTests
     Public Sub BkgButtonScalesTheChosenImageAndPicksStretch()
         Dim album = LaidOut("page=2,4,3", "image=10,10,90,60,0")
         Dim chosen = ImagePath("big.png", 600, 400, Color.Blue)
-        Assert.Equal("DialogForm", Answer(Sub() Raise(album.Button1, "OnClick"), ChooseFile(chosen)))
+        Assert.Equal("DialogForm", Answer(Sub() Raise(album.bBkg, "OnClick"), ChooseFile(chosen)))
         Assert.Equal(New Size(304, 203), album.printPage.BackgroundImage.Size)
-        Assert.Equal(3, album.ComboBox1.SelectedIndex)
+        Assert.Equal(3, album.bkgMode.SelectedIndex)
         Assert.Equal(New Size(600, 400), album.LabelBackIma.Image.Size)
     End Sub
 
@@ -150,9 +150,9 @@ Public Class PageTests
     Public Sub SaveAsDrawsEachBackgroundMode()
         Dim album = LaidOut("page=2,4,3", "image=10,10,90,60,0")
         Dim chosen = ImagePath("red.png", 200, 100, Color.Red)
-        Answer(Sub() Raise(album.Button1, "OnClick"), ChooseFile(chosen))
+        Answer(Sub() Raise(album.bBkg, "OnClick"), ChooseFile(chosen))
         Dim saved = Function(mode As Integer) As String
-                        album.ComboBox1.SelectedIndex = mode
+                        album.bkgMode.SelectedIndex = mode
                         Answer(Sub() Raise(album.bSaveAs, "OnClick"), Sub(box) box.Close())
                         Dim folder = CapturesDir
                         Dim file = Directory.GetFiles(folder).Single()
