@@ -31,7 +31,7 @@ Partial Public Class Album
         Dim ftpfiles As Array
 
         Dim downloaded As Integer = 0
-        Dim i As String
+        Dim entry As String
 
         Dim request As FtpWebRequest = DirectCast(WebRequest.Create("ftp://ftp.albumvendor.example/myphotoalbum/405template/"), FtpWebRequest)
 
@@ -55,24 +55,24 @@ Partial Public Class Album
         ftpfiles = (reader.ReadToEnd().Split(delimiters, _
        StringSplitOptions.RemoveEmptyEntries))
 
-        For Each i In ftpfiles
+        For Each entry In ftpfiles
             ' Only entries ending in ".ini" count, and the check is case-sensitive. The name is
             ' the text after the last space, or the whole line when there is none. IsPlainFileName
             ' keeps separators and ".." out, so the joined path stays inside the templates folder.
-            If i.EndsWith(".ini") AndAlso IsPlainFileName(i.Substring(i.LastIndexOf(" ") + 1)) Then
+            If entry.EndsWith(".ini") AndAlso IsPlainFileName(entry.Substring(entry.LastIndexOf(" ") + 1)) Then
                 ' Names already in the local folder are never fetched again. A file changed on the
                 ' server under the same name keeps its old local copy, and a run that failed
                 ' partway picks up only the missing names next time.
-                If Not System.IO.File.Exists(My.Computer.FileSystem.SpecialDirectories.Temp & "/109templates" & "/" & i.Substring(i.LastIndexOf(" ") + 1)) Then
+                If Not System.IO.File.Exists(My.Computer.FileSystem.SpecialDirectories.Temp & "/109templates" & "/" & entry.Substring(entry.LastIndexOf(" ") + 1)) Then
                     downloaded += 1
                     My.Computer.Network.DownloadFile( _
                         "http://www.albumvendor.example/myphotoalbum/405template/" _
-                         & i.Substring(i.LastIndexOf(" ") + 1), _
+                         & entry.Substring(entry.LastIndexOf(" ") + 1), _
                         My.Computer.FileSystem.SpecialDirectories.Temp & "/109templates" & "/" & _
-                         i.Substring(i.LastIndexOf(" ") + 1))
+                         entry.Substring(entry.LastIndexOf(" ") + 1))
                     ' A thumbnail is drawn for each new template as soon as it lands. Templates
                     ' already on disk are not drawn here.
-                    draw_thumb(My.Computer.FileSystem.SpecialDirectories.Temp & "/109templates" & "/" & i.Substring(i.LastIndexOf(" ") + 1))
+                    draw_thumb(My.Computer.FileSystem.SpecialDirectories.Temp & "/109templates" & "/" & entry.Substring(entry.LastIndexOf(" ") + 1))
                     status1.Text = "Downloading templates... please wait... ["
                     status1.Text += downloaded & "]"
                     ' The downloads run synchronously on the UI thread. DoEvents lets the status
@@ -97,7 +97,7 @@ oops:
         On Error GoTo oops
         Dim ftpfiles As Array
 
-        Dim i As String
+        Dim entry As String
 
         Dim request As FtpWebRequest = DirectCast(WebRequest.Create("ftp://ftp.albumvendor.example/myphotoalbum/405mask/"), FtpWebRequest)
 
@@ -119,16 +119,16 @@ oops:
         ftpfiles = (reader.ReadToEnd().Split(delimiters, _
        StringSplitOptions.RemoveEmptyEntries))
 
-        For Each i In ftpfiles
+        For Each entry In ftpfiles
             ' Masks accept only lowercase ".png" and ".gif" names. The same plain-file-name rule
             ' as for templates keeps each path inside the masks folder.
-            If (i.EndsWith(".png") Or i.EndsWith(".gif")) AndAlso IsPlainFileName(i.Substring(i.LastIndexOf(" ") + 1)) Then
-                If Not System.IO.File.Exists(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks" & "/" & i.Substring(i.LastIndexOf(" ") + 1)) Then
+            If (entry.EndsWith(".png") Or entry.EndsWith(".gif")) AndAlso IsPlainFileName(entry.Substring(entry.LastIndexOf(" ") + 1)) Then
+                If Not System.IO.File.Exists(My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks" & "/" & entry.Substring(entry.LastIndexOf(" ") + 1)) Then
                     My.Computer.Network.DownloadFile( _
                         "http://www.albumvendor.example/myphotoalbum/405mask/" _
-                         & i.Substring(i.LastIndexOf(" ") + 1), _
+                         & entry.Substring(entry.LastIndexOf(" ") + 1), _
                         My.Computer.FileSystem.SpecialDirectories.Temp & "/109masks" & "/" & _
-                         i.Substring(i.LastIndexOf(" ") + 1))
+                         entry.Substring(entry.LastIndexOf(" ") + 1))
                 End If
             End If
         Next
@@ -143,7 +143,7 @@ oops:
         On Error GoTo oops
         Dim ftpfiles As Array
 
-        Dim i As String
+        Dim entry As String
 
             Dim request As FtpWebRequest = DirectCast(WebRequest.Create("ftp://ftp.albumvendor.example/myphotoalbum/405backg/"), FtpWebRequest)
 
@@ -165,16 +165,16 @@ oops:
         ftpfiles = (reader.ReadToEnd().Split(delimiters, _
        StringSplitOptions.RemoveEmptyEntries))
 
-        For Each i In ftpfiles
+        For Each entry In ftpfiles
             ' Backgrounds use the same extension and file-name rules as masks, but they go into
             ' their own folder.
-            If (i.EndsWith(".png") Or i.EndsWith(".gif")) AndAlso IsPlainFileName(i.Substring(i.LastIndexOf(" ") + 1)) Then
-                If Not System.IO.File.Exists(My.Computer.FileSystem.SpecialDirectories.Temp & "/109backgrounds" & "/" & i.Substring(i.LastIndexOf(" ") + 1)) Then
+            If (entry.EndsWith(".png") Or entry.EndsWith(".gif")) AndAlso IsPlainFileName(entry.Substring(entry.LastIndexOf(" ") + 1)) Then
+                If Not System.IO.File.Exists(My.Computer.FileSystem.SpecialDirectories.Temp & "/109backgrounds" & "/" & entry.Substring(entry.LastIndexOf(" ") + 1)) Then
                     My.Computer.Network.DownloadFile( _
                         "http://www.albumvendor.example/myphotoalbum/405backg/" _
-                         & i.Substring(i.LastIndexOf(" ") + 1), _
+                         & entry.Substring(entry.LastIndexOf(" ") + 1), _
                         My.Computer.FileSystem.SpecialDirectories.Temp & "/109backgrounds" & "/" & _
-                         i.Substring(i.LastIndexOf(" ") + 1))
+                         entry.Substring(entry.LastIndexOf(" ") + 1))
                 End If
             End If
         Next
@@ -418,13 +418,13 @@ oops:
         Dim thumb As Bitmap
         Dim tGraph As Graphics
 
-        For Each x As String In bkg_list
+        For Each bkgFile As String In bkg_list
             ' A failing file jumps to skip_file before its control is added or xpos moves on, so
             ' that file is skipped; On Error GoTo -1 there ends that error, so the next file's can
             ' be caught too.
             On Error GoTo skip_file
             ' The extension test is case-sensitive, so ".PNG" or ".JPG" files are not shown.
-            If x.EndsWith(".png") Or x.EndsWith(".gif") Or x.EndsWith(".jpg") Then
+            If bkgFile.EndsWith(".png") Or bkgFile.EndsWith(".gif") Or bkgFile.EndsWith(".jpg") Then
                 Dim tile = New PictureBox
                 Randomize()
                 ' Rnd is in [0, 1), so this gives 1 to 6, and each thumbnail's x lands between 7
@@ -449,7 +449,7 @@ oops:
                 ' png and gif backgrounds.
                 tGraph.FillRectangle(bwBrush, 0, 0, thumb.Width, thumb.Height)
 
-                Dim bkgImage As Image = Image.FromFile(x)
+                Dim bkgImage As Image = Image.FromFile(bkgFile)
                 tGraph.DrawImage(bkgImage, 0, 0, thumb.Width, thumb.Height)
                 tGraph.DrawRectangle(Pens.Gray, 0, 0, thumb.Width - 1, thumb.Height - 1)
                 bkgImage.Dispose() : tGraph.Dispose()
@@ -458,7 +458,7 @@ oops:
 
                 ' Bkg_doubleclick uses this tag as an index into bkg_list, so it is the file's own
                 ' position there, whatever entries before it were skipped.
-                tile.Tag = bkg_list.IndexOf(x)
+                tile.Tag = bkg_list.IndexOf(bkgFile)
 
                 AddHandler tile.DoubleClick, AddressOf Me.Bkg_doubleclick
                 AddHandler tile.MouseEnter, AddressOf Me.Bkg_mouseEnter

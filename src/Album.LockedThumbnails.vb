@@ -2,19 +2,19 @@ Imports System.Drawing.Drawing2D
 
 Partial Public Class Album
 
-    Private Sub draw_thumb2(ByVal x As String)
+    Private Sub draw_thumb2(ByVal templateFile As String)
 
         Dim validTemplate As Integer
         ' If the file is missing or fails is_valid_template, no thumbnail is added and
         ' next_thumb_top is left unchanged.
-        If My.Computer.FileSystem.FileExists(x) = True AndAlso is_valid_template(x) = True Then
+        If My.Computer.FileSystem.FileExists(templateFile) = True AndAlso is_valid_template(templateFile) = True Then
             validTemplate = 1
         Else : validTemplate = 0
         End If
 
         If validTemplate = 1 Then
 
-            Dim lines As Array = My.Computer.FileSystem.ReadAllText(x).Split(Global.Microsoft.VisualBasic.ChrW(13)) 'One line, faster way
+            Dim lines As Array = My.Computer.FileSystem.ReadAllText(templateFile).Split(Global.Microsoft.VisualBasic.ChrW(13)) 'One line, faster way
 
             Dim keyValue As Array
             Dim fields As Array
@@ -181,7 +181,7 @@ Partial Public Class Album
 
             thumb.BackgroundImage = pic
             ' The handlers read the layout path from Tag.
-            thumb.Tag = x
+            thumb.Tag = templateFile
             AddHandler thumb.DoubleClick, AddressOf Thumb2_doubleclick
             AddHandler thumb.MouseEnter, AddressOf Thumb2_mouseEnter
             AddHandler thumb.MouseLeave, AddressOf Thumb2_mouseLeave

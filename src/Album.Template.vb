@@ -11,10 +11,10 @@ Partial Public Class Album
     ''' because nothing is reset here. Does nothing if the file is missing or is_valid_template
     ''' rejects it.
     ''' </summary>
-    Private Sub draw_template(ByVal x As String)
+    Private Sub draw_template(ByVal templateFile As String)
         Dim validTemplate As Integer
         ' validTemplate is 1 or 0 and is tested as a Boolean below, where nonzero counts as true.
-        If My.Computer.FileSystem.FileExists(x) AndAlso is_valid_template(x) Then validTemplate = 1 Else validTemplate = 0
+        If My.Computer.FileSystem.FileExists(templateFile) AndAlso is_valid_template(templateFile) Then validTemplate = 1 Else validTemplate = 0
         If validTemplate Then
             printPage.Visible = True
             ' PrinterResolutions is the current printer's own list. This takes its third entry, or
@@ -25,7 +25,7 @@ Partial Public Class Album
             ' Splitting on carriage return only leaves the line feed of a CRLF file at the start
             ' of every line after the first. The Substring(1) key checks below rely on that one
             ' leading character.
-            doc = My.Computer.FileSystem.ReadAllText(x).Split(Chr(13))
+            doc = My.Computer.FileSystem.ReadAllText(templateFile).Split(Chr(13))
             Dim keyValue As Array, fields As Array
             Dim colourIndex As Integer = 0, textbox_no As Integer = 1, picture_no As Integer = 1
             Dim line As String

@@ -10,10 +10,10 @@ Partial Public Class Album
     ''' page line before its image lines or none at all, which draw_thumb needs. A missing file
     ''' leaves the result True.
     ''' </summary>
-    Private Function is_valid_template(ByVal x As String) As Boolean
+    Private Function is_valid_template(ByVal templateFile As String) As Boolean
         is_valid_template = True
-        If My.Computer.FileSystem.FileExists(x) Then
-            Dim content As String = My.Computer.FileSystem.ReadAllText(x)
+        If My.Computer.FileSystem.FileExists(templateFile) Then
+            Dim content As String = My.Computer.FileSystem.ReadAllText(templateFile)
             ' Lines are split on vbNewLine, and each key is compared after its first character is
             ' dropped.
             Dim lines As System.Array = content.Split(vbNewLine)
@@ -77,15 +77,15 @@ Partial Public Class Album
         End If
     End Function
     ''' <summary>
-    ''' Adds one preview of the template at path x to listPanel, below the previous preview.
+    ''' Adds one preview of the template in templateFile to listPanel, below the previous preview.
     ''' </summary>
-    Private Sub draw_thumb(ByVal x As String)
+    Private Sub draw_thumb(ByVal templateFile As String)
         Dim validTemplate As Integer
         validTemplate = 0
         ' Invalid or missing templates add nothing, and next_thumb_top stays the same.
-        If My.Computer.FileSystem.FileExists(x) AndAlso is_valid_template(x) Then validTemplate = 1
+        If My.Computer.FileSystem.FileExists(templateFile) AndAlso is_valid_template(templateFile) Then validTemplate = 1
         If validTemplate = 1 Then
-            Dim content As String = My.Computer.FileSystem.ReadAllText(x)
+            Dim content As String = My.Computer.FileSystem.ReadAllText(templateFile)
             Dim lines As System.Array = content.Split(vbNewLine)
             Dim fields As System.Array
             Dim G As Graphics
@@ -233,7 +233,7 @@ Partial Public Class Album
             thumb.SizeMode = PictureBoxSizeMode.StretchImage
             thumb.BackgroundImage = pic
             ' The template path is kept on the control for the double-click and hover handlers.
-            thumb.Tag = x
+            thumb.Tag = templateFile
             AddHandler thumb.DoubleClick, AddressOf Thumb_doubleclick
             AddHandler thumb.MouseEnter, AddressOf Thumb_mouseEnter
             AddHandler thumb.MouseLeave, AddressOf Thumb_mouseLeave
