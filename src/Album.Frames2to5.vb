@@ -64,7 +64,7 @@ Partial Public Class Album
             bMinus2.Enabled = True
             ' Padding is recomputed after every change of position so it follows the new Left and
             ' Top.
-            PictureBox2.Padding = New Padding(set_padding_left(PictureBox2), set_padding_top(PictureBox2), 0, 0)
+            PictureBox2.Padding = New Padding(padding_left_of(PictureBox2), padding_top_of(PictureBox2), 0, 0)
         End If
 
     End Sub
@@ -75,7 +75,7 @@ Partial Public Class Album
         ' relative to it.
         PictureBox2.Left = dragStartLeft + (MousePosition.X - dragStartX)
         PictureBox2.Top = dragStartTop + (MousePosition.Y - dragStartY)
-        PictureBox2.Padding = New Padding(set_padding_left(PictureBox2), set_padding_top(PictureBox2), 0, 0)
+        PictureBox2.Padding = New Padding(padding_left_of(PictureBox2), padding_top_of(PictureBox2), 0, 0)
     End Sub
 
     Private Sub PictureBox2_MouseDown(sender As Object, e As MouseEventArgs) Handles PictureBox2.MouseDown
@@ -96,7 +96,7 @@ Partial Public Class Album
         If PictureBox2.Left + PictureBox2.Width < Panel2.Width Then PictureBox2.Left = -(PictureBox2.Width - Panel2.Width)
         If PictureBox2.Top + PictureBox2.Height < Panel2.Height Then PictureBox2.Top = -(PictureBox2.Height - Panel2.Height)
         Timer2.Stop()
-        PictureBox2.Padding = New Padding(set_padding_left(PictureBox2), set_padding_top(PictureBox2), 0, 0)
+        PictureBox2.Padding = New Padding(padding_left_of(PictureBox2), padding_top_of(PictureBox2), 0, 0)
     End Sub
 
     Private Sub bPlus2_Click(sender As Object, e As EventArgs) Handles bPlus2.Click
@@ -180,7 +180,7 @@ Partial Public Class Album
                 Label3.Visible = True
                 bPlus3.Enabled = True
                 bMinus3.Enabled = True
-                PictureBox3.Padding = New Padding(set_padding_left(PictureBox3), set_padding_top(PictureBox3), 0, 0)
+                PictureBox3.Padding = New Padding(padding_left_of(PictureBox3), padding_top_of(PictureBox3), 0, 0)
 
             End If
         End If
@@ -231,7 +231,7 @@ Partial Public Class Album
             Label3.Visible = True
             bPlus3.Enabled = True
             bMinus3.Enabled = True
-            PictureBox3.Padding = New Padding(set_padding_left(PictureBox3), set_padding_top(PictureBox3), 0, 0)
+            PictureBox3.Padding = New Padding(padding_left_of(PictureBox3), padding_top_of(PictureBox3), 0, 0)
 
         End If
     End Sub
@@ -240,7 +240,7 @@ Partial Public Class Album
         ' Drags frame 3 using the start values recorded in PictureBox3_MouseDown.
         PictureBox3.Left = dragStartLeft + (MousePosition.X - dragStartX)
         PictureBox3.Top = dragStartTop + (MousePosition.Y - dragStartY)
-        PictureBox3.Padding = New Padding(set_padding_left(PictureBox3), set_padding_top(PictureBox3), 0, 0)
+        PictureBox3.Padding = New Padding(padding_left_of(PictureBox3), padding_top_of(PictureBox3), 0, 0)
     End Sub
 
     Private Sub PictureBox3_MouseDown(sender As Object, e As MouseEventArgs) Handles PictureBox3.MouseDown
@@ -258,7 +258,7 @@ Partial Public Class Album
         If PictureBox3.Left + PictureBox3.Width < Panel3.Width Then PictureBox3.Left = -(PictureBox3.Width - Panel3.Width)
         If PictureBox3.Top + PictureBox3.Height < Panel3.Height Then PictureBox3.Top = -(PictureBox3.Height - Panel3.Height)
         Timer3.Stop()
-        PictureBox3.Padding = New Padding(set_padding_left(PictureBox3), set_padding_top(PictureBox3), 0, 0)
+        PictureBox3.Padding = New Padding(padding_left_of(PictureBox3), padding_top_of(PictureBox3), 0, 0)
     End Sub
 
     Private Sub bPlus3_Click(sender As Object, e As EventArgs) Handles bPlus3.Click
@@ -332,7 +332,7 @@ Partial Public Class Album
                 Label4.Visible = True
                 bPlus4.Enabled = True
                 bMinus4.Enabled = True
-                PictureBox4.Padding = New Padding(set_padding_left(PictureBox4), set_padding_top(PictureBox4), 0, 0)
+                PictureBox4.Padding = New Padding(padding_left_of(PictureBox4), padding_top_of(PictureBox4), 0, 0)
 
             End If
         End If
@@ -383,7 +383,7 @@ Partial Public Class Album
             Label4.Visible = True
             bPlus4.Enabled = True
             bMinus4.Enabled = True
-            PictureBox4.Padding = New Padding(set_padding_left(PictureBox4), set_padding_top(PictureBox4), 0, 0)
+            PictureBox4.Padding = New Padding(padding_left_of(PictureBox4), padding_top_of(PictureBox4), 0, 0)
 
         End If
     End Sub
@@ -391,7 +391,7 @@ Partial Public Class Album
     Private Sub Timer4_Tick(sender As Object, e As EventArgs) Handles Timer4.Tick
         PictureBox4.Left = dragStartLeft + (MousePosition.X - dragStartX)
         PictureBox4.Top = dragStartTop + (MousePosition.Y - dragStartY)
-        PictureBox4.Padding = New Padding(set_padding_left(PictureBox4), set_padding_top(PictureBox4), 0, 0)
+        PictureBox4.Padding = New Padding(padding_left_of(PictureBox4), padding_top_of(PictureBox4), 0, 0)
     End Sub
 
     Private Sub PictureBox4_MouseDown(sender As Object, e As MouseEventArgs) Handles PictureBox4.MouseDown
@@ -409,7 +409,7 @@ Partial Public Class Album
         If PictureBox4.Left + PictureBox4.Width < Panel4.Width Then PictureBox4.Left = -(PictureBox4.Width - Panel4.Width)
         If PictureBox4.Top + PictureBox4.Height < Panel4.Height Then PictureBox4.Top = -(PictureBox4.Height - Panel4.Height)
         Timer4.Stop()
-        PictureBox4.Padding = New Padding(set_padding_left(PictureBox4), set_padding_top(PictureBox4), 0, 0)
+        PictureBox4.Padding = New Padding(padding_left_of(PictureBox4), padding_top_of(PictureBox4), 0, 0)
     End Sub
 
     Private Sub bPlus4_Click(sender As Object, e As EventArgs) Handles bPlus4.Click
@@ -481,7 +481,7 @@ Partial Public Class Album
                 Label5.Visible = True
                 bPlus5.Enabled = True
                 bMinus5.Enabled = True
-                PictureBox5.Padding = New Padding(set_padding_left(PictureBox5), set_padding_top(PictureBox5), 0, 0)
+                PictureBox5.Padding = New Padding(padding_left_of(PictureBox5), padding_top_of(PictureBox5), 0, 0)
 
             End If
         End If
@@ -531,7 +531,7 @@ Partial Public Class Album
             Label5.Visible = True
             bPlus5.Enabled = True
             bMinus5.Enabled = True
-            PictureBox5.Padding = New Padding(set_padding_left(PictureBox5), set_padding_top(PictureBox5), 0, 0)
+            PictureBox5.Padding = New Padding(padding_left_of(PictureBox5), padding_top_of(PictureBox5), 0, 0)
 
         End If
     End Sub
@@ -540,7 +540,7 @@ Partial Public Class Album
         ' Moves frame 5 by the mouse travel since the last recorded press.
         PictureBox5.Left = dragStartLeft + (MousePosition.X - dragStartX)
         PictureBox5.Top = dragStartTop + (MousePosition.Y - dragStartY)
-        PictureBox5.Padding = New Padding(set_padding_left(PictureBox5), set_padding_top(PictureBox5), 0, 0)
+        PictureBox5.Padding = New Padding(padding_left_of(PictureBox5), padding_top_of(PictureBox5), 0, 0)
     End Sub
 
 

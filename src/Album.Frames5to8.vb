@@ -28,7 +28,7 @@ Partial Public Class Album
             PictureBox5.Top = 0 - (PictureBox5.Height - Panel5.Height)
         End If
         Timer5.Stop()
-        PictureBox5.Padding = New Padding(set_padding_left(PictureBox5), set_padding_top(PictureBox5), 0, 0)
+        PictureBox5.Padding = New Padding(padding_left_of(PictureBox5), padding_top_of(PictureBox5), 0, 0)
     End Sub
     ''' <summary>
     ''' Zoom in for frame 5, following the same rules as frame 6.
@@ -113,7 +113,7 @@ Partial Public Class Album
                 bPlus6.Enabled = True
                 bMinus6.Enabled = True
                 ' Padding is computed after size and position are final.
-                PictureBox6.Padding = New Padding(set_padding_left(PictureBox6), set_padding_top(PictureBox6), 0, 0)
+                PictureBox6.Padding = New Padding(padding_left_of(PictureBox6), padding_top_of(PictureBox6), 0, 0)
             End If
         End If
     End Sub
@@ -153,7 +153,7 @@ Partial Public Class Album
             Label6.Visible = True
             bPlus6.Enabled = True
             bMinus6.Enabled = True
-            PictureBox6.Padding = New Padding(set_padding_left(PictureBox6), set_padding_top(PictureBox6), 0, 0)
+            PictureBox6.Padding = New Padding(padding_left_of(PictureBox6), padding_top_of(PictureBox6), 0, 0)
         End If
     End Sub
     Private Sub Timer6_Tick(sender As System.Object, e As System.EventArgs) Handles Timer6.Tick
@@ -161,7 +161,7 @@ Partial Public Class Album
         ' the start position. This way the box follows the cursor without the grab point jumping.
         PictureBox6.Left = dragStartLeft + (MousePosition.X - dragStartX)
         PictureBox6.Top = dragStartTop + (MousePosition.Y - dragStartY)
-        PictureBox6.Padding = New Padding(set_padding_left(PictureBox6), set_padding_top(PictureBox6), 0, 0)
+        PictureBox6.Padding = New Padding(padding_left_of(PictureBox6), padding_top_of(PictureBox6), 0, 0)
     End Sub
     ''' <summary>
     ''' The start state is stored before the timer starts, so the first tick already has a base to
@@ -197,7 +197,7 @@ Partial Public Class Album
         End If
         Timer6.Stop()
         ' Padding is recomputed from the final, clamped position.
-        PictureBox6.Padding = New Padding(set_padding_left(PictureBox6), set_padding_top(PictureBox6), 0, 0)
+        PictureBox6.Padding = New Padding(padding_left_of(PictureBox6), padding_top_of(PictureBox6), 0, 0)
     End Sub
     Private Sub bPlus6_Click(sender As System.Object, e As System.EventArgs) Handles bPlus6.Click
         Dim zoom As Decimal
@@ -272,7 +272,7 @@ Partial Public Class Album
                 Label7.Visible = True
                 bPlus7.Enabled = True
                 bMinus7.Enabled = True
-                PictureBox7.Padding = New Padding(set_padding_left(PictureBox7), set_padding_top(PictureBox7), 0, 0)
+                PictureBox7.Padding = New Padding(padding_left_of(PictureBox7), padding_top_of(PictureBox7), 0, 0)
             End If
         End If
     End Sub
@@ -311,7 +311,7 @@ Partial Public Class Album
             Label7.Visible = True
             bPlus7.Enabled = True
             bMinus7.Enabled = True
-            PictureBox7.Padding = New Padding(set_padding_left(PictureBox7), set_padding_top(PictureBox7), 0, 0)
+            PictureBox7.Padding = New Padding(padding_left_of(PictureBox7), padding_top_of(PictureBox7), 0, 0)
         End If
     End Sub
     ''' <summary>
@@ -320,7 +320,7 @@ Partial Public Class Album
     Private Sub Timer7_Tick(sender As System.Object, e As System.EventArgs) Handles Timer7.Tick
         PictureBox7.Left = dragStartLeft + (MousePosition.X - dragStartX)
         PictureBox7.Top = dragStartTop + (MousePosition.Y - dragStartY)
-        PictureBox7.Padding = New Padding(set_padding_left(PictureBox7), set_padding_top(PictureBox7), 0, 0)
+        PictureBox7.Padding = New Padding(padding_left_of(PictureBox7), padding_top_of(PictureBox7), 0, 0)
     End Sub
     Private Sub PictureBox7_MouseDown(sender As System.Object, e As System.Windows.Forms.MouseEventArgs) Handles PictureBox7.MouseDown
         dragStartX = MousePosition.X
@@ -347,7 +347,7 @@ Partial Public Class Album
             PictureBox7.Top = 0 - (PictureBox7.Height - Panel7.Height)
         End If
         Timer7.Stop()
-        PictureBox7.Padding = New Padding(set_padding_left(PictureBox7), set_padding_top(PictureBox7), 0, 0)
+        PictureBox7.Padding = New Padding(padding_left_of(PictureBox7), padding_top_of(PictureBox7), 0, 0)
     End Sub
     ''' <summary>
     ''' Zoom in for frame 7, with the same limits as frame 6.
@@ -414,7 +414,7 @@ Partial Public Class Album
                 Label8.Visible = True
                 bPlus8.Enabled = True
                 bMinus8.Enabled = True
-                PictureBox8.Padding = New Padding(set_padding_left(PictureBox8), set_padding_top(PictureBox8), 0, 0)
+                PictureBox8.Padding = New Padding(padding_left_of(PictureBox8), padding_top_of(PictureBox8), 0, 0)
             End If
         End If
     End Sub
@@ -453,7 +453,7 @@ Partial Public Class Album
             Label8.Visible = True
             bPlus8.Enabled = True
             bMinus8.Enabled = True
-            PictureBox8.Padding = New Padding(set_padding_left(PictureBox8), set_padding_top(PictureBox8), 0, 0)
+            PictureBox8.Padding = New Padding(padding_left_of(PictureBox8), padding_top_of(PictureBox8), 0, 0)
         End If
     End Sub
     ''' <summary>
@@ -462,7 +462,7 @@ Partial Public Class Album
     Private Sub Timer8_Tick(sender As System.Object, e As System.EventArgs) Handles Timer8.Tick
         PictureBox8.Left = dragStartLeft + (MousePosition.X - dragStartX)
         PictureBox8.Top = dragStartTop + (MousePosition.Y - dragStartY)
-        PictureBox8.Padding = New Padding(set_padding_left(PictureBox8), set_padding_top(PictureBox8), 0, 0)
+        PictureBox8.Padding = New Padding(padding_left_of(PictureBox8), padding_top_of(PictureBox8), 0, 0)
     End Sub
     Private Sub PictureBox8_MouseDown(sender As System.Object, e As System.Windows.Forms.MouseEventArgs) Handles PictureBox8.MouseDown
         dragStartX = MousePosition.X
@@ -489,7 +489,7 @@ Partial Public Class Album
             PictureBox8.Top = 0 - (PictureBox8.Height - Panel8.Height)
         End If
         Timer8.Stop()
-        PictureBox8.Padding = New Padding(set_padding_left(PictureBox8), set_padding_top(PictureBox8), 0, 0)
+        PictureBox8.Padding = New Padding(padding_left_of(PictureBox8), padding_top_of(PictureBox8), 0, 0)
     End Sub
     ''' <summary>
     ''' Zoom in for frame 8, with the same limits as frame 6.

@@ -361,9 +361,9 @@ oops:
     ''' <summary>
     ''' Returns the negated Left of a late-bound control. Left -15 gives 15 and Left 20 gives -20.
     ''' </summary>
-    Private Function set_padding_left(ByVal sender)
+    Private Function padding_left_of(ByVal box)
         Dim Result As Integer
-        Result = sender.Left
+        Result = box.Left
         If Result < 0 Then
             Result = System.Math.Abs(Result)
         Else
@@ -373,11 +373,11 @@ oops:
     End Function
 
     ''' <summary>
-    ''' Same rule as set_padding_left, applied to Top.
+    ''' Same rule as padding_left_of, applied to Top.
     ''' </summary>
-    Private Function set_padding_top(ByVal sender)
+    Private Function padding_top_of(ByVal box)
         Dim Result As Integer
-        Result = sender.Top
+        Result = box.Top
         If Result < 0 Then
             Result = System.Math.Abs(Result)
         Else

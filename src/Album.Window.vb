@@ -264,7 +264,7 @@ Partial Public Class Album
                 bPlus1.Enabled = True : bMinus1.Enabled = True
                 ' Padding is recomputed whenever the picture's size or position changes, here,
                 ' during the drag and on MouseUp.
-                PictureBox1.Padding = New Padding(set_padding_left(PictureBox1), set_padding_top(PictureBox1), 0, 0)
+                PictureBox1.Padding = New Padding(padding_left_of(PictureBox1), padding_top_of(PictureBox1), 0, 0)
             End If
         End If
     End Sub
@@ -314,7 +314,7 @@ Partial Public Class Album
             Label1.Visible = True
 
             bPlus1.Enabled = True : bMinus1.Enabled = True
-            PictureBox1.Padding = New Padding(set_padding_left(PictureBox1), set_padding_top(PictureBox1), 0, 0)
+            PictureBox1.Padding = New Padding(padding_left_of(PictureBox1), padding_top_of(PictureBox1), 0, 0)
         End If
     End Sub
 
@@ -326,7 +326,7 @@ Partial Public Class Album
     Private Sub Timer1_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer1.Tick
         PictureBox1.Left = dragStartLeft + (MousePosition.X - dragStartX)
         PictureBox1.Top = dragStartTop + (MousePosition.Y - dragStartY)
-        PictureBox1.Padding = New Padding(set_padding_left(PictureBox1), set_padding_top(PictureBox1), 0, 0)
+        PictureBox1.Padding = New Padding(padding_left_of(PictureBox1), padding_top_of(PictureBox1), 0, 0)
 
     End Sub
 
@@ -356,7 +356,7 @@ Partial Public Class Album
         If PictureBox1.Top + PictureBox1.Height < Panel1.Height Then PictureBox1.Top = 0 - (PictureBox1.Height - Panel1.Height)
 
         Timer1.Stop()
-        PictureBox1.Padding = New Padding(set_padding_left(PictureBox1), set_padding_top(PictureBox1), 0, 0)
+        PictureBox1.Padding = New Padding(padding_left_of(PictureBox1), padding_top_of(PictureBox1), 0, 0)
     End Sub
 
     ''' <summary>
@@ -443,7 +443,7 @@ Partial Public Class Album
                 Label2.Visible = True
 
                 bPlus2.Enabled = True : bMinus2.Enabled = True
-                PictureBox2.Padding = New Padding(set_padding_left(PictureBox2), set_padding_top(PictureBox2), 0, 0)
+                PictureBox2.Padding = New Padding(padding_left_of(PictureBox2), padding_top_of(PictureBox2), 0, 0)
             End If
         End If
     End Sub
