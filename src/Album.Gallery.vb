@@ -7,16 +7,16 @@ Partial Public Class Album
 
     ''' <summary>
     ''' Only an exception from GetResponse yields False, including an HTTP error status. A malformed
-    ''' host string throws from the Uri constructor before the Try, so that error reaches the
+    ''' url string throws from the Uri constructor before the Try, so that error reaches the
     ''' caller.
     ''' </summary>
-    Public Function IsConnectionAvailable(ByVal host As String) As Boolean
+    Public Function IsConnectionAvailable(ByVal url As String) As Boolean
         Application.DoEvents()
-        Dim uriObj As New System.Uri(host)
-        Dim wr As WebRequest = WebRequest.Create(uriObj)
+        Dim uriObj As New System.Uri(url)
+        Dim request As WebRequest = WebRequest.Create(uriObj)
         Dim response As WebResponse
         Try
-            response = wr.GetResponse
+            response = request.GetResponse
             response.Close()
             Return True
         Catch ex As Exception
